@@ -1,0 +1,270 @@
+Imports Interfaces
+
+Public Class ContainerPanel
+    Implements IContentPage
+
+    Private Const ChildSpacing As Int32 = 2
+
+    Private Shared ReadOnly CornerImage As Image
+    Private children As List(Of BaseForm2)
+    Private Shared ReadOnly CornerImageHeight As Int32
+    Private Shared ReadOnly CornerImageWidth As Int32
+
+    Public Event ChildLeft As EventHandler(Of jb)
+    Private autoLoadOnceValue As Boolean
+    Private restoreOnActivateValue As Boolean
+    Private isActiveValue As Boolean
+    Private hasLoadOnceValue As Boolean
+
+    Public Property AutoLoadOnce As Boolean Implements IContentPage.AutoLoadOnce
+        Get
+            Return autoLoadOnceValue
+        End Get
+        Set(Value As Boolean)
+            autoLoadOnceValue = Value
+        End Set
+    End Property
+
+    Shared Sub New()
+        Try
+            CornerImage = ImageLoader.b(StringDecoder.DecodeString("", 7))
+            If CornerImage IsNot Nothing Then
+                CornerImageHeight = CornerImage.Height
+                CornerImageWidth = CornerImage.Width
+            End If
+        Catch ex As Exception
+            ErrorLogger.c(ex)
+        End Try
+    End Sub
+
+    Public Sub New()
+        Try
+            InitializeComponent()
+            HeaderLabel.BackColor = AppFlags.y
+            HeaderLabel.ForeColor = AppFlags.z
+            AddHandler Paint, AddressOf Panel_Paint
+            AutoScroll = True
+
+            InitLoadingLabel()
+        Catch ex As Exception
+            ErrorLogger.b(ex)
+            Throw
+        End Try
+    End Sub
+
+    Private Sub InitLoadingLabel()
+        LoadingLabel.Text = Localizator.SG.Tr(StringDecoder.DecodeString("", 2), 1190)
+    End Sub
+
+    Private Sub New(caption As String, ParamArray items() As BaseForm2)
+        Me.New()
+
+        Try
+            Me.Element = caption
+            ErrorLogger.a(Localizator.SG.Tr(StringDecoder.DecodeString("", 6), 1189) & caption)
+            SetChildren(items)
+        Catch ex As Exception
+            ErrorLogger.b(ex)
+            Throw
+        End Try
+    End Sub
+
+    Public Sub New(ParamArray items() As BaseForm2)
+        Me.New()
+
+        Try
+            children = New List(Of BaseForm2)
+            If items IsNot Nothing Then
+                For Each GFI As BaseForm2 In items
+                    children.Add(GFI)
+                Next
+            End If
+
+            AttachChildren()
+        Catch ex As Exception
+            ErrorLogger.b(ex)
+            Throw
+        End Try
+    End Sub
+
+    Public Property Element As String
+        Get
+            Return HeaderLabel.Text
+        End Get
+        Set(Value As String)
+            HeaderLabel.Text = Value
+        End Set
+    End Property
+
+    Public ReadOnly Property Elements As BaseForm2()
+        Get
+            If children IsNot Nothing Then Return children.ToArray
+            Return Nothing
+        End Get
+    End Property
+
+    Public Sub SetChildren(ParamArray items As BaseForm2())
+        children = New List(Of BaseForm2)
+        For Each GFI As BaseForm2 In items
+            children.Add(GFI)
+        Next
+
+        AttachChildren()
+    End Sub
+
+    Private Sub ResizeControls()
+        Dim NextLocation As New Point(0, HeaderLabel.Height + 4)
+        HeaderLabel.Location = New Point(1, 0)
+        HeaderLabel.Width = Width - 1
+
+        If children IsNot Nothing Then
+            For Each GFI As BaseForm2 In children
+                GFI.Location = NextLocation
+                NextLocation = New Point(NextLocation.X, NextLocation.Y + GFI.Size.Height + 2)
+                GFI.Size = New Size(Width, GFI.Size.Height)
+                GFI.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right
+            Next
+            If children.Count = 1 AndAlso children(0).o Then
+                children(0).Dock = DockStyle.Fill
+            End If
+        End If
+    End Sub
+
+    Private Sub AttachChildren()
+        ResizeControls()
+
+        For Each GFI As BaseForm2 In children
+            Controls.Add(GFI)
+        Next
+
+        For Each GFI As BaseForm2 In children
+            AddHandler GFI.a, AddressOf Child_Entered
+            AddHandler GFI.b, AddressOf Child_Expanded
+        Next
+
+        For Each GFI As BaseForm2 In children
+            AddHandler GFI.d, AddressOf Child_Left
+            AddHandler GFI.c, AddressOf Child_Cancelled
+        Next
+    End Sub
+
+    Private Sub Child_Entered(ByVal sender As Object, ByVal e As EventArgs)
+        IsActive = True
+        ShiftFollowing(CType(sender, BaseForm2))
+    End Sub
+
+    Private Sub ShiftFollowing(ByVal changed As BaseForm2)
+        Dim X As Int32
+        Dim obj1 As BaseForm2
+        Dim Y As Int32
+        For Each obj As BaseForm2 In children
+            If children.IndexOf(obj) > children.IndexOf(changed) Then
+                Dim loc As Point = obj.Location
+                X = loc.X
+                obj1 = children(children.IndexOf(obj) - 1)
+                Y = obj1.Location.Y + obj1.Size.Height
+                obj.Location = New Point(X, Y + 2)
+            End If
+        Next
+    End Sub
+
+    Private Sub Child_Expanded(ByVal sender As Object, ByVal e As EventArgs)
+        IsActive = True
+        If RestoreOnActivate Then
+            ActivateChildren()
+        End If
+        ShiftFollowing(CType(sender, BaseForm2))
+    End Sub
+
+    Private Sub Child_Left(ByVal sender As Object, ByVal e As EventArgs)
+        RaiseEvent ChildLeft(sender, New jb())
+        IsActive = False
+        For Each GFI As BaseForm2 In children
+            GFI.v()
+        Next
+    End Sub
+
+    Private Sub Child_Cancelled(ByVal sender As Object, ByVal e As EventArgs)
+        IsActive = False
+    End Sub
+
+    Private Property RestoreOnActivate As Boolean
+        Get
+            Return restoreOnActivateValue
+        End Get
+        Set(Value As Boolean)
+            restoreOnActivateValue = Value
+        End Set
+    End Property
+
+    Private Sub ActivateChildren()
+        For Each GFI As BaseForm2 In children
+            If Not GFI.f Then
+                GFI.o()
+            End If
+        Next
+    End Sub
+
+    Public Property IsActive As Boolean
+        Get
+            Return isActiveValue
+        End Get
+        Set(Value As Boolean)
+            isActiveValue = Value
+        End Set
+    End Property
+
+    Private Sub Panel_SizeChanged(ByVal sender As Object, ByVal e As EventArgs)
+    End Sub
+
+    Private Sub Panel_Resize(ByVal sender As Object, ByVal e As EventArgs)
+        HeaderLabel.Size = New Size(Width, HeaderLabel.Height)
+    End Sub
+
+    Private Sub Panel_Paint(ByVal sender As Object, ByVal e As PaintEventArgs)
+        If CornerImage Is Nothing Then Return
+        e.Graphics.DrawImage(CornerImage, Width - CornerImageWidth, Height - CornerImageHeight)
+    End Sub
+
+    Public Property HasLoadOnce As Boolean
+        Get
+            Return hasLoadOnceValue
+        End Get
+        Set(Value As Boolean)
+            hasLoadOnceValue = Value
+        End Set
+    End Property
+
+    Public Overridable Sub ExpandChildren() Implements IContentPage.ExpandChildren
+        If HasLoadOnce Then Return
+
+        Dim page As IContentPage
+        For Each GFI As BaseForm2 In children
+            page = TryCast(GFI, IContentPage)
+            If page IsNot Nothing AndAlso Not page.AutoLoadOnce Then
+                page.ExpandChildren()
+                page.AutoLoadOnce = True
+            End If
+        Next
+
+        HasLoadOnce = True
+    End Sub
+
+    Public Sub RefreshChildren()
+        For Each GFI As BaseForm2 In children
+            RefreshTree(GFI)
+        Next
+    End Sub
+
+    Private Shared Sub RefreshTree(target As Control)
+        Dim refreshable As IRefreshable = TryCast(target, IRefreshable)
+        If refreshable IsNot Nothing Then
+            refreshable.RefreshValue()
+        End If
+
+        For Each c As Control In target.Controls
+            RefreshTree(c)
+        Next
+    End Sub
+
+End Class

@@ -1,0 +1,30 @@
+Public Class ResultPanel
+
+  Public Info As EntryProvider
+
+  Public Sub New(entry As EntryProvider)
+
+    Info = entry
+    InitializeComponent()
+    _okButton.LookAndFeel.SkinName = StringDecoder.DecodeString("", 1)
+    _tweakBox.Properties.LookAndFeel.SkinName = StringDecoder.DecodeString("", 4)
+    _cancelButton.LookAndFeel.SkinName = StringDecoder.DecodeString("", 0)
+    _titleLabel.Text = String.Format(Localizator.SG.Tr(StringDecoder.DecodeString("", 7), 1310), entry.a(), entry.d(), entry.b())
+    _tweakBox.Tweaker = New BooleanTweaker(String.Format(StringDecoder.DecodeString("", 3), entry.a()))
+    _tweakBox.Text = entry.a()
+    Br()
+
+  End Sub
+
+#Region "BR"
+
+  Private Sub Br()
+
+    _okButton.Text = Localizator.SG.Tr(StringDecoder.DecodeString("", 3), 1236)
+    _cancelButton.Text = Localizator.SG.Tr(StringDecoder.DecodeString("", 3), 1307)
+
+  End Sub
+
+#End Region
+
+End Class

@@ -1,0 +1,110 @@
+Friend NotInheritable Class ShellExtensionRegistry
+
+    Public Shared Function SetIconValue(ByVal ProgId As String, ByVal IconPath As String) As Boolean
+        Try
+            Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(ProgId & StringDecoder.DecodeString("", 1), True).SetValue(StringDecoder.DecodeString("", 7), IconPath, Microsoft.Win32.RegistryValueKind.ExpandString)
+        Catch ex As Exception
+            ErrorLogger.Save(ex)
+            Return False
+        End Try
+        Return True
+
+    End Function
+
+    Public Shared Sub SetDefaultValue(ByVal regExtKey As String, ByVal desc As String)
+        Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(regExtKey + StringDecoder.DecodeString("", 5), True).SetValue("", desc, Microsoft.Win32.RegistryValueKind.ExpandString)
+    End Sub
+
+    Public Shared Sub DeleteIconValue(ByVal regExtKey As String)
+        Try
+            Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(regExtKey + StringDecoder.DecodeString("", 4), True).DeleteValue(StringDecoder.DecodeString("", 5))
+        Catch ex As Exception
+            ErrorLogger.Save(ex)
+        End Try
+    End Sub
+
+    Public Shared Sub LoadShellExtensions(ByVal targetList As ListView, ByVal icons As ImageList)
+        Dim columns(4) As String
+
+        Application.DoEvents()
+        Dim assocEntries() As String = Microsoft.Win32.Registry.ClassesRoot.GetSubKeyNames
+
+        For Each AssKey As String In assocEntries
+            If AssKey.StartsWith(StringDecoder.DecodeString("", 1)) Then
+
+                Dim openWithReg As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(AssKey)
+                If openWithReg IsNot Nothing Then
+                    Dim ProgIdKey As String = openWithReg.GetValue("", "").ToString
+                    If ProgIdKey <> "" Then
+                        Try
+                            Dim HandlersReg As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(ProgIdKey & StringDecoder.DecodeString("", 2))
+
+                            If Not HandlersReg Is Nothing Then
+                                Dim HandlerDesc As String = Environment.ExpandEnvironmentVariables(HandlersReg.GetValue("", "").ToString)
+                                Dim HandlerName As String = Environment.ExpandEnvironmentVariables(HandlersReg.GetValue(StringDecoder.DecodeString("", 5), "").ToString)
+
+                                If HandlerDesc <> "" Then
+                                    Dim customAssoc As System.Drawing.Icon = (IconExtractor.GetIconFromDll(IconExtractor.GetResourceDll(HandlerDesc)(0), IconExtractor.GetResourceDll(HandlerDesc)(1)))
+
+                                    If customAssoc Is Nothing = False Then
+
+                                        columns(0) = AssKey
+                                        columns(1) = ShellExtensionRegistry.ReadIconPath(ProgIdKey)
+                                        columns(2) = HandlerDesc
+                                        columns(3) = ProgIdKey
+                                        columns(4) = HandlerName
+                                        Dim lvitem As New ListViewItem(columns)
+                                        icons.Images.Add(customAssoc)
+                                        lvitem.ImageIndex = icons.Images.Count - 1
+                                        If columns(4) <> "" Then
+                                            If Environment.ExpandEnvironmentVariables(columns(2)).ToLower <> Environment.ExpandEnvironmentVariables(columns(4)).ToLower Then
+                                                lvitem.ForeColor = Color.Red
+                                            End If
+                                        End If
+                                        targetList.Items.Add(lvitem)
+                                    End If
+                                End If
+                            End If
+                        Catch
+                            'если не получилось прочитать нужные ключи реесра то просто пропускаем такую ассоциацию
+                        End Try
+                    End If
+                End If
+            End If
+        Next
+
+    End Sub
+
+
+    Public Shared Function ReadIconPath(ByVal ProgIdKey As String) As String
+        Dim openWithReg As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(ProgIdKey)
+        Dim rowDesc As String = openWithReg.GetValue(StringDecoder.DecodeString("", 1), "").ToString
+        If rowDesc <> "" Then
+            Dim dllPath As String
+            Dim iconIndx As Integer
+            Dim descDll As String = ""
+            'от сюда отрезаем кавычки
+            If rowDesc.StartsWith(StringDecoder.DecodeString("", 7)) Then rowDesc = rowDesc.Remove(0, 1)
+
+            If InStr(rowDesc, StringDecoder.DecodeString("", 1)) > 0 Then
+                dllPath = (rowDesc.Split(CChar(","))(0))
+
+                iconIndx = rowDesc.Split(CChar(","))(1)
+                If iconIndx < 0 Then
+                    iconIndx = -iconIndx
+                End If
+            Else
+                dllPath = rowDesc
+                iconIndx = 0
+            End If
+
+            If dllPath <> "" Then
+                descDll = NativeResources.LoadResourceString(dllPath, iconIndx)
+                If descDll <> "" Then Return descDll
+            End If
+        End If
+        Return openWithReg.GetValue("", "").ToString
+
+    End Function
+
+End Class

@@ -1,0 +1,151 @@
+Imports System.Management
+
+Friend NotInheritable Class WmiErrorMapper
+
+#Region " Fields "
+
+    Public Shared WmiRootPath As String = "root\CIMV2"
+
+#End Region
+
+
+#Region " Enumerations "
+
+    Public Enum MethodKind
+        Primary = 0
+        Secondary = 1
+        Tertiary = 2
+        Quaternary = 3
+    End Enum
+
+
+    Public Enum InvokeOption
+        OptionA = 0
+        OptionB = 1
+        OptionC = 2
+        OptionD = 3
+        OptionE = 4
+    End Enum
+
+#End Region
+
+
+#Region " Private Methods "
+
+
+    Private Shared Function GetErrorMessage(ByVal code As Integer) As String
+
+        Select Case code
+
+            Case 0
+                Return Localizator.SG.Tr("ACCESS_OK", 1752, New Object() {})
+            Case 1
+                Return Localizator.SG.Tr("REBOOT_NEED", 1325, New Object() {})
+            Case 2
+                Return Localizator.SG.Tr("ACCESS_DENIED", 1753, New Object() {})
+            Case 3
+                Return Localizator.SG.Tr("NOT_FOUND", 1754, New Object() {})
+            Case 4
+                Return Localizator.SG.Tr("NOT_SUPPORTED", 1755, New Object() {})
+            Case 5
+                Return Localizator.SG.Tr("TIMEOUT", 1756, New Object() {})
+            Case 6
+                Return Localizator.SG.Tr("INVALID_FILE", 1757, New Object() {})
+            Case 7
+                Return Localizator.SG.Tr("INVALID_HARDWARE", 1758, New Object() {})
+            Case 8
+                Return Localizator.SG.Tr(Localizator.SG.Tr("CANCEL", 1759, New Object() {}), 1759, New Object() {})
+            Case 9
+                Return Localizator.SG.Tr("NOT_ENOUGHT_MEMORY", 1760, New Object() {})
+            Case 10
+                Return Localizator.SG.Tr("MEMORY_UNAVAILABLE", 1761, New Object() {})
+            Case 11
+                Return Localizator.SG.Tr("KEY_ALREADY_ACTIVATED", 1762, New Object() {})
+            Case 12
+                Return Localizator.SG.Tr("INVALID_KEY", 1763, New Object() {})
+            Case 13
+                Return Localizator.SG.Tr("MISSED_KEY", 1764, New Object() {})
+            Case 14
+                Return Localizator.SG.Tr("TAKE_FROM_STORE", 1765, New Object() {})
+            Case 15
+                Return Localizator.SG.Tr("NOT_MADE", 1766, New Object() {})
+            Case 16
+                Return Localizator.SG.Tr("OFFLINE", 1767, New Object() {})
+            Case 17
+                Return Localizator.SG.Tr("TIMEZONE_PROBLEM", 1768, New Object() {})
+            Case 18
+                Return Localizator.SG.Tr("DUPLICATE_VM", 1769, New Object() {})
+            Case 19
+                Return Localizator.SG.Tr("NO_MORE_SUBCLASS", 1770, New Object() {})
+            Case 20
+                Return Localizator.SG.Tr("MULTIPLE_MATCHES", 1771, New Object() {})
+            Case 21
+                Return Localizator.SG.Tr("PARAMETER_PROBLEMS", 1772, New Object() {})
+            Case 22
+                Return Localizator.SG.Tr("LOW_DISK_SPACE", 1773, New Object() {})
+            Case 23
+                Return Localizator.SG.Tr("NO_ENOUGH_SYSTEM_RESOURCES", 1774, New Object() {})
+            Case 24
+                Return Localizator.SG.Tr("NO_LICENSE", 1775, New Object() {})
+            Case Else
+                Return Localizator.SG.Tr(Localizator.SG.Tr("UNKNOW_ERROR", 1759, New Object() {}), 1759, New Object() {})
+        End Select
+
+    End Function
+
+
+    Private Shared Function EscapeWql(ByVal value As String) As String
+        If value Is Nothing Then Return ""
+        Return value.Replace("\", "\\").Replace("'", "\'")
+    End Function
+
+
+#End Region
+
+
+#Region " Public Methods "
+
+
+    Public Shared Function InvokeWmiMethod(ByVal serviceName As String, ByVal displayName As String, ByVal method As MethodKind, ByVal startMode As InvokeOption) As String
+
+        Dim result As Integer = -1
+        Dim methodName As String = ""
+        Select Case method
+            Case MethodKind.Primary
+                methodName = "StartService"
+            Case MethodKind.Secondary
+                methodName = "StopService"
+            Case MethodKind.Tertiary
+                methodName = "PauseService"
+            Case MethodKind.Quaternary
+                methodName = "ResumeService"
+        End Select
+        Dim modeName As String = ""
+        If startMode <> InvokeOption.OptionA Then
+            Select Case startMode
+                Case InvokeOption.OptionB
+                    modeName = "Manual"
+                Case InvokeOption.OptionC
+                    modeName = "System"
+                Case InvokeOption.OptionD
+                    modeName = "Automatic"
+                Case InvokeOption.OptionE
+                    modeName = "Disabled"
+            End Select
+        End If
+        Dim services As ManagementObjectCollection = New ManagementObjectSearcher("select * from Win32_Service where name Like" & " '" & EscapeWql(serviceName) & "' AND DisplayName like '" & EscapeWql(displayName) & "' ").Get()
+        For Each service As ManagementObject In services
+            If modeName = "" Then
+                result = CInt(service.InvokeMethod(methodName, Nothing).ToString())
+            Else
+                result = CInt(service.InvokeMethod(methodName, New Object() {modeName}).ToString())
+            End If
+        Next
+        Return GetErrorMessage(result)
+
+    End Function
+
+
+#End Region
+
+End Class
