@@ -40,7 +40,7 @@ Partial Public Class BarChartControl
         End If
 
         If diskIndicator Is Nothing Then
-            diskIndicator = ImageLoader.b(StringDecoder.DecodeString("–_x™ž’wvfr¥B¢–‹s$&%", 2))
+            diskIndicator = ImageLoader.GetImageFromResources(StringDecoder.DecodeString("–_x™ž’wvfr¥B¢–‹s$&%", 2))
 
             barWidth = diskIndicator.Width
 
@@ -55,7 +55,7 @@ Partial Public Class BarChartControl
 
         Dim g As Graphics = e.Graphics
 
-        Dim showInPercent As Boolean = Setting.a(Of Boolean)(StringDecoder.DecodeString("–_x™ž’whŠ!767805/", 8), False)
+        Dim showInPercent As Boolean = SettingsStore.GetValue(Of Boolean)(StringDecoder.DecodeString("–_x™ž’whŠ!767805/", 8), False)
 
         For i As Integer = 0 To Me.driveRef.q().Length - 1
             Dim pos As New Point(30 + BarChartControl.MAX_CELS * i, 40)

@@ -101,8 +101,8 @@ Partial Public Class ClusterRunView
 #Region " Methods "
 
     Private Sub SetupButtons()
-        _coolDefButt = New ActionItem("", StringDecoder.DecodeString("", 4), Sub() ExecuteClick(Me, EventArgs.Empty), Function() DefragInProgress AndAlso Me._coolDefButt.IsActive) With {.IconImage = ImageLoader.Load(StringDecoder.DecodeString("", 1))}
-        _smartDefButt = New ActionItem("", StringDecoder.DecodeString("", 1), Sub() ExecuteSmart(Me, EventArgs.Empty), Function() DefragInProgress AndAlso _smartDefButt.IsActive) With {.IconImage = ImageLoader.Load(StringDecoder.DecodeString("", 3))}
+        _coolDefButt = New ActionItem("", StringDecoder.DecodeString("", 4), Sub() ExecuteClick(Me, EventArgs.Empty), Function() DefragInProgress AndAlso Me._coolDefButt.IsActive) With {.IconImage = ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 1))}
+        _smartDefButt = New ActionItem("", StringDecoder.DecodeString("", 1), Sub() ExecuteSmart(Me, EventArgs.Empty), Function() DefragInProgress AndAlso _smartDefButt.IsActive) With {.IconImage = ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 3))}
 
         Me.Buttons = New ActionItem() {Me._coolDefButt, _smartDefButt, Nothing}
 
@@ -226,7 +226,7 @@ Partial Public Class ClusterRunView
 
         If info.Count <= 0 Then Exit Sub
 
-        AppSettings.SetValue(Of DateTime)(StringDecoder.DecodeString("", 6), DateTime.Now)
+        SettingsStore.SetValue(Of DateTime)(StringDecoder.DecodeString("", 6), DateTime.Now)
         UsageStatistics.Track(StringDecoder.DecodeString("", 8))
 
         Me.startedAt = DateTime.Now
@@ -245,13 +245,13 @@ Partial Public Class ClusterRunView
         If kind = StatusKind.Idle Then
             Me.btnPause.Enabled = False
 
-            _smartDefButt.IconImage = ImageLoader.Load(StringDecoder.DecodeString("", 5))
+            _smartDefButt.IconImage = ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 5))
             Me._coolDefButt.IsActive = False
 
         Else
             Me.simpleButton1.Enabled = False
 
-            Me._coolDefButt.IconImage = ImageLoader.Load(StringDecoder.DecodeString("", 2))
+            Me._coolDefButt.IconImage = ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 2))
             _smartDefButt.IsActive = False
 
         End If
@@ -360,10 +360,10 @@ Partial Public Class ClusterRunView
         Me._treeInfoLabel.Text = Localizator.SG.Tr(StringDecoder.DecodeString("", 2), 1278)
         Me._glControl.ResetCells()
         Me._coolDefButt.IsActive = True
-        Me._coolDefButt.IconImage = ImageLoader.Load(StringDecoder.DecodeString("", 0))
+        Me._coolDefButt.IconImage = ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 0))
         Me._coolDefButt.Refresh()
         Me._smartDefButt.IsActive = True
-        Me._smartDefButt.IconImage = ImageLoader.Load(StringDecoder.DecodeString("", 1))
+        Me._smartDefButt.IconImage = ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 1))
         Me._smartDefButt.Refresh()
     End Sub
 

@@ -33,7 +33,7 @@ Partial Public Class ConfigurationChecker
         listView.SmallImageList = imageList
         listView.BeginUpdate()
         listView.Items.Clear()
-        Dim yes_image As Image = ImageLoader.LoadImage("greenok.png")
+        Dim yes_image As Image = ImageLoader.GetImageFromResources("greenok.png")
         imageList.Images.Add(yes_image)
 
         Try

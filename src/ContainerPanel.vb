@@ -27,13 +27,13 @@ Public Class ContainerPanel
 
     Shared Sub New()
         Try
-            CornerImage = ImageLoader.b(StringDecoder.DecodeString("", 7))
+            CornerImage = ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 7))
             If CornerImage IsNot Nothing Then
                 CornerImageHeight = CornerImage.Height
                 CornerImageWidth = CornerImage.Width
             End If
         Catch ex As Exception
-            ErrorLogger.c(ex)
+            ErrorLogger.Log(ex)
         End Try
     End Sub
 
@@ -47,7 +47,7 @@ Public Class ContainerPanel
 
             InitLoadingLabel()
         Catch ex As Exception
-            ErrorLogger.b(ex)
+            ErrorLogger.Log(ex)
             Throw
         End Try
     End Sub
@@ -61,10 +61,10 @@ Public Class ContainerPanel
 
         Try
             Me.Element = caption
-            ErrorLogger.a(Localizator.SG.Tr(StringDecoder.DecodeString("", 6), 1189) & caption)
+            ErrorLogger.Log(Localizator.SG.Tr(StringDecoder.DecodeString("", 6), 1189) & caption)
             SetChildren(items)
         Catch ex As Exception
-            ErrorLogger.b(ex)
+            ErrorLogger.Log(ex)
             Throw
         End Try
     End Sub
@@ -82,7 +82,7 @@ Public Class ContainerPanel
 
             AttachChildren()
         Catch ex As Exception
-            ErrorLogger.b(ex)
+            ErrorLogger.Log(ex)
             Throw
         End Try
     End Sub

@@ -104,7 +104,7 @@ Public Class ExtensionsPanel
 
 
         Catch ex As Exception
-            ErrorLogger.Save(ex)
+            ErrorLogger.Log(ex)
         End Try
 
 
@@ -130,7 +130,7 @@ Public Class ExtensionsPanel
                 End If
             End If
         Catch ex As Exception
-            ErrorLogger.Save(ex)
+            ErrorLogger.Log(ex)
         End Try
 
     End Sub
@@ -164,7 +164,7 @@ Public Class ExtensionsPanel
                 AssocListView_SelectedIndexChanged(Nothing, Nothing)
                 ShellRefresher.Refresh()
             Catch ex As Exception
-                ErrorLogger.Save(ex)
+                ErrorLogger.Log(ex)
             End Try
         End If
     End Sub

@@ -21,10 +21,10 @@ Partial Public Class FileListForm
         BarManager2.AllowCustomization = False
         BarManager2.ShowFullMenus = False
 
-        BarBtnOpenFile.Glyph = ImageLoader.b(StringDecoder.DecodeString("", 2))
-        barBtnFileProptypes.Glyph = ImageLoader.b(StringDecoder.DecodeString("", 7))
-        btnRemove.Glyph = ImageLoader.b(StringDecoder.DecodeString("", 1))
-        btnRemoveFromBD.Glyph = ImageLoader.b(StringDecoder.DecodeString("", 5))
+        BarBtnOpenFile.Glyph = ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 2))
+        barBtnFileProptypes.Glyph = ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 7))
+        btnRemove.Glyph = ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 1))
+        btnRemoveFromBD.Glyph = ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 5))
 
         ApplyLocalizedTexts()
     End Sub
@@ -51,14 +51,14 @@ Partial Public Class FileListForm
             Dim menu As New ContextMenuStrip
             menu.ImageScalingSize = New Size(24, 24)
             With menu
-                .Items.Add(SG.Tr(StringDecoder.DecodeString("", 4), 1243), ImageLoader.b(StringDecoder.DecodeString("", 6)), New EventHandler(AddressOf RefreshMenuItem_Click))
-                .Items.Add(SG.Tr(StringDecoder.DecodeString("", 2), 1236), ImageLoader.b(StringDecoder.DecodeString("", 4)), New EventHandler(AddressOf btnOpenProcInfo_Click))
-                .Items.Add(SG.Tr(StringDecoder.DecodeString("", 1), 1221), ImageLoader.b(StringDecoder.DecodeString("", 6)), New EventHandler(AddressOf btnRemoveFromBD_Click))
-                .Items.Add(SG.Tr(StringDecoder.DecodeString("", 1), 1247), ImageLoader.b(StringDecoder.DecodeString("", 3)), New EventHandler(AddressOf btnOpenFileInExplorer_Click))
+                .Items.Add(SG.Tr(StringDecoder.DecodeString("", 4), 1243), ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 6)), New EventHandler(AddressOf RefreshMenuItem_Click))
+                .Items.Add(SG.Tr(StringDecoder.DecodeString("", 2), 1236), ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 4)), New EventHandler(AddressOf btnOpenProcInfo_Click))
+                .Items.Add(SG.Tr(StringDecoder.DecodeString("", 1), 1221), ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 6)), New EventHandler(AddressOf btnRemoveFromBD_Click))
+                .Items.Add(SG.Tr(StringDecoder.DecodeString("", 1), 1247), ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 3)), New EventHandler(AddressOf btnOpenFileInExplorer_Click))
             End With
             viewList.ContextMenuStrip = menu
         Catch x As Exception
-            ErrorLogger.b(x)
+            ErrorLogger.Log(x)
         End Try
     End Sub
 
@@ -120,7 +120,7 @@ Partial Public Class FileListForm
 
             createPopMenu()
         Catch x As Exception
-            ErrorLogger.b(x)
+            ErrorLogger.Log(x)
         End Try
     End Sub
 
@@ -157,24 +157,24 @@ Partial Public Class FileListForm
                     strArray.Add(info.Language)
                     strArray.Add(info.Comments)
                 Catch ex As Exception
-                    ErrorLogger.b(ex)
+                    ErrorLogger.Log(ex)
                 End Try
 
                 Dim icon As Image = Nothing
                 Try
                     icon = IconExtractor.a(Path, IconExtractor.IconSize.Large, "").ToBitmap
                 Catch e1 As Exception
-                    ErrorLogger.a(e1)
+                    ErrorLogger.Log(e1)
                 End Try
 
                 Dim frmInfo = New FilePropertiesForm(strArray, icon, ServiceName)
                 frmInfo.ShowDialog()
             Catch ex As Exception
-                ErrorLogger.b(ex)
+                ErrorLogger.Log(ex)
             End Try
 
         Catch x As Exception
-            ErrorLogger.b(x)
+            ErrorLogger.Log(x)
         End Try
     End Sub
 
@@ -192,7 +192,7 @@ Partial Public Class FileListForm
                     Cursor = Cursors.WaitCursor
                     my.ProcessItem(lvi)
                 Catch x As Exception
-                    ErrorLogger.b(x)
+                    ErrorLogger.Log(x)
                 Finally
                     Cursor = Cursors.Default
                 End Try
@@ -200,7 +200,7 @@ Partial Public Class FileListForm
 
             createPopMenu()
         Catch x As Exception
-            ErrorLogger.b(x)
+            ErrorLogger.Log(x)
         End Try
     End Sub
 
@@ -225,7 +225,7 @@ Partial Public Class FileListForm
             viewList.DataSource = _table
 
         Catch x As Exception
-            ErrorLogger.b(x)
+            ErrorLogger.Log(x)
         Finally
             Cursor = Cursors.Default
         End Try
@@ -252,7 +252,7 @@ Partial Public Class FileListForm
 
             my.MoveItem(lvi, bDis)
         Catch x As Exception
-            ErrorLogger.b(x)
+            ErrorLogger.Log(x)
         Finally
             Cursor = Cursors.Default
         End Try

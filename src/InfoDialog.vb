@@ -2,10 +2,10 @@ Public Partial Class InfoDialog
     Public Sub New()
         Me.InitializeComponent()
 
-        Me.pictureBox1.Image = CType(ImageLoader.b(StringDecoder.DecodeString("¡¤w„ƒŠ", 3)), Image)
+        Me.pictureBox1.Image = CType(ImageLoader.GetImageFromResources(StringDecoder.DecodeString("¡¤w„ƒŠ", 3)), Image)
 
         If (AppFlags.s) Then
-            Me.pictureBox1.Image = CType(ImageLoader.b(StringDecoder.DecodeString("¡¤w„…•", 1)), Image)
+            Me.pictureBox1.Image = CType(ImageLoader.GetImageFromResources(StringDecoder.DecodeString("¡¤w„…•", 1)), Image)
         End If
 
         Me.toggle.b = New BooleanTweaker(StringDecoder.DecodeString("‹ˆ}sv{‚c4356;<", 5), False)

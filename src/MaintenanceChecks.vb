@@ -38,7 +38,7 @@ Public Module MaintenanceChecks
             CheckDrivers()
             HealthCheck()
         Catch ex As Exception
-            ErrorLogger.Report(ex)
+            ErrorLogger.Log(ex)
         End Try
     End Sub
 
@@ -100,17 +100,17 @@ Public Module MaintenanceChecks
         If AppFlags.IsWindowsXp Then
             Dim isWindowsVista As Boolean = TweakAvailability.IsVista() OrElse TweakAvailability.IsSeven() OrElse TweakAvailability.IsEight()
             Interfaces.VistaOnlyAttribute.IsOnVista = isWindowsVista
-            If isWindowsVista OrElse RegistryCache.GetValue("CompatiblyCheck", False) Then
+            If isWindowsVista OrElse SettingsStore.GetValue("CompatiblyCheck", False) Then
                 Return
             End If
             NoticeBoard.Add(New Notice(StringDecoder.DecodeString("", 1), NoticeSeverity.Info, SG.Tr(StringDecoder.DecodeString("", 6), 1009), String.Format(SG.Tr(SG.Tr(StringDecoder.DecodeString("", 3), 1857), 1857), TweakAvailability.GetCurrentOs(), StringDecoder.DecodeString("", 2))))
-            RegistryCache.SetValue("CompatiblyCheck", True)
+            SettingsStore.SetValue("CompatiblyCheck", True)
         End If
     End Sub
 
     Private Sub CheckSystemRestore()
         Try
-            Dim LastDT As Date = RegistryCache.GetValue("RestoreDrive", Date.MinValue)
+            Dim LastDT As Date = SettingsStore.GetValue("RestoreDrive", Date.MinValue)
             If LastDT.AddDays(14) <= Date.Now Then
                 NoticeBoard.Add(New Notice(StringDecoder.DecodeString("", 6), NoticeSeverity.Warning,
                            SG.Tr(SG.Tr(StringDecoder.DecodeString("", 0), 1859), 1859),
@@ -129,7 +129,7 @@ Public Module MaintenanceChecks
     End Sub
 
     Private Sub CheckTweak()
-        Dim LastDT As Date = RegistryCache.GetValue(StringDecoder.DecodeString("", 4), Date.MinValue)
+        Dim LastDT As Date = SettingsStore.GetValue(StringDecoder.DecodeString("", 4), Date.MinValue)
         If LastDT.AddDays(14) <= Date.Now Then
             Dim caption As String = SG.Tr(StringDecoder.DecodeString("", 0), 1863)
             If _InfoMethodInvoker Is Nothing Then
@@ -141,7 +141,7 @@ Public Module MaintenanceChecks
 
     Private Sub CheckPendingUpdates()
         Try
-            Dim LastDT As Date = RegistryCache.GetValue(StringDecoder.DecodeString("", 6), Date.MinValue)
+            Dim LastDT As Date = SettingsStore.GetValue(StringDecoder.DecodeString("", 6), Date.MinValue)
             If LastDT.AddDays(14) <= Date.Now Then
                 NoticeBoard.Add(New Notice("Updt", NoticeSeverity.Informational,
                            SG.Tr(SG.Tr(StringDecoder.DecodeString("", 6), 1871), 1871),

@@ -66,7 +66,7 @@ Module ProcessHelper
                 Return strArgs
             End If
         Catch ex As Exception
-            ErrorLogger.LogError(ex)
+            ErrorLogger.Log(ex)
         End Try
         Return ""
     End Function
@@ -75,7 +75,7 @@ Module ProcessHelper
         Try
             If IO.File.Exists(strPath) OrElse IO.Directory.Exists(strPath) Then Return True
         Catch ex As Exception
-            ErrorLogger.LogError(ex)
+            ErrorLogger.Log(ex)
         End Try
         Return False
     End Function
@@ -229,7 +229,7 @@ Module ProcessHelper
             End If
             Return True
         Catch ex As Exception
-            ErrorLogger.LogError(ex)
+            ErrorLogger.Log(ex)
             Return False
         End Try
     End Function

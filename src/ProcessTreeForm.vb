@@ -19,11 +19,11 @@ Partial Public Class ProcessTreeForm
         'Create menu to win_proc
         Me.contextMenuStrip1 = New ContextMenuStrip()
         Me.contextMenuStrip1.ImageScalingSize = New System.Drawing.Size(24, 24)
-        Me.contextMenuStrip1.Items.Add(Localizator.SG.Tr("56", 1243), CType(ImageLoader.b("54"), Image), New EventHandler(AddressOf Me.Proc_Refresh_Click))
-        Me.contextMenuStrip1.Items.Add(Localizator.SG.Tr("662", 1694), CType(ImageLoader.b("57"), Image), New EventHandler(AddressOf Me.Proc_OpenRootFolder_Click))
-        Me.contextMenuStrip1.Items.Add(Localizator.SG.Tr("410", 1236), CType(ImageLoader.b("56"), Image), New EventHandler(AddressOf Me.Proc_Info_Click))
-        Me.contextMenuStrip1.Items.Add(Localizator.SG.Tr("1205", 1721), CType(ImageLoader.b("52"), Image), New EventHandler(AddressOf Me.Proc_Restart_Click))
-        Me.contextMenuStrip1.Items.Add(Localizator.SG.Tr("1202", 1696), CType(ImageLoader.b("55"), Image), New EventHandler(AddressOf Me.Proc_StopAll_Click))
+        Me.contextMenuStrip1.Items.Add(Localizator.SG.Tr("56", 1243), CType(ImageLoader.GetImageFromResources("54"), Image), New EventHandler(AddressOf Me.Proc_Refresh_Click))
+        Me.contextMenuStrip1.Items.Add(Localizator.SG.Tr("662", 1694), CType(ImageLoader.GetImageFromResources("57"), Image), New EventHandler(AddressOf Me.Proc_OpenRootFolder_Click))
+        Me.contextMenuStrip1.Items.Add(Localizator.SG.Tr("410", 1236), CType(ImageLoader.GetImageFromResources("56"), Image), New EventHandler(AddressOf Me.Proc_Info_Click))
+        Me.contextMenuStrip1.Items.Add(Localizator.SG.Tr("1205", 1721), CType(ImageLoader.GetImageFromResources("52"), Image), New EventHandler(AddressOf Me.Proc_Restart_Click))
+        Me.contextMenuStrip1.Items.Add(Localizator.SG.Tr("1202", 1696), CType(ImageLoader.GetImageFromResources("55"), Image), New EventHandler(AddressOf Me.Proc_StopAll_Click))
         Me.ProcessTree.ContextMenuStrip = Me.contextMenuStrip1
 
         Me.barAndDockingController1.LookAndFeel.SkinName = "Caramel"
@@ -33,12 +33,12 @@ Partial Public Class ProcessTreeForm
         Me.barManager.ShowFullMenus = False
 
         'Toolbar icons
-        Me.toolButton_refresh.Glyph = CType(ImageLoader.b("53"), Image)
-        Me.toolButton_stop.Glyph = CType(ImageLoader.b("57"), Image)
-        Me.toolButton_start.Glyph = CType(ImageLoader.b("56"), Image)
-        Me.barSubItem_Process.Glyph = CType(ImageLoader.b("57"), Image)
-        Me.barSubItem_About.Glyph = CType(ImageLoader.b("54"), Image)
-        Me.barButtonItem_StopAll.Glyph = CType(ImageLoader.b("55"), Image)
+        Me.toolButton_refresh.Glyph = CType(ImageLoader.GetImageFromResources("53"), Image)
+        Me.toolButton_stop.Glyph = CType(ImageLoader.GetImageFromResources("57"), Image)
+        Me.toolButton_start.Glyph = CType(ImageLoader.GetImageFromResources("56"), Image)
+        Me.barSubItem_Process.Glyph = CType(ImageLoader.GetImageFromResources("57"), Image)
+        Me.barSubItem_About.Glyph = CType(ImageLoader.GetImageFromResources("54"), Image)
+        Me.barButtonItem_StopAll.Glyph = CType(ImageLoader.GetImageFromResources("55"), Image)
 
         InitLocalization()
     End Sub
@@ -102,7 +102,7 @@ Partial Public Class ProcessTreeForm
 
             RefreshTree()
         Catch ex As Exception
-            ErrorLogger.b(ex)
+            ErrorLogger.Log(ex)
         End Try
     End Sub
 
@@ -176,7 +176,7 @@ Partial Public Class ProcessTreeForm
 
             Me.Cursor = Cursors.[Default]
         Catch ex As Exception
-            ErrorLogger.b(ex)
+            ErrorLogger.Log(ex)
         Finally
             Me.Cursor = Cursors.[Default]
         End Try
@@ -223,7 +223,7 @@ Partial Public Class ProcessTreeForm
                 Try
                     AddToAllProcNoseDelete(Me.ProcessTree.Nodes(i))
                 Catch ex As Exception
-                    ErrorLogger.b(ex)
+                    ErrorLogger.Log(ex)
                 End Try
                 Application.DoEvents()
 
@@ -237,7 +237,7 @@ Partial Public Class ProcessTreeForm
                 Try
                     AddToAllProcNoseRegular(Me.ProcessTree.Nodes(i))
                 Catch ex As Exception
-                    ErrorLogger.b(ex)
+                    ErrorLogger.Log(ex)
                 End Try
                 Application.DoEvents()
 
@@ -253,7 +253,7 @@ Partial Public Class ProcessTreeForm
             Try
                 ProcsStarledRegualr()
             Catch ex As Exception
-                ErrorLogger.b(ex)
+                ErrorLogger.Log(ex)
             End Try
         End If
     End Sub
@@ -265,7 +265,7 @@ Partial Public Class ProcessTreeForm
                 Process.GetProcessById(CInt(one.GetValue("t1"))).Kill()
                 Application.DoEvents()
             Catch ex As Exception
-                ErrorLogger.b(ex)
+                ErrorLogger.Log(ex)
             End Try
         Next
 
@@ -287,12 +287,12 @@ Partial Public Class ProcessTreeForm
                         End If
 
                     Catch ex As Exception
-                        ErrorLogger.b(ex)
+                        ErrorLogger.Log(ex)
                     End Try
 
                 Next
             Catch ex As Exception
-                ErrorLogger.b(ex)
+                ErrorLogger.Log(ex)
             End Try
 
 
@@ -301,7 +301,7 @@ Partial Public Class ProcessTreeForm
                 Try
                     ProcessTree.Nodes.Remove(node)
                 Catch ex As Exception
-                    ErrorLogger.b(ex)
+                    ErrorLogger.Log(ex)
                 End Try
                 ProcessTree.EndUpdate()
             End If
@@ -339,7 +339,7 @@ Partial Public Class ProcessTreeForm
 
                 KillProcAutoKill(Nodes.Nodes(i))
             Catch ex As Exception
-                ErrorLogger.b(ex)
+                ErrorLogger.Log(ex)
             End Try
         Next
 
@@ -449,7 +449,7 @@ Partial Public Class ProcessTreeForm
         Try
             Process.Start("Explorer.exe", CStr("Explorer.exe" & Me.ProcessTree.FocusedNode.GetValue("t7")))
         Catch ex As Exception
-            ErrorLogger.b(ex)
+            ErrorLogger.Log(ex)
         End Try
     End Sub
 #End Region

@@ -30,7 +30,7 @@ Public Class ProfileTransferForm
         ' Требуется для поддержки конструктора форм Windows.
         '
         InitializeComponent()
-        pictureEdit1.Image = ImageLoader.My_Image(StringDecoder.DecodeString("", 2))
+        pictureEdit1.Image = ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 2))
         If _listContext.lvMenuPerform.SelectedItems.Count <> 0 Then
             label1.Text = _listContext.lvMenuPerform.SelectedItems(0).Text
             Me.Label2.Text = _listContext.lvMenuPerform.SelectedItems(0).SubItems(1).Text         ' Отображаем путь расположения
@@ -137,7 +137,7 @@ Public Class ProfileTransferForm
                 LoadStartup(_listContext.lvMenuPerform)
                 ListRefresher.External_Update()
             Catch ex As Exception
-                ErrorLogger.OnExceptionToLog(ex)
+                ErrorLogger.Log(ex)
             End Try
             ' закрываем форму
             Close()
@@ -171,7 +171,7 @@ Public Class ProfileTransferForm
             End If
             list.Items.Add(TempLVItem)
         Catch ex As Exception
-            ErrorLogger.OnExceptionToLog(ex)
+            ErrorLogger.Log(ex)
         End Try
         Try
             ' открытие подключа чтобы проверить его на наличие значений
@@ -199,7 +199,7 @@ Public Class ProfileTransferForm
                 list.Items.Add(TempLVItem)
             Next
         Catch ex As Exception
-            ErrorLogger.OnExceptionToLog(ex)
+            ErrorLogger.Log(ex)
         End Try
     End Sub
 
@@ -237,7 +237,7 @@ Public Class ProfileTransferForm
                 End If
             End If
         Catch ex As Exception
-            ErrorLogger.OnExceptionToLog(ex)
+            ErrorLogger.Log(ex)
         End Try
         '--------LEVEL 01--LEVEL---------
         ' проверяем путь для отметки 
@@ -395,7 +395,7 @@ Public Class ProfileTransferForm
                 End If
                 status = False
             Catch ex As Exception
-                ErrorLogger.OnExceptionToLog(ex)
+                ErrorLogger.Log(ex)
             End Try
         End If
         Return status
@@ -450,7 +450,7 @@ Public Class ProfileTransferForm
             ' и обходим подкаталоги
             CountingTheFilesNeeded(_sourceDirectory)
         Catch ex As Exception
-            ErrorLogger.OnExceptionToLog(ex)
+            ErrorLogger.Log(ex)
         End Try
     End Sub
 
@@ -465,7 +465,7 @@ Public Class ProfileTransferForm
             DeletePartForPart(_sourceDirectory)
 
         Catch ex As Exception
-            ErrorLogger.OnExceptionToLog(ex)
+            ErrorLogger.Log(ex)
         End Try
     End Sub
 
@@ -481,7 +481,7 @@ Public Class ProfileTransferForm
                 ' рекурсия
                 DeletePartForPart(file)
             Catch ex As Exception
-                ErrorLogger.OnExceptionToLog(ex)
+                ErrorLogger.Log(ex)
             End Try
         Next
     End Sub
@@ -511,7 +511,7 @@ Public Class ProfileTransferForm
                 ' рекурсия
                 CountingTheFilesNeeded(file)
             Catch ex As Exception
-                ErrorLogger.OnExceptionToLog(ex)
+                ErrorLogger.Log(ex)
             End Try
             Application.DoEvents()          ' не блокируем форму
         Next
@@ -527,7 +527,7 @@ Public Class ProfileTransferForm
                 ' копируем
                 File.Copy(sourceFile, dest & StringDecoder.DecodeString("", 5) & Path.GetFileName(sourceFile), True)
             Catch ex As Exception
-                ErrorLogger.OnExceptionToLog(ex)
+                ErrorLogger.Log(ex)
             End Try
             Application.DoEvents()          ' не блокируем форму
         Next
@@ -564,7 +564,7 @@ Public Class ProfileTransferForm
             LoadStartup(_listContext.lvMenuPerform)
             ListRefresher.External_Update()
         Catch ex As Exception
-            ErrorLogger.OnExceptionToLog(ex)
+            ErrorLogger.Log(ex)
         End Try
         ' закрываем форму
         Close()

@@ -91,7 +91,7 @@ Public Class ReadingRow
             MinEdit.Text = II
             MaxEdit.Text = III
         Catch ex As Exception
-            ErrorLogger.c(ex)
+            ErrorLogger.Log(ex)
         End Try
     End Sub
 

@@ -4,7 +4,7 @@ Friend NotInheritable Class ShellExtensionRegistry
         Try
             Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(ProgId & StringDecoder.DecodeString("", 1), True).SetValue(StringDecoder.DecodeString("", 7), IconPath, Microsoft.Win32.RegistryValueKind.ExpandString)
         Catch ex As Exception
-            ErrorLogger.Save(ex)
+            ErrorLogger.Log(ex)
             Return False
         End Try
         Return True
@@ -19,7 +19,7 @@ Friend NotInheritable Class ShellExtensionRegistry
         Try
             Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(regExtKey + StringDecoder.DecodeString("", 4), True).DeleteValue(StringDecoder.DecodeString("", 5))
         Catch ex As Exception
-            ErrorLogger.Save(ex)
+            ErrorLogger.Log(ex)
         End Try
     End Sub
 

@@ -180,7 +180,7 @@ Partial Public Class SmartDetailsPanel : Inherits BaseForm2
 		Try
 			txtHDDVolumeName.Text = _hddId.HddName.Substring(0, _hddId.HddName.IndexOf(" "c))
 		Catch ex As Exception
-			ErrorLogger.LogError(ex)
+			ErrorLogger.Log(ex)
 		End Try
 		txtHDDModel.Text = _hddId.Model
 		txtHDDCapacity.Text = _hddId.Capacity
@@ -216,7 +216,7 @@ Partial Public Class SmartDetailsPanel : Inherits BaseForm2
 	''' </summary>
 	Private Sub CreateAppearanceTable()
 		Dim refreshAction As New ActionItem("", "Refresh", AddressOf RefreshInfo, Function() False)
-		refreshAction.Image = CType(ImageLoader.GetImage("image5"), Image)
+		refreshAction.Image = CType(ImageLoader.GetImageFromResources("image5"), Image)
 		Dim actions(2) As ActionItem
 		actions(0) = refreshAction
 		_actions = actions

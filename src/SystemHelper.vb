@@ -40,7 +40,7 @@ Friend Module SystemHelper
             MessageBox.Show(Localizator.SG.Tr(StringDecoder.DecodeString("", 1), 1750, New Object() {}), Localizator.SG.Tr(StringDecoder.DecodeString("", 5), 1527, New Object() {}), MessageBoxButtons.OK, MessageBoxIcon.Hand)
             Return False
         Catch ex As Exception
-            ErrorLogger.b(ex)
+            ErrorLogger.Log(ex)
             Return False
         End Try
     End Function

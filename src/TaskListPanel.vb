@@ -62,7 +62,7 @@ Partial Public Class TaskListPanel
         lst.AddRange(MyBase.Groups)
 
         Dim extremeGroup = New ActionItem("Extreme Mode", "extreme", Sub() ExtremeModeClick(), New Func(Of Boolean)(AddressOf EmpryFunc))
-        extremeGroup.Image = ImageLoader.GetImage("img_extreme")
+        extremeGroup.Image = ImageLoader.GetImageFromResources("img_extreme")
         Dim extremeGroup2 As ActionItem = extremeGroup
 
         lst.Add(extremeGroup2)
