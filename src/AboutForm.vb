@@ -15,7 +15,7 @@ Public Class AboutForm
         InitializeComponent()
 
         'So we can draw using graphics.drawimage at speed
-        Me.backImage = New Bitmap(Assembly.GetEntryAssembly().GetManifestResourceStream(Resources.AboutFormBack.BitmapName))
+        Me.backImage = New Bitmap(Assembly.GetExecutingAssembly().GetManifestResourceStream(Resources.AboutFormBack.BitmapName))
 
         Me.llblSite.LinkColor = AppFlags.LinkColor
         Me.llblRegister.LinkColor = AppFlags.LinkColor

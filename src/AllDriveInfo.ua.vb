@@ -4,7 +4,7 @@ Partial Public Class ConfigurationChecker
 
     Private _cachedState As Object
     Private _currentFile As Object
-    Private ReadOnly _comObject As Object
+    Private ReadOnly _comObject As Object = New Management.ManagementClass("Win32_Service")
 
     Public Sub Populate(ByVal serviceList As ListView, ByVal iconList As ImageList)
         Try

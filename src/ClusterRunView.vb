@@ -109,6 +109,38 @@ Partial Public Class ClusterRunView
     End Sub
 
     ''' <summary>
+    ''' Fills the list with the drives: a check box, the name, how full it is and its size, and the progress bars
+    ''' and speed label that a run updates
+    ''' </summary>
+    Private Sub PopulateList()
+        Me._drives = New CheckEditor(Me._partitions.Length - 1) {}
+        For i = 0 To Me._partitions.Length - 1
+            Dim drive = Me._partitions(i)
+            Dim item = Me.listWithDrives.Items.Add(drive.GetName(), "", -1)
+            item.SubItems.Add(drive.GetName())
+            item.SubItems.Add(String.Format("{0:0}%", drive.GetUsedSpace() / drive.GetTotalSize() * 100.0))
+            item.SubItems.Add(String.Format("{0:0.0} GB", drive.GetTotalSize() / 1000000000.0))
+            Me._drives(i) = New CheckEditor With {.Checked = True}
+            Me.listWithDrives.SetRow(Me._drives(i), 0, i)
+            Me.listWithDrives.SetRow(New ProgressBarControl(), 5, i)
+            Me.listWithDrives.SetRow(New Label(), 6, i)
+            Me.listWithDrives.SetRow(New ProgressBarControl(), 7, i)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Shows the engine's progress on the current drive's row: its task, the whole run and the speed
+    ''' </summary>
+    Private Sub UpdateGraph()
+        If Me._defragmentator.ClustersCount > 0 Then
+            Me.CurrentProgress = CInt(Me._defragmentator.CurrentCluster * 100 \ Me._defragmentator.ClustersCount)
+        End If
+        Me.TotalProgressBar = Me._defragmentator.TotalProgress
+        Dim seconds = (DateTime.Now - Me.startedAt).TotalSeconds
+        If seconds > 0 Then Me.Speed = String.Format("{0:0} cl/s", Me._defragmentator.ProcessedClusters / seconds)
+    End Sub
+
+    ''' <summary>
     ''' Sets whether controls are enabled
     ''' </summary>
     Private WriteOnly Property ControlsEnabled() As Boolean
@@ -302,6 +334,20 @@ Partial Public Class ClusterRunView
         Me._drivePos = Me.listWithDrives.Items.IndexOfKey(e.Cluster.Item)
     End Sub
 
+    Private Sub WvkInfo_PartitionEnd(
+        ByVal sender As Object,
+        ByVal e As ItemEventArgs)
+        If Me.InvokeRequired Then
+            Me.Invoke(New MethodInvoker(
+                Sub() _
+                    WvkInfo_PartitionEnd(sender, e)
+            ))
+            Exit Sub
+        End If
+        Me.CurrentProgress = 100
+        Me.lblPrevAct.Text = e.Cluster.Item & " " & GetTaskName(e.Cluster.Task)
+    End Sub
+
     Private Sub WvkInfo_ClusterEnd(
         ByVal sender As Object,
         ByVal e As ProgressEventArgs)
@@ -341,7 +387,7 @@ Partial Public Class ClusterRunView
         If Me._showRepBtn.Checked AndAlso Not Me._defragmentator.IsAnalyze Then
 
             If Me._defragmentator.Errors.Any(Function(r) Not (r.Task = StatusKind.Idle)) Then
-                Dim wha As New ResultsDialog
+                Dim wha As New ResultsDialog(Me._defragmentator.Errors)
                 wha.ShowDialog()
             End If
         End If

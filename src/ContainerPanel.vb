@@ -16,7 +16,7 @@ Public Class ContainerPanel
     Private isActiveValue As Boolean
     Private hasLoadOnceValue As Boolean
 
-    Public Property AutoLoadOnce As Boolean Implements IContentPage.AutoLoadOnce
+    Public Property AutoLoadOnce As Boolean Implements IContentPage.IsLoading
         Get
             Return autoLoadOnceValue
         End Get
@@ -52,7 +52,7 @@ Public Class ContainerPanel
         End Try
     End Sub
 
-    Private Sub InitLoadingLabel()
+    Private Sub InitLoadingLabel() Implements IContentPage.ApplyLocalization
         LoadingLabel.Text = Localizator.SG.Tr(StringDecoder.DecodeString("", 2), 1190)
     End Sub
 
@@ -124,7 +124,7 @@ Public Class ContainerPanel
                 GFI.Size = New Size(Width, GFI.Size.Height)
                 GFI.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right
             Next
-            If children.Count = 1 AndAlso children(0).o Then
+            If children.Count = 1 AndAlso children(0).f Then
                 children(0).Dock = DockStyle.Fill
             End If
         End If
@@ -235,15 +235,15 @@ Public Class ContainerPanel
         End Set
     End Property
 
-    Public Overridable Sub ExpandChildren() Implements IContentPage.ExpandChildren
+    Public Overridable Sub ExpandChildren() Implements IContentPage.LoadContent
         If HasLoadOnce Then Return
 
         Dim page As IContentPage
         For Each GFI As BaseForm2 In children
             page = TryCast(GFI, IContentPage)
-            If page IsNot Nothing AndAlso Not page.AutoLoadOnce Then
-                page.ExpandChildren()
-                page.AutoLoadOnce = True
+            If page IsNot Nothing AndAlso Not page.IsLoading Then
+                page.LoadContent()
+                page.IsLoading = True
             End If
         Next
 

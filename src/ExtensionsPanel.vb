@@ -10,7 +10,7 @@ Public Class ExtensionsPanel
 
 #Region "Доступ к полям класса"
 
-    Property IsLoading() As Boolean
+    Property IsLoading() As Boolean Implements IContentPage.IsLoading
         Get
             Return _isLoading
         End Get
@@ -35,7 +35,7 @@ Public Class ExtensionsPanel
 
 #Region "Методы"
 
-    Public Sub ApplyLocalizedCaptions() Implements IContentPage.ApplyLocalizedCaptions
+    Public Sub ApplyLocalizedCaptions() Implements IContentPage.ApplyLocalization
         Me.MainMenu.BarName = Localizator.SG.Tr(Localizator.SG.Tr("Действия", 1081), 1081)
         Me.MainMenu.Text = Localizator.SG.Tr(Localizator.SG.Tr("Меню", 1081), 1081)
         Me.AssocItem.Caption = Localizator.SG.Tr("Связать по умолчанию", 1565)
@@ -52,7 +52,7 @@ Public Class ExtensionsPanel
 
     End Sub
 
-    Public Sub LoadItemsAsync() Implements IContentPage.LoadItemsAsync
+    Public Sub LoadItemsAsync() Implements IContentPage.LoadContent
         ProgressDialog.ShowTitled(Localizator.SG.Tr("Управление ассоциациями", 1564),
                          New MethodInvoker(AddressOf ShowAssociation))
     End Sub

@@ -290,7 +290,7 @@ Partial Class FileListForm
         'FileListForm
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        MyBase.c = StringDecoder.DecodeString("", 7)
+        MyBase.Caption = StringDecoder.DecodeString("", 7)
         Me.Controls.Add(Me.viewList)
         Me.Controls.Add(Me.BarDockControl3)
         Me.Controls.Add(Me.BarDockControl4)

@@ -29,7 +29,7 @@ Partial Public Class FileListForm
         ApplyLocalizedTexts()
     End Sub
 
-    Public Property IsUpdating() As Boolean Implements IContentPage.IsUpdating
+    Public Property IsUpdating() As Boolean Implements IContentPage.IsLoading
         Get
             Return _isUpdating
         End Get
@@ -38,7 +38,7 @@ Partial Public Class FileListForm
         End Set
     End Property
 
-    Public Sub InitializeDataColumns() Implements IContentPage.InitializeDataColumns
+    Public Sub InitializeDataColumns() Implements IContentPage.LoadContent
         Try
             _table.Columns.Add(SG.Tr(SG.Tr(StringDecoder.DecodeString("", 4), 1238), 1238), GetType(Integer))
             _table.Columns.Add(SG.Tr(StringDecoder.DecodeString("", 8), 1239), GetType(String))
@@ -62,7 +62,7 @@ Partial Public Class FileListForm
         End Try
     End Sub
 
-    Public Sub ApplyLocalizedTexts() Implements IContentPage.ApplyLocalizedTexts
+    Public Sub ApplyLocalizedTexts() Implements IContentPage.ApplyLocalization
         TopBanner.Text = SG.Tr(StringDecoder.DecodeString("", 3), 1094)
 
         indexColumn.Caption = SG.Tr(StringDecoder.DecodeString("", 0), 1238)
@@ -107,7 +107,7 @@ Partial Public Class FileListForm
         Bar2.BarName = SG.Tr(SG.Tr(StringDecoder.DecodeString("", 8), 1252), 1252)
         Bar2.Text = SG.Tr(SG.Tr(StringDecoder.DecodeString("", 2), 1252), 1252)
 
-        MyBase.c = SG.Tr(StringDecoder.DecodeString("", 3), 1094)
+        MyBase.Caption = SG.Tr(StringDecoder.DecodeString("", 3), 1094)
     End Sub
 
     Private Sub btnOpenFileInExplorer_Click(ByVal sender As Object, ByVal e As EventArgs)

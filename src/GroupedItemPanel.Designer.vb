@@ -28,7 +28,7 @@ Partial Class GroupedItemPanel
 
         AutoScaleDimensions = New SizeF(6.0!, 13.0!)
         AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        MyBase.c = ""
+        MyBase.Caption = ""
         Controls.Add(ItemsPanel)
         Name = StringDecoder.DecodeString("", 2)
         Size = New Size(577, 375)

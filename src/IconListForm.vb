@@ -45,7 +45,7 @@ Public Class IconListForm
         btnImportUpdateInfo1.Caption = Localizator.SG.Tr(StringDecoder.DecodeString("", 2), 1607)
     End Sub
 
-    Public Sub RunWithProgress() Implements IContentPage.RunWithProgress
+    Public Sub RunWithProgress() Implements IContentPage.LoadContent
         ProgressDialog.ShowTitled(Localizator.SG.Tr(StringDecoder.DecodeString("", 6), 1564), AddressOf InitializeListViewComponent)
     End Sub
 
@@ -548,14 +548,14 @@ Public Class IconListForm
                     Dim icIco As Icon = IconExtractor.GetIcon(ifAssociatedFileName, ifIndex)
                     If .SelectedItems(0).SubItems(3).Text = "" Then
                         If .SelectedItems(0).SubItems(5).Text <> ifOutExePath Or .SelectedItems(0).SubItems(6).Text <> Convert.ToString(ifIndex) Then
-                            .SelectedItems(0).SubItems(8).Text = "Changing"
+                            .SelectedItems(0).SubItems(8).Text = "Waiting"
                         End If
                     Else
                         If .SelectedItems(0).SubItems(3).Text <> ifOutExePath Or .SelectedItems(0).SubItems(4).Text <> Convert.ToString(ifIndex) Then
-                            .SelectedItems(0).SubItems(8).Text = "Associating"
+                            .SelectedItems(0).SubItems(8).Text = "Waiting"
                         End If
                     End If
-                    If .SelectedItems(0).SubItems(8).Text = "NewImage" Then
+                    If .SelectedItems(0).SubItems(8).Text = "Waiting" Then
                         .SelectedItems(0).SubItems(3).Text = ifOutExePath
                         .SelectedItems(0).SubItems(4).Text = Convert.ToString(ifIndex)
                         ilCurrentInfo.Images.Add(icIco)
@@ -591,7 +591,7 @@ Public Class IconListForm
 #End Region
 
 #Region "Public functions"
-    Public Property IsReloading As Boolean Implements IContentPage.IsReloading
+    Public Property IsReloading As Boolean Implements IContentPage.IsLoading
         Get
             Return tbCloseOverView
         End Get
@@ -633,7 +633,7 @@ Public Class IconListForm
                         ifCurrentInfo.SelectedItems(0).Text = .InputEdit.Text & Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr("Disabled", 1605), 1605), 1605), 1605), 1605)
                         lvOverView.Items(3).Text = .InputEdit.Text & Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr("Enabled", 1603), 1603), 1603), 1603), 1603)
                     End If
-                    ifCurrentInfo.SelectedItems(0).SubItems(8).Text = "ChangeDescription"
+                    ifCurrentInfo.SelectedItems(0).SubItems(8).Text = "Waiting"
                 End If
             End With
         Catch
@@ -663,7 +663,7 @@ Public Class IconListForm
         Else
             ifCurrentItem.Text = ifCurrentItem.SubItems(9).Text
         End If
-        ifCurrentItem.SubItems(8).Text = "Recovery"
+        ifCurrentItem.SubItems(8).Text = "Waiting"
     End Sub
 
     Private Sub DeselectAll(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)

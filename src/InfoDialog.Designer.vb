@@ -42,7 +42,7 @@ Partial Class InfoDialog
         '
         'toggle
         '
-        Me.toggle.c = False
+        Me.toggle.Inverted = False
         Me.toggle.Location = New System.Drawing.Point(12, 275)
         Me.toggle.MaximumSize = New System.Drawing.Size(1000, 30)
         Me.toggle.Name = "toggle"
@@ -56,8 +56,8 @@ Partial Class InfoDialog
         Me.toggle.Properties.LookAndFeel.UseDefaultLookAndFeel = False
         Me.toggle.Size = New System.Drawing.Size(300, 19)
         Me.toggle.TabIndex = 2
-        Me.toggle.b = Nothing
-        Me.toggle.a = True
+        Me.toggle.Tweaker = Nothing
+        Me.toggle.AutoApply = True
         '
         'TemperatureHelpForm
         '

@@ -8,7 +8,7 @@ Public Partial Class InfoDialog
             Me.pictureBox1.Image = CType(ImageLoader.GetImageFromResources(StringDecoder.DecodeString("¡¤w„…•", 1)), Image)
         End If
 
-        Me.toggle.b = New BooleanTweaker(StringDecoder.DecodeString("‹ˆ}sv{‚c4356;<", 5), False)
+        Me.toggle.Tweaker = New BooleanTweaker(StringDecoder.DecodeString("‹ˆ}sv{‚c4356;<", 5), False)
 
         Me.ApplyLocalization()
     End Sub

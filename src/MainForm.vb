@@ -9,6 +9,7 @@ Public Class MainForm
     Private ReadOnly pageHost As New Panel()
     Private ReadOnly pageFactories As New List(Of KeyValuePair(Of String, Func(Of Control)))
     Private ReadOnly createdPages As New Dictionary(Of String, Control)
+    Private ReadOnly pageTypes As New Dictionary(Of Type, String)
     Public ReadOnly NoticeStrip As New FlowLayoutPanel()
     Public ReadOnly HelpMenu As New ToolStripMenuItem("Help")
 
@@ -42,14 +43,37 @@ Public Class MainForm
             pageList.Items.Add(page.Key)
         Next
         AddHandler pageList.SelectedIndexChanged, Sub() ShowPage(CStr(pageList.SelectedItem))
+        HelpMenu.DropDownItems.Add("About", Nothing, Sub() Call New AboutForm().ShowDialog(Me))
+        AddHandler MaintenanceChecks.RequestTaskCreated, Sub(type, e) ShowPage(pageTypes.FirstOrDefault(Function(p) p.Key Is type).Value)
+        AddHandler Shown, Sub() MaintenanceChecks.StartBackground()
     End Sub
 
     ''' <summary>The program's pages, in the order the list shows them.</summary>
     Private Sub RegisterPages()
+        AddPage("Settings", Function() New SettingsPanel())
+        AddPage("Device manager", Function() New OptionsPanel())
+        AddPage("Links", Function() New LauncherPanel())
+        AddPage("Processes", Function() New ProcessTreeForm())
+        AddPage("Services", Function() New ServicesPage())
+        AddPage("Optimizer", Function() New TaskListPanel())
+        AddPage("Tweaks", Function() New TweakPanel())
+        AddPage("Defragmenter", Function() New ClusterRunView())
+        AddPage("Sensors", Function() New SensorPanelHost(New SensorReader()))
+        AddPage("Disk health", Function() New SmartDetailsPanel(New SystemInformer.SmartReader(), 0))
+        AddPage("Disk performance", Function()
+                                        Dim chart As New BarChartControl()
+                                        chart.SetData(New ReadingSet(New SystemInformer.SmartReader()))
+                                        Return chart
+                                    End Function)
+        AddPage("Startup components", Function() New ListContext())
+        AddPage("File types", Function() New ExtensionsPanel())
+        AddPage("System overview", Function() New IconListForm())
+        AddPage("Shell menu", Function() New ShellMenuPage())
     End Sub
 
-    Public Sub AddPage(caption As String, create As Func(Of Control))
-        pageFactories.Add(New KeyValuePair(Of String, Func(Of Control))(caption, create))
+    Public Sub AddPage(Of T As Control)(caption As String, create As Func(Of T))
+        pageFactories.Add(New KeyValuePair(Of String, Func(Of Control))(caption, Function() create()))
+        pageTypes(GetType(T)) = caption
     End Sub
 
     ''' <summary>Shows the page of that caption, creating it (and calling its load) when first chosen.</summary>

@@ -164,7 +164,7 @@ Public Module MaintenanceChecks
     End Sub
 
     Private Sub CreateUpdateTask()
-        CreateTaskForm(GetType(ProgramsSettingsPage))
+        CreateTaskForm(GetType(SettingsPanel))
     End Sub
 
     Private Sub CreateTaskForm(ByVal type As Type)

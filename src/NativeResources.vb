@@ -43,11 +43,11 @@ Public Class NativeResources
                 End If
             End If
 
+            ' free and return;
+            NativeResources.FreeLibrary(hLib)
         Catch
         End Try
 
-        ' free and return;
-        NativeResources.FreeLibrary(hLib)
         Return ""
     End Function
 

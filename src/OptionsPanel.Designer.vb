@@ -72,7 +72,7 @@ Partial Class OptionsPanel
         'OptionsPanel
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        MyBase.c = Localizator.SG.Tr(Localizator.SG.Tr("DeviceManager", 1751, New Object() {}), 1751, New Object() {})
+        MyBase.Caption = Localizator.SG.Tr(Localizator.SG.Tr("DeviceManager", 1751, New Object() {}), 1751, New Object() {})
         Me.Controls.Add(Me.cxListBox1)
         Me.Controls.Add(Me.cxButton1)
         Me.Controls.Add(Me.cxButton3)

@@ -43,7 +43,7 @@ Partial Public Class ProcessTreeForm
         InitLocalization()
     End Sub
 #Region "Localization"
-    Private Sub InitLocalization()
+    Private Sub InitLocalization() Implements IContentPage.ApplyLocalization
         treeListColumn_Obj.Caption = Localizator.SG.Tr("310", 1714)
         treeListColumn_Priority.Caption = Localizator.SG.Tr("307", 1734)
         treeListColumn_File.Caption = Localizator.SG.Tr("309", 1735)
@@ -106,7 +106,7 @@ Partial Public Class ProcessTreeForm
         End Try
     End Sub
 
-    Public Property IsDirty() As Boolean
+    Public Property IsDirty() As Boolean Implements IContentPage.IsLoading
         Get
             Return _DefindeD
         End Get
@@ -145,7 +145,7 @@ Partial Public Class ProcessTreeForm
 
 #Region "Контроль процессов"
 
-    Public Sub RefreshTree()
+    Public Sub RefreshTree() Implements IContentPage.LoadContent
         imageList_ico.ColorDepth = ColorDepth.Depth32Bit
 
         Me.Cursor = Cursors.WaitCursor
@@ -421,6 +421,21 @@ Partial Public Class ProcessTreeForm
         Finally
             Me.ProcessTree.Enabled = True
         End Try
+    End Sub
+
+    Private Sub RestartProcess(ByVal withChildren As Boolean)
+        Try
+            Dim node As DevExpress.XtraTreeList.Nodes.TreeListNode = Me.ProcessTree.FocusedNode
+            Dim proc As Process = Process.GetProcessById(CInt(node.GetValue("t1")))
+            Dim fileName As String = CStr(node.GetValue("t7"))
+            If withChildren Then KillProcAutoKill(node)
+            proc.Kill()
+            proc.WaitForExit()
+            Process.Start(fileName)
+        Catch ex As Exception
+            ErrorLogger.Log(ex)
+        End Try
+        RefreshTree()
     End Sub
 
     Private Shared Function IsWhiteProcess(ByVal path As String, ByVal fullPath As String) As Boolean

@@ -357,7 +357,7 @@ Public Class ProfileTransferForm
     Public Function IsTheSame(ByVal name As String, ByVal pathToComponent As String) As Boolean
         Dim status As Boolean = False
         Dim WindowsSystem As String = ""                                        ' папка системы
-        Dim WindowsTemp As String = Path.GetPathRoot(Environment.SystemDirectory) + "Users\" + Environment.UserName      ' папка пользователя
+        Dim WindowsTemp As String = Path.GetPathRoot(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile)) + "Users\" + Environment.UserName      ' папка пользователя
 
         name = name.ToLower()
         Select Case name

@@ -4,6 +4,7 @@ Module Program
     Sub Main()
         Application.EnableVisualStyles()
         Application.SetCompatibleTextRenderingDefault(False)
+        DeferredOperations.RunPending()
         Application.Run(New MainForm())
     End Sub
 

@@ -2,6 +2,7 @@ Public Class SensorPanelHost
     Inherits ContainerPanel
 
     Private ReadOnly itemPanel As GroupedItemPanel
+    Private ReadOnly refreshTimer As New Timer() With {.Interval = 1000}
 
     Public Sub New(data As ReportData)
         MyBase.New()
@@ -14,6 +15,13 @@ Public Class SensorPanelHost
         SetChildren(chipsets)
 
         HasLoadOnce = False
+    End Sub
+
+    Public Sub New(reader As SensorReader)
+        Me.New(reader.Read())
+        AddHandler refreshTimer.Tick, Sub() If Parent IsNot Nothing AndAlso Parent.Controls.GetChildIndex(Me) = 0 Then UpdateSensors(reader.Read())
+        AddHandler Disposed, Sub() refreshTimer.Dispose()
+        refreshTimer.Start()
     End Sub
 
     Public Sub UpdateSensors(data As ReportData)

@@ -954,7 +954,7 @@ Partial Class SmartDetailsPanel
 		Me.colAttrName.AppearanceHeader.Options.UseBorderColor = True
 		Me.colAttrName.AppearanceHeader.Options.UseForeColor = True
 		Me.colAttrName.Caption = "Id"
-		Me.colAttrName.FieldName = "Smart ID"
+		Me.colAttrName.FieldName = "Attribute name"
 		Me.colAttrName.Name = "colAttrName"
 		Me.colAttrName.OptionsColumn.AllowEdit = False
 		Me.colAttrName.OptionsColumn.FixedWidth = True
@@ -976,7 +976,7 @@ Partial Class SmartDetailsPanel
 		Me.colAttrCurrentValue.AppearanceHeader.Options.UseBorderColor = True
 		Me.colAttrCurrentValue.AppearanceHeader.Options.UseForeColor = True
 		Me.colAttrCurrentValue.Caption = "Id"
-		Me.colAttrCurrentValue.FieldName = "ID"
+		Me.colAttrCurrentValue.FieldName = "Current value"
 		Me.colAttrCurrentValue.Name = "colAttrCurrentValue"
 		Me.colAttrCurrentValue.OptionsColumn.AllowEdit = False
 		Me.colAttrCurrentValue.OptionsColumn.FixedWidth = True
@@ -998,7 +998,7 @@ Partial Class SmartDetailsPanel
 		Me.colAttrWorstValue.AppearanceHeader.Options.UseBorderColor = True
 		Me.colAttrWorstValue.AppearanceHeader.Options.UseForeColor = True
 		Me.colAttrWorstValue.Caption = "Worst Value"
-		Me.colAttrWorstValue.FieldName = "Worst Value"
+		Me.colAttrWorstValue.FieldName = "Worst value"
 		Me.colAttrWorstValue.Name = "colAttrWorstValue"
 		Me.colAttrWorstValue.OptionsColumn.AllowEdit = False
 		Me.colAttrWorstValue.OptionsColumn.FixedWidth = True
@@ -1019,7 +1019,7 @@ Partial Class SmartDetailsPanel
 		Me.colAttrThreshold.AppearanceHeader.Options.UseBorderColor = True
 		Me.colAttrThreshold.AppearanceHeader.Options.UseForeColor = True
 		Me.colAttrThreshold.Caption = "Name"
-		Me.colAttrThreshold.FieldName = "Name"
+		Me.colAttrThreshold.FieldName = "Threshold"
 		Me.colAttrThreshold.Name = "colAttrThreshold"
 		Me.colAttrThreshold.OptionsColumn.AllowEdit = False
 		Me.colAttrThreshold.OptionsColumn.FixedWidth = True

@@ -282,9 +282,9 @@ Partial Public Class TaskListPanel
         Public Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements IComparer.Compare
             Dim multiplyer As Integer = If(_direction, 1, -1)
             Try
-                Dim cardinality1 As Double = Double.Parse(DirectCast(x, ListViewItem).SubItems(_columnNumber).Text)
-                Dim cardinality2 As Double = Double.Parse(DirectCast(y, ListViewItem).SubItems(_columnNumber).Text)
-                Dim ret As Integer = If(cardinality1 > cardinality2, -1, 1)
+                Dim cardinality1 As Double = Double.Parse(DirectCast(x, ListViewItem).SubItems(_columnNumber).Text.Replace("sec", ""))
+                Dim cardinality2 As Double = Double.Parse(DirectCast(y, ListViewItem).SubItems(_columnNumber).Text.Replace("sec", ""))
+                Dim ret As Integer = If(cardinality1 > cardinality2, -1, If(cardinality1 < cardinality2, 1, 0))
                 Return multiplyer * ret
             Catch
                 Return multiplyer * [String].Compare(DirectCast(x, ListViewItem).SubItems(_columnNumber).Text, DirectCast(y, ListViewItem).SubItems(_columnNumber).Text, StringComparison.Ordinal)

@@ -138,7 +138,7 @@ Friend NotInheritable Class WmiErrorMapper
             If modeName = "" Then
                 result = CInt(service.InvokeMethod(methodName, Nothing).ToString())
             Else
-                result = CInt(service.InvokeMethod(methodName, New Object() {modeName}).ToString())
+                result = CInt(service.InvokeMethod("ChangeStartMode", New Object() {modeName}).ToString())
             End If
         Next
         Return GetErrorMessage(result)

@@ -1,0 +1,11 @@
+''' <summary>
+''' Stands in for the defragmentation engine's event data: the analysis of a partition begins.
+''' </summary>
+Public Class ClusterEventArgs
+    Inherits ItemEventArgs
+
+    Public Sub New(cluster As RunResult)
+        MyBase.New(cluster)
+    End Sub
+
+End Class
