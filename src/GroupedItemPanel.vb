@@ -80,7 +80,7 @@ Public Class GroupedItemPanel
 
     Private Sub AddSection(section As ReportSection, sectionIndex As Int32, data As ReportData)
         Dim groupControl As GroupControl = New GroupControl()
-        groupControl.Text = Replace(section.a(), StringDecoder.DecodeString("", 1), Localizator.SG.Tr(StringDecoder.DecodeString("", 6), 2561))
+        groupControl.Text = section.a().Replace(StringDecoder.DecodeString("", 1), Localizator.SG.Tr(StringDecoder.DecodeString("", 6), 2561))
         groupControl.Size = New Size(430, 10)
 
         Dim ctrlContainer As GroupControl = groupControl

@@ -65,6 +65,7 @@ Public Class MainForm
                                         chart.SetData(New ReadingSet(New SystemInformer.SmartReader()))
                                         Return chart
                                     End Function)
+        AddPage("Startup", Function() New FileListForm())
         AddPage("Startup components", Function() New ListContext())
         AddPage("File types", Function() New ExtensionsPanel())
         AddPage("System overview", Function() New IconListForm())
@@ -83,7 +84,12 @@ Public Class MainForm
         If Not createdPages.TryGetValue(caption, page) Then
             Dim factory = pageFactories.FirstOrDefault(Function(p) p.Key = caption)
             If factory.Value Is Nothing Then Return Nothing
-            page = factory.Value.Invoke()
+            Try
+                page = factory.Value.Invoke()
+            Catch ex As Exception
+                ErrorLogger.Log(ex)
+                Return Nothing
+            End Try
             page.Dock = DockStyle.Fill
             createdPages(caption) = page
             pageHost.Controls.Add(page)

@@ -191,12 +191,18 @@ Namespace DevExpress.XtraBars
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
 
-        ''' <summary>Puts each bar as a strip into the dock control of its side, the first row on top.</summary>
+        ''' <summary>Puts each bar as a strip into the dock control of its side, the first row on top.
+        ''' A dock control with no side takes top, bottom, left and right in the order it was added, sized to its strips.</summary>
         Public Sub EndInit() Implements ISupportInitialize.EndInit
-            For Each dock In DockControls
+            Dim sides = {Windows.Forms.DockStyle.Top, Windows.Forms.DockStyle.Bottom, Windows.Forms.DockStyle.Left, Windows.Forms.DockStyle.Right}
+            For i = 0 To DockControls.Count - 1
+                Dim dock = DockControls(i)
+                Dim sized = dock.Dock = Windows.Forms.DockStyle.None AndAlso i < sides.Length
+                If sized Then dock.Dock = sides(i)
                 For Each bar In Bars.Where(Function(b) CInt(b.DockStyle) = CInt(dock.Dock)).OrderByDescending(Function(b) b.DockRow)
                     dock.Controls.Add(bar.CreateStrip(bar Is MainMenu))
                 Next
+                If sized Then dock.Size = New Size(dock.Controls.Cast(Of Control).Sum(Function(c) c.Width), dock.Controls.Cast(Of Control).Sum(Function(c) c.Height))
             Next
         End Sub
     End Class
