@@ -62,9 +62,7 @@ Public NotInheritable Class FileAssociations
             If key Is Nothing Then Return Nothing
             Dim location As String = CStr(key.GetValue(valueName, ""))
             If location = "" Then Return Nothing
-            Dim comma As Integer = location.LastIndexOf(","c)
-            If comma < 0 Then Return New String() {location, "0"}
-            Return New String() {location.Substring(0, comma), location.Substring(comma + 1).Trim()}
+            Return IconExtractor.GetResourceDll(location)
         End Using
     End Function
 

@@ -1,3 +1,4 @@
+' Stands in for the defragmenter's cluster-map renderer (see the class below).
 Imports System.Drawing
 Imports System.Windows.Forms
 

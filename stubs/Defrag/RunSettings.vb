@@ -1,3 +1,4 @@
+' Stands in for the defragmentation engine (see the class below).
 Imports System.IO
 Imports System.Threading
 
@@ -85,9 +86,9 @@ Public Class RunSettings
             If _stop Then Exit For
             Errors.Add(task)
             If task.Task = StatusKind.Idle Then
-                RaiseEvent AnalyzeEnd(Me, New SummaryEventArgs(task, used, total))
+                RaiseEvent AnalyzeEnd(Me, New SummaryEventArgs(task))
             Else
-                RaiseEvent ReportCreated(Me, New BatchEventArgs(Errors.ToArray()))
+                RaiseEvent ReportCreated(Me, New BatchEventArgs())
             End If
             RaiseEvent PartitionEnd(Me, New ItemEventArgs(task))
         Next

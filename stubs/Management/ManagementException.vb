@@ -14,10 +14,7 @@ Namespace System.Management
 
         Friend Sub New(code As ManagementStatus)
             MyBase.New(Regex.Replace(code.ToString(), "(?<=.)[A-Z]", Function(m) " " & m.Value.ToLower()))
-            ErrorCode = code
         End Sub
-
-        Public ReadOnly Property ErrorCode As ManagementStatus
 
     End Class
 

@@ -1,9 +1,9 @@
-Imports System.Text.RegularExpressions
-
 ' Stands in for the hardware-monitor library's computer: reads this machine's processor load (/proc/stat), memory use
 ' (/proc/meminfo) and the temperatures, fans, voltages, currents and power of /sys/class/hwmon and /sys/class/thermal
 ' into a ReportData, keeping each reading's minimum and maximum across reads. Feed it other readings by giving it a
 ' folder laid out like / (with proc/ and sys/class/ under it).
+Imports System.Text.RegularExpressions
+
 Public Class SensorReader
 
     Private Shared ReadOnly HwmonKinds As New Dictionary(Of String, Tuple(Of ItemFlags, Single)) From {

@@ -1,3 +1,4 @@
+' Stands in for the Windows shell's change notices and icon-cache rebuild (see the class below).
 Imports System.IO
 
 ''' <summary>

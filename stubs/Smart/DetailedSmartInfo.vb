@@ -1,3 +1,4 @@
+' Stands in for the S.M.A.R.T. reader's attribute record.
 Namespace HDDObserver.Implementation
 
     ''' <summary>

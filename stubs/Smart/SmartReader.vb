@@ -1,3 +1,4 @@
+' Stands in for the S.M.A.R.T. reader (see the class below).
 Imports System.IO
 Imports System.Text.RegularExpressions
 Imports HDDObserver.Implementation
