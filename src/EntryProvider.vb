@@ -22,22 +22,25 @@ Public Class EntryProvider
 
     ''' <summary>The optimizer's groups: this machine's running processes by priority class.</summary>
     Public Shared Function GetEntries() As EntryProvider()
-        Dim entries As New List(Of ProcessEntry)
+        Return ReadProcesses().GroupBy(Function(e) e.Group).OrderBy(Function(g) g.Key).Select(
+            Function(g) New EntryProvider(g.Key, g.ToArray(), 0, 0) With {.Group = "Priority", .State = g.Count().ToString()}).ToArray()
+    End Function
+
+    ''' <summary>This machine's running processes, read when they are enumerated.</summary>
+    Private Shared Iterator Function ReadProcesses() As IEnumerable(Of ProcessEntry)
         For Each p In Process.GetProcesses()
             Try
-                entries.Add(New ProcessEntry With {
+                Yield New ProcessEntry With {
                     .Name = p.ProcessName,
                     .Group = p.PriorityClass.ToString(),
                     .Usage = CLng(p.TotalProcessorTime.TotalMilliseconds),
                     .State = String.Format("{0} threads", p.Threads.Count),
                     .Key = p.Id.ToString(),
-                    .Description = String.Format("{0} (PID {1}), started {2}", p.ProcessName, p.Id, p.StartTime)})
+                    .Description = String.Format("{0} (PID {1}), started {2}", p.ProcessName, p.Id, p.StartTime)}
             Catch ex As Exception
                 ' the process has ended or may not be read
             End Try
         Next
-        Return entries.GroupBy(Function(e) e.Group).OrderBy(Function(g) g.Key).Select(
-            Function(g) New EntryProvider(g.Key, g.ToArray(), 0, 0) With {.Group = "Priority", .State = g.Count().ToString()}).ToArray()
     End Function
 
     ''' <summary>This machine's fixed drives that are ready.</summary>
@@ -46,9 +49,9 @@ Public Class EntryProvider
             Function(d) New EntryProvider(d.Name, New ProcessEntry() {}, d.TotalSize - d.TotalFreeSpace, d.TotalSize) With {.Group = d.DriveFormat}).ToArray()
     End Function
 
-    ''' <summary>The entries of this group.</summary>
-    Public Function FindTweaks() As ProcessEntry()
-        Return _entries
+    ''' <summary>The running processes of this group's priority class, read anew each time they are enumerated.</summary>
+    Public Function FindTweaks() As IEnumerable(Of ProcessEntry)
+        Return ReadProcesses().Where(Function(e) e.Group = Name)
     End Function
 
     ''' <summary>The group's name.</summary>

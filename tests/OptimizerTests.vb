@@ -36,6 +36,31 @@ Public Class OptimizerTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub OkAndRefreshReadTheProcessesAsTheyAreNow()
+        Using form As New Form(), page As New TaskListPanel()
+            form.Controls.Add(page)
+            form.Show()
+            Dim groups = FindList(page, "_lvfilter")
+            Dim names = Column(groups, 2).Select(Function(n) n.Trim()).ToArray()
+            For i = 0 To names.Length - 1
+                DirectCast(groups.GetEmbeddedControl(0, i), CheckEditor).Checked = False
+            Next
+            Dim chosen = Array.IndexOf(names, ProcessPriorityClass.Normal.ToString())
+            DirectCast(groups.GetEmbeddedControl(0, chosen), CheckEditor).Checked = True
+            Dim keys = Function() Column(FindList(page, "lvupdown"), 4)
+            Using started = Process.Start("sleep", "60")
+                Assert.DoesNotContain(started.Id.ToString(), keys())
+                DirectCast(groups.GetEmbeddedControl(7, chosen), Button).PerformClick()
+                Assert.Contains(started.Id.ToString(), keys())
+                started.Kill()
+                started.WaitForExit()
+                page.LoadContent()
+                Assert.DoesNotContain(started.Id.ToString(), keys())
+            End Using
+        End Using
+    End Sub
+
     Private Shared Function Box(form As Form, n As Integer) As CheckEditor
         Return DirectCast(form.Controls.Find("autoSizeTweakCheckBox" & n, True)(0), CheckEditor)
     End Function
