@@ -15,6 +15,15 @@ Public Class OptimizerTests
         Return list.Items.Cast(Of ListViewItem)().Select(Function(r) r.SubItems(index).Text).ToArray()
     End Function
 
+    Private Shared Function ChooseOnlyNormal(groups As ItemListView, names As String()) As Integer
+        For i = 0 To names.Length - 1
+            DirectCast(groups.GetEmbeddedControl(0, i), CheckEditor).Checked = False
+        Next
+        Dim chosen = Array.IndexOf(names, ProcessPriorityClass.Normal.ToString())
+        DirectCast(groups.GetEmbeddedControl(0, chosen), CheckEditor).Checked = True
+        Return chosen
+    End Function
+
     <Fact>
     Public Sub PageListsGroupsAndFooterSumsTheChosenGroupsItems()
         Using page As New TaskListPanel()
@@ -22,11 +31,7 @@ Public Class OptimizerTests
             Dim groups = FindList(page, "_lvfilter")
             Dim names = Column(groups, 2).Select(Function(n) n.Trim()).ToArray()
             Assert.Equal(EntryProvider.GetEntries().Select(Function(g) g.Name).ToArray(), names)
-            For i = 0 To names.Length - 1
-                DirectCast(groups.GetEmbeddedControl(0, i), CheckEditor).Checked = False
-            Next
-            Dim chosen = Array.IndexOf(names, ProcessPriorityClass.Normal.ToString())
-            DirectCast(groups.GetEmbeddedControl(0, chosen), CheckEditor).Checked = True
+            Dim chosen = ChooseOnlyNormal(groups, names)
 
             Dim items = FindList(page, "lvupdown").Items.Cast(Of ListViewItem)().Select(Function(r) DirectCast(r.Tag, ProcessEntry)).ToArray()
             Assert.NotEmpty(items)
@@ -43,11 +48,7 @@ Public Class OptimizerTests
             form.Show()
             Dim groups = FindList(page, "_lvfilter")
             Dim names = Column(groups, 2).Select(Function(n) n.Trim()).ToArray()
-            For i = 0 To names.Length - 1
-                DirectCast(groups.GetEmbeddedControl(0, i), CheckEditor).Checked = False
-            Next
-            Dim chosen = Array.IndexOf(names, ProcessPriorityClass.Normal.ToString())
-            DirectCast(groups.GetEmbeddedControl(0, chosen), CheckEditor).Checked = True
+            Dim chosen = ChooseOnlyNormal(groups, names)
             Dim keys = Function() Column(FindList(page, "lvupdown"), 4)
             Using started = Process.Start("sleep", "60")
                 Assert.DoesNotContain(started.Id.ToString(), keys())
