@@ -170,6 +170,7 @@ Public Class ProfileTransferForm
                 TempLVItem.ForeColor = Color.Black
             End If
             list.Items.Add(TempLVItem)
+            TempKeys.Close()
         Catch ex As Exception
             ErrorLogger.Log(ex)
         End Try
@@ -198,6 +199,7 @@ Public Class ProfileTransferForm
                 End If
                 list.Items.Add(TempLVItem)
             Next
+            TempKeys.Close()
         Catch ex As Exception
             ErrorLogger.Log(ex)
         End Try
@@ -231,13 +233,16 @@ Public Class ProfileTransferForm
                 If Flag = StringDecoder.DecodeString("", 7) Then
                     ' перемещаем папку с удалением источника
                     DeleteFolder(src, dsk, True)
+                    If Not _isDone Then Exit Sub
                 ElseIf Flag = StringDecoder.DecodeString("", 4) Then
                     ' копируем папку
                     MovingFolder(src, dsk, True)
+                    If Not _isDone Then Exit Sub
                 End If
             End If
         Catch ex As Exception
             ErrorLogger.Log(ex)
+            Exit Sub
         End Try
         '--------LEVEL 01--LEVEL---------
         ' проверяем путь для отметки 
@@ -246,10 +251,14 @@ Public Class ProfileTransferForm
             ' создаем и/или открываем подключ указанный 
             ' в параметрах в реестре HKCU и вносим в него 
             ' записи строкового параметра, если он существует, то заменяет его
-            Registry.CurrentUser.CreateSubKey(StringDecoder.DecodeString("", 2)).SetValue(ExportKey, dsk, RegistryValueKind.ExpandString)
+            Using key As RegistryKey = Registry.CurrentUser.CreateSubKey(StringDecoder.DecodeString("", 2))
+                key.SetValue(ExportKey, dsk, RegistryValueKind.ExpandString)
+            End Using
         ElseIf [Default] = StringDecoder.DecodeString("", 8) Then
             ' то же самое, только для HKLM 
-            Registry.LocalMachine.CreateSubKey(StringDecoder.DecodeString("", 5)).SetValue(ExportKey, dsk, RegistryValueKind.ExpandString)
+            Using key As RegistryKey = Registry.LocalMachine.CreateSubKey(StringDecoder.DecodeString("", 5))
+                key.SetValue(ExportKey, dsk, RegistryValueKind.ExpandString)
+            End Using
         End If
         '--------LEVEL 01----------------
     End Sub
@@ -322,7 +331,7 @@ Public Class ProfileTransferForm
             Case "drivers32" : Return SG.Tr(StringDecoder.DecodeString("", 4), 1631, New Object() {})
             Case "expset40c" : Return SG.Tr(StringDecoder.DecodeString("", 0), 1632, New Object() {})
             Case "image file execution options" : Return SG.Tr(StringDecoder.DecodeString("", 8), 1633, New Object() {})
-            Case "Hook scripts on shell startup" : Return SG.Tr(StringDecoder.DecodeString("", 0), 1634, New Object() {})
+            Case "hook scripts on shell startup" : Return SG.Tr(StringDecoder.DecodeString("", 0), 1634, New Object() {})
             Case "load" : Return SG.Tr(StringDecoder.DecodeString("", 7), 1635, New Object() {})
             Case "netcache" : Return SG.Tr(StringDecoder.DecodeString("", 6), 1636, New Object() {})
             Case "os2loadpath" : Return SG.Tr(StringDecoder.DecodeString("", 0), 1637, New Object() {})
@@ -427,10 +436,11 @@ Public Class ProfileTransferForm
         _Component = StringDecoder.DecodeString("", 4)
         ' выполняем копирование
         MovingFolder()
-        ' удаляем исходную папку
+        ' удаляем исходную папку, если всё скопировано
         Try
-            Directory.Delete(_sourceDirectory, True)
-        Catch
+            If _isDone Then Directory.Delete(_sourceDirectory, True)
+        Catch ex As Exception
+            ErrorLogger.Log(ex)
         End Try
     End Sub
 
@@ -451,6 +461,7 @@ Public Class ProfileTransferForm
             CountingTheFilesNeeded(_sourceDirectory)
         Catch ex As Exception
             ErrorLogger.Log(ex)
+            _isDone = False
         End Try
     End Sub
 
@@ -512,6 +523,7 @@ Public Class ProfileTransferForm
                 CountingTheFilesNeeded(file)
             Catch ex As Exception
                 ErrorLogger.Log(ex)
+                _isDone = False
             End Try
             Application.DoEvents()          ' не блокируем форму
         Next
@@ -528,6 +540,7 @@ Public Class ProfileTransferForm
                 File.Copy(sourceFile, dest & StringDecoder.DecodeString("", 5) & Path.GetFileName(sourceFile), True)
             Catch ex As Exception
                 ErrorLogger.Log(ex)
+                _isDone = False
             End Try
             Application.DoEvents()          ' не блокируем форму
         Next
@@ -658,18 +671,24 @@ Public Class ProfileTransferForm
         ' выбираем действие с файлами
         If source = StringDecoder.DecodeString("", 8) Then
             Me.DeleteFolder(dest, destt, True)
+            If Not _isDone Then Exit Sub
         ElseIf source = StringDecoder.DecodeString("", 7) Then
             Me.MovingFolder(dest, destt, True)
+            If Not _isDone Then Exit Sub
         End If
         '--------LEVEL 0---------------------------
         ' записываем значение в выбранном HIVE
         If DirectoryDefault = StringDecoder.DecodeString("", 1) Then
             ' создаем и/или открываем подключ в реестре HKCU и вносим в него 
             ' записи строкового параметра, если он существует, то заменяет его
-            Registry.CurrentUser.CreateSubKey(StringDecoder.DecodeString("", 0)).SetValue(ExportKey, str, RegistryValueKind.ExpandString)
+            Using key As RegistryKey = Registry.CurrentUser.CreateSubKey(StringDecoder.DecodeString("", 0))
+                key.SetValue(ExportKey, str, RegistryValueKind.ExpandString)
+            End Using
         ElseIf DirectoryDefault = StringDecoder.DecodeString("", 4) Then
             ' то же самое, только для HKLM 
-            Registry.LocalMachine.CreateSubKey(StringDecoder.DecodeString("", 2)).SetValue(ExportKey, str, RegistryValueKind.ExpandString)
+            Using key As RegistryKey = Registry.LocalMachine.CreateSubKey(StringDecoder.DecodeString("", 2))
+                key.SetValue(ExportKey, str, RegistryValueKind.ExpandString)
+            End Using
         End If
         '--------LEVEL 0-------------------------------------------
     End Sub

@@ -97,4 +97,18 @@ Public Class StartupTests
         Assert.Equal(target, Registry.CurrentUser.GetValue(name))
     End Sub
 
+    <Fact>
+    Public Sub MovingComponentToPlaceThatCannotBeMadeKeepsFolderAndEntry()
+        Dim source = Path.Combine(folder, "component")
+        Directory.CreateDirectory(source)
+        File.WriteAllText(Path.Combine(source, "a.txt"), "a")
+        File.WriteAllText(Path.Combine(folder, "file"), "")
+        ProfileTransferForm._listContext = New ListContext()
+        Using form As New ProfileTransferForm()
+            form.MovingComponent("", "", name, source, Path.Combine(folder, "file", "moved"))
+        End Using
+        Assert.Equal("a", File.ReadAllText(Path.Combine(source, "a.txt")))
+        Assert.Null(Registry.CurrentUser.GetValue(name))
+    End Sub
+
 End Class
