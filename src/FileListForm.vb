@@ -167,8 +167,9 @@ Partial Public Class FileListForm
                     ErrorLogger.Log(e1)
                 End Try
 
-                Dim frmInfo = New FilePropertiesForm(strArray, icon, ServiceName)
-                frmInfo.ShowDialog()
+                Using frmInfo = New FilePropertiesForm(strArray, icon, ServiceName)
+                    frmInfo.ShowDialog()
+                End Using
             Catch ex As Exception
                 ErrorLogger.Log(ex)
             End Try
@@ -275,7 +276,9 @@ Partial Public Class FileListForm
                 Return
             End If
 
-            e.Value = New Bitmap(my._icons(n).ToBitmap())
+            Using bmp As Bitmap = my._icons(n).ToBitmap()
+                e.Value = New Bitmap(bmp)
+            End Using
         End If
     End Sub
 

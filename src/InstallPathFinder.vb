@@ -71,7 +71,7 @@ Friend NotInheritable Class InstallPathFinder
         'Если путь не относительный то и вставлять нечего C:\windows\system32\setup.exe
         If filePath.StartsWith(StringDecoder.DecodeString("", 1)) Then
 
-          filePath = Hdd()(0) & filePath
+          filePath = Hdd()(0) & ":" & filePath
 
         End If
 
@@ -202,7 +202,7 @@ Friend NotInheritable Class InstallPathFinder
         InstallPathFinder._lastMatch = Trim(Regex.Match(fileName, InstallPathFinder._extensionPattern).ToString)
         If InstallPathFinder._lastMatch <> "" AndAlso InstallPathFinder._lastMatch.Length > 3 Then
 
-          Return InstallPathFinder._lastMatch
+          Return fileName.Substring(0, fileName.IndexOf(InstallPathFinder._lastMatch) + InstallPathFinder._lastMatch.Length)
 
         Else
 
@@ -217,7 +217,7 @@ Friend NotInheritable Class InstallPathFinder
         'Попробуем получить чистый путь, разбивая строку по пробелам
         If fileName.EndsWith(StringDecoder.DecodeString("", 4)) OrElse Not Path.HasExtension(fileName) Then
 
-          fileName = fileName.Split(";"c)(0)
+          fileName = fileName.Split(" "c)(0)
 
           Return fileName
 

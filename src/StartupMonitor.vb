@@ -214,7 +214,9 @@ Public Class StartupMonitor
         Try
             If itm.SubItems(6).Text = StringDecoder.DecodeString("", 2) Then
                 ' Объект реестра
-                ResolveLocation(itm.SubItems(3).Text, itm.Checked).DeleteValue(itm.SubItems(0).Text, False)
+                Using key As RegistryKey = ResolveLocation(itm.SubItems(3).Text, itm.Checked)
+                    key.DeleteValue(itm.SubItems(0).Text, False)
+                End Using
             Else
                 File.Delete(ResolveLocation(itm.SubItems(3).Text, itm.Checked) & Path.DirectorySeparatorChar &
                             itm.Text & StringDecoder.DecodeString("", 5) & itm.SubItems(6).Text)
@@ -231,7 +233,9 @@ Public Class StartupMonitor
         Try
             If itm.SubItems(6).Text = StringDecoder.DecodeString("", 7) Then
                 ' Объект реестра
-                ResolveLocation(itm.SubItems(3).Text, iChk).DeleteValue(itm.SubItems(0).Text, False)
+                Using key As RegistryKey = ResolveLocation(itm.SubItems(3).Text, iChk)
+                    key.DeleteValue(itm.SubItems(0).Text, False)
+                End Using
                 CreateShortcut(ResolveLocation(itm.SubItems(3).Text, Not iChk), itm.SubItems(0).Text,
                                 itm.SubItems(1).Text)
             Else
@@ -436,6 +440,7 @@ Public Class StartupMonitor
                     LoadFilesShared(_objAutorunKey, key, _isAutoFLItemStartUpCanceled,
                                     strStartUpObjParent, _isAllUsers)
                 Next key
+                _objAutorunKey.Close()
             End If
         Catch ex As Exception
             ErrorLogger.Log(ex)
@@ -466,6 +471,7 @@ Public Class StartupMonitor
         Catch ex As Exception
             ErrorLogger.Log(ex)
         End Try
+        _objMainKey.Close()
     End Sub
 
     Private Function IsTrusted(ByVal validatefilename As String) As Boolean
@@ -635,6 +641,9 @@ Public Class StartupMonitor
                         End If
                     Next
                 End If
+            Next
+            For Each key As RegistryKey In _reg
+                If key IsNot Nothing Then key.Close()
             Next
 
             ' Папки

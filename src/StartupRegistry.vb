@@ -1,7 +1,7 @@
 Module StartupRegistry
 
     Private Function LoadIcon(ByVal name As String) As Bitmap
-        Dim key As Microsoft.Win32.RegistryKey
+        Dim key As Microsoft.Win32.RegistryKey = Nothing
         Try
             key = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(StringDecoder.DecodeString("", 7) & name & StringDecoder.DecodeString("", 8))
             Dim iconPath As String = Environment.ExpandEnvironmentVariables(CStr(key.GetValue("", "")))
@@ -10,6 +10,8 @@ Module StartupRegistry
             Return IconExtractor.GetIconBitmap(fileName, CShort(parts(1)), False)
         Catch ex As Exception
             Return Nothing
+        Finally
+            If key IsNot Nothing Then key.Close()
         End Try
     End Function
 
@@ -48,13 +50,20 @@ Module StartupRegistry
     Public Sub SetStartupEnabled(ByVal name As String, ByVal enabled As Boolean)
         Try
             If enabled Then
-                Microsoft.Win32.Registry.CurrentUser.OpenSubKey(StringDecoder.DecodeString("", 4), True).SetValue(name, 0, Microsoft.Win32.RegistryValueKind.DWord)
+                Using key = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(StringDecoder.DecodeString("", 4), True)
+                    key.SetValue(name, 0, Microsoft.Win32.RegistryValueKind.DWord)
+                End Using
             ElseIf name.ToLower = StringDecoder.DecodeString("", 7).ToLower Then
-                Microsoft.Win32.Registry.CurrentUser.OpenSubKey(StringDecoder.DecodeString("", 0), True).SetValue(name, 1, Microsoft.Win32.RegistryValueKind.DWord)
+                Using key = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(StringDecoder.DecodeString("", 0), True)
+                    key.SetValue(name, 1, Microsoft.Win32.RegistryValueKind.DWord)
+                End Using
             Else
-                Microsoft.Win32.Registry.CurrentUser.OpenSubKey(StringDecoder.DecodeString("", 7), True).DeleteValue(name, False)
+                Using key = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(StringDecoder.DecodeString("", 7), True)
+                    key.DeleteValue(name, False)
+                End Using
             End If
         Catch ex As Exception
+            ErrorLogger.Log(ex)
         End Try
     End Sub
 
