@@ -5,6 +5,7 @@ Partial Class AboutForm
         If disposing AndAlso components IsNot Nothing Then
             components.Dispose()
         End If
+        If disposing AndAlso backImage IsNot Nothing Then backImage.Dispose()
         MyBase.Dispose(disposing)
     End Sub
 

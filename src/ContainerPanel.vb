@@ -6,7 +6,7 @@ Public Class ContainerPanel
     Private Const ChildSpacing As Int32 = 2
 
     Private Shared ReadOnly CornerImage As Image
-    Private children As List(Of BaseForm2)
+    Private children As New List(Of BaseForm2)
     Private Shared ReadOnly CornerImageHeight As Int32
     Private Shared ReadOnly CornerImageWidth As Int32
 

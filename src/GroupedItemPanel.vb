@@ -18,7 +18,7 @@ Public Class GroupedItemPanel
 
         For sectionIndex As Int32 = 0 To data.f().Length - 1
             AddSection(data.f()(sectionIndex), sectionIndex, data)
-            Height = 27 + data.f()(sectionIndex).e().Length * 23
+            Height = If(sectionIndex = 0, 0, Height) + 27 + data.f()(sectionIndex).e().Length * 23
         Next
     End Sub
 

@@ -148,7 +148,7 @@ Public Module MaintenanceChecks
                            SG.Tr(StringDecoder.DecodeString("", 1), 1872),
                            SG.Tr(SG.Tr(StringDecoder.DecodeString("", 6), 1873), 1873), AddressOf CreateUpdateTask))
             Else
-                NoticeBoard.Remove("ResDr")
+                NoticeBoard.Remove("Updt")
             End If
         Catch ex As Exception
             ErrorLogger.Log(ex)

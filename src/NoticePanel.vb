@@ -34,7 +34,7 @@ Public Class NoticePanel
             gbMain.Text = proc.Title
             lblMessage.Text = proc.Prompt
             btnHide.Visible = proc.Cancellable
-            If Not proc.Cancellable Then btnAction.Location = btnHide.Location
+            If Not proc.Cancellable Then btnAction.Left = btnHide.Right - btnAction.Width
             btnAction.Text = proc.ActionName
             If proc.Action Is Nothing AndAlso proc.ActionWithParameters Is Nothing Then
                 btnAction.Visible = False

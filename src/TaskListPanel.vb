@@ -110,8 +110,9 @@ Partial Public Class TaskListPanel
     End Sub
 
     Private Shared Sub ExtremeModeClick()
-        Dim analyser As Form = New TweakOptionsForm()
-        analyser.ShowDialog()
+        Using analyser As Form = New TweakOptionsForm()
+            analyser.ShowDialog()
+        End Using
     End Sub
 
 
@@ -171,7 +172,7 @@ Partial Public Class TaskListPanel
 
     Protected Overrides Sub OnItemsUpdated(sender As Object, item As ProcessEntry)
         If Me.InvokeRequired Then
-            Me.Invoke(New MethodInvoker(Sub() MyBase.OnItemsUpdated(sender, item)))
+            Me.Invoke(New MethodInvoker(Sub() OnItemsUpdated(sender, item)))
             Return
         End If
 
@@ -179,7 +180,7 @@ Partial Public Class TaskListPanel
             Dim control As ItemGroup(Of ProcessEntry) = DirectCast(sender, ItemGroup(Of ProcessEntry))
             Dim xc As ResultPanel = DirectCast(control.Tag, ResultPanel)
             Dim sum As Int64 = Enumerable.Sum(control.Items, New Func(Of ProcessEntry, Long)(AddressOf GainSelector))
-            xc._footerLabel.Text = String.Format("{0:#0.00} MB", sum / 1000000.0)
+            xc._footerLabel.Text = String.Format("{0:0.0}sec", sum / 1000.0)
         End SyncLock
         MyBase.OnItemsUpdated(sender, item)
     End Sub

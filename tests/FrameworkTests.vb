@@ -46,6 +46,11 @@ Public Class FrameworkTests
             NoticeBoard.Add(New Notice(key, NoticeSeverity.Info, "third", "prompt"))
             onClick.Invoke(Assert.Single(window.NoticeStrip.Controls.OfType(Of NoticePanel)()).btnHide, {EventArgs.Empty})
             Assert.Empty(window.NoticeStrip.Controls)
+
+            NoticeBoard.Add(New Notice(key, NoticeSeverity.Info, "fixed", "prompt", "act", Sub() actions += 1) With {.Cancellable = False})
+            Dim fixedPanel = Assert.Single(window.NoticeStrip.Controls.OfType(Of NoticePanel)())
+            Assert.InRange(fixedPanel.btnAction.Right, fixedPanel.btnAction.Width, fixedPanel.gbMain.Width)
+            NoticeBoard.Remove(key)
         End Using
     End Sub
 
@@ -59,6 +64,10 @@ Public Class FrameworkTests
         Assert.Equal(1, fresh.Loads)
         Assert.True(fresh.IsLoading)
         Assert.Equal(0, loaded.Loads)
+
+        Using empty As New ContainerPanel()
+            DirectCast(empty, IContentPage).LoadContent()
+        End Using
     End Sub
 
     <Fact>

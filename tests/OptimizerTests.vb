@@ -36,8 +36,25 @@ Public Class OptimizerTests
             Dim items = FindList(page, "lvupdown").Items.Cast(Of ListViewItem)().Select(Function(r) DirectCast(r.Tag, ProcessEntry)).ToArray()
             Assert.NotEmpty(items)
             Assert.All(items, Sub(e) Assert.Equal("Normal", e.Group))
-            Assert.Equal(String.Format("{0:#0.00} MB", items.Sum(Function(e) e.Usage) / 1000000.0), groups.GetEmbeddedControl(5, chosen).Text)
-            Assert.Equal("0.00 MB", groups.GetEmbeddedControl(5, If(chosen = 0, 1, 0)).Text)
+            Assert.Equal(String.Format("{0:0.0}sec", items.Sum(Function(e) e.Usage) / 1000.0), groups.GetEmbeddedControl(5, chosen).Text)
+            Assert.Equal("0.0sec", groups.GetEmbeddedControl(5, If(chosen = 0, 1, 0)).Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FooterFollowsAnItemTakenOnAnotherThread()
+        Using form As New Form(), page As New TaskListPanel()
+            form.Controls.Add(page)
+            form.Show()
+            Dim group = DirectCast(GetType(TaskListPanel).GetField("_controls", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(page), List(Of ItemGroup(Of ProcessEntry)))(0)
+            Dim entry As New ProcessEntry With {.Name = "worker", .Key = "worker", .Usage = 1500}
+            group.Items.Add(entry)
+            Dim worker As New Threading.Thread(Sub() GetType(TaskListPanel).GetMethod("OnItemsUpdated", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(page, {group, entry}))
+            worker.Start()
+            While worker.IsAlive
+                Application.DoEvents()
+            End While
+            Assert.Equal(String.Format("{0:0.0}sec", 1.5), DirectCast(group.Tag, ResultPanel)._footerLabel.Text)
         End Using
     End Sub
 
