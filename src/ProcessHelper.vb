@@ -41,7 +41,7 @@ Module ProcessHelper
                 If InStr(strPath, StringDecoder.DecodeString("", 7)) = 0 AndAlso strPath.StartsWith("dosdevices") AndAlso strPath <> "???" Then
                     strPath = Trim(Regex.Split(strPath, "dosdevices")(1))
                 ElseIf strPath.StartsWith("??\") AndAlso strPath <> " ??\" Then
-                    strPath = Trim(Regex.Split(strPath, "??\")(1))
+                    strPath = Trim(Regex.Split(strPath, Regex.Escape("??\"))(1))
                 ElseIf strPath.StartsWith("mountpoint") AndAlso strPath <> "??" Then
                     strPath = strPath.Replace(" ??", "")
                     strPath = Trim(Regex.Split(strPath, "mountpoint")(1))
@@ -61,7 +61,7 @@ Module ProcessHelper
 
                 strArgs = Trim(strPath.Split(","c)(0))
                 If strArgs.StartsWith("""") AndAlso strArgs.EndsWith("""") Then strArgs = (strArgs.Split(""""c))(1)
-                If strArgs.StartsWith("\") Then strArgs = CStr(GetSystemDrive()(0)) & strArgs
+                If strArgs.StartsWith("\") Then strArgs = CStr(GetSystemDrive()(0)) & ":" & strArgs
                 If InStr(strArgs, ":") = 0 Then strArgs = strArgs & ":\"
                 Return strArgs
             End If
@@ -177,7 +177,7 @@ Module ProcessHelper
                 If Not r(5) Is Nothing Then
                     Dim i As Icon = IconExtractor.SystemIcon(r(5), IconExtractor.IconSize.Small, "")
                     If i IsNot Nothing Then m.Images.Add(i)
-                    II = m.Images.Count - 1
+                    II = If(i IsNot Nothing, m.Images.Count - 1, 1)
                 Else
                     If r(1) = StringDecoder.DecodeString("", 6) OrElse r(1) = "system" Then
                         II = 0
@@ -191,6 +191,7 @@ Module ProcessHelper
             If t.Nodes.Count = 0 Then
                 t.AppendNode(r, -1, II, II, II)
             Else
+                lastMatch = Nothing
                 If FindDuplicate(t.Nodes, r(10), r, II) <> r(1) Then t.AppendNode(r, -1, II, II, II)
             End If
         Next

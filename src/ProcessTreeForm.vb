@@ -389,25 +389,27 @@ Partial Public Class ProcessTreeForm
             If fullPath = "Unable to get modules" Then
                 Return fullPath
             End If
-            Dim pr As New Process()
-            pr.StartInfo.UseShellExecute = False
-            pr.StartInfo.RedirectStandardOutput = True
-            pr.StartInfo.CreateNoWindow = True
-            pr.StartInfo.FileName = "Handle.exe"
-            pr.StartInfo.Arguments = """" & Replace(idProc, """", "") & """"
-            pr.Start()
+            Using pr As New Process()
+                pr.StartInfo.UseShellExecute = False
+                pr.StartInfo.RedirectStandardOutput = True
+                pr.StartInfo.CreateNoWindow = True
+                pr.StartInfo.FileName = "Handle.exe"
+                pr.StartInfo.Arguments = """" & Replace(idProc, """", "") & """"
+                pr.Start()
 
-            Dim sOut As StreamReader = pr.StandardOutput
+                Dim sOut As StreamReader = pr.StandardOutput
 
-            While Not sOut.EndOfStream
-                Dim str As String = sOut.ReadLine()
-                If str.ToLower().Contains([String].Empty) Then
-                    Return fullPath
-                End If
-            End While
-            sOut.Close()
-            pr.Close()
+                While Not sOut.EndOfStream
+                    Dim str As String = sOut.ReadLine()
+                    If str.ToLower().Contains([String].Empty) Then
+                        Return fullPath
+                    End If
+                End While
+                sOut.Close()
+                pr.Close()
+            End Using
         Catch
+            Throw
         End Try
         Return ""
     End Function
@@ -443,7 +445,7 @@ Partial Public Class ProcessTreeForm
             Return False
         End If
 
-        Select Case path.ToLower()
+        Select Case If(path, "").ToLower()
             Case "", "", "", "", "", "", "", "", ""
                 Return True
 
@@ -462,7 +464,7 @@ Partial Public Class ProcessTreeForm
 
     Private Sub barButtonItem_OpenInDefrag_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
         Try
-            Process.Start("Explorer.exe", CStr("Explorer.exe" & Me.ProcessTree.FocusedNode.GetValue("t7")))
+            Process.Start("Explorer.exe", CStr("/select,""" & Me.ProcessTree.FocusedNode.GetValue("t7") & """"))
         Catch ex As Exception
             ErrorLogger.Log(ex)
         End Try
@@ -479,9 +481,9 @@ Partial Public Class ProcessTreeForm
     End Sub
 
     Private Sub barButtonItem_KillProcess_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
-        Me.ProcessTree.FocusedNode.SetValue("t4", Localizator.SG.Tr(Localizator.SG.Tr("93", 1715), 1715))
+        Me.ProcessTree.FocusedNode.SetValue("t5", Localizator.SG.Tr(Localizator.SG.Tr("93", 1715), 1715))
 
-        Dim id As Integer = CInt(Me.ProcessTree.FocusedNode.GetValue("1"))
+        Dim id As Integer = CInt(Me.ProcessTree.FocusedNode.GetValue("t1"))
         ProcessHelper.SetProcessPriority(id, Localizator.SG.Tr(Localizator.SG.Tr("93", 1715), 1715))
     End Sub
 
@@ -489,30 +491,30 @@ Partial Public Class ProcessTreeForm
         Me.ProcessTree.FocusedNode.SetValue("t5", Localizator.SG.Tr(Localizator.SG.Tr("142", 1719), 1719))
 
 
-        Dim id As Integer = CInt(Me.ProcessTree.FocusedNode.GetValue("2"))
+        Dim id As Integer = CInt(Me.ProcessTree.FocusedNode.GetValue("t1"))
 
         ProcessHelper.SetProcessPriority(id, Localizator.SG.Tr(Localizator.SG.Tr("142", 1719), 1719))
     End Sub
 
 
     Private Sub barButtonItem_PauseProcess_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
-        Me.ProcessTree.FocusedNode.SetValue("t7", Localizator.SG.Tr(Localizator.SG.Tr("106", 1720), 1720))
+        Me.ProcessTree.FocusedNode.SetValue("t5", Localizator.SG.Tr(Localizator.SG.Tr("106", 1720), 1720))
 
-        Dim id As Integer = CInt(Me.ProcessTree.FocusedNode.GetValue("3"))
+        Dim id As Integer = CInt(Me.ProcessTree.FocusedNode.GetValue("t1"))
 
         ProcessHelper.SetProcessPriority(id, Localizator.SG.Tr(Localizator.SG.Tr("92", 1720), 1720))
     End Sub
     Private Sub barButtonItem_SetPriorityHigh_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
         Me.ProcessTree.FocusedNode.SetValue("t5", Localizator.SG.Tr(Localizator.SG.Tr("346", 1717), 1717))
 
-        Dim id As Integer = CInt(Me.ProcessTree.FocusedNode.GetValue("3"))
+        Dim id As Integer = CInt(Me.ProcessTree.FocusedNode.GetValue("t1"))
 
         ProcessHelper.SetProcessPriority(id, Localizator.SG.Tr(Localizator.SG.Tr("83", 1717), 1717))
     End Sub
     Private Sub barButtonItem_SetPriorityNormal_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
         Me.ProcessTree.FocusedNode.SetValue("t5", Localizator.SG.Tr(Localizator.SG.Tr("347", 1716), 1716))
 
-        Dim id As Integer = CInt(Me.ProcessTree.FocusedNode.GetValue("5"))
+        Dim id As Integer = CInt(Me.ProcessTree.FocusedNode.GetValue("t1"))
 
         ProcessHelper.SetProcessPriority(id, Localizator.SG.Tr(Localizator.SG.Tr("349", 1716), 1716))
     End Sub
@@ -520,7 +522,7 @@ Partial Public Class ProcessTreeForm
     Private Sub barButtonItem_SetPriorityBelowNormal_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
         Me.ProcessTree.FocusedNode.SetValue("t5", Localizator.SG.Tr(Localizator.SG.Tr("350", 1718), 1718))
 
-        Dim id As Integer = CInt(Me.ProcessTree.FocusedNode.GetValue("0"))
+        Dim id As Integer = CInt(Me.ProcessTree.FocusedNode.GetValue("t1"))
 
         ProcessHelper.SetProcessPriority(id, Localizator.SG.Tr(Localizator.SG.Tr("348", 1718), 1718))
     End Sub
