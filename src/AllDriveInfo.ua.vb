@@ -59,11 +59,13 @@ Partial Public Class ConfigurationChecker
                     itemIcon = IconExtractor.ExtractIcon(row(7), IconExtractor.IconSize.Small, "")
                     If itemIcon IsNot Nothing Then
                         iconList.Images.Add(itemIcon)
+                        itemIcon.Dispose()
                         item.ImageIndex = iconList.Images.Count - 1
                     End If
                     items.Add(item)
                     Application.DoEvents()
-                Catch
+                Catch ex As Exception
+                    ErrorLogger.Log(ex)
                 End Try
             End While
             serviceList.BeginUpdate()
@@ -79,6 +81,7 @@ Partial Public Class ConfigurationChecker
     Private Shared Function GetLastWriteDate(ByVal fileName As String) As String
         Try
             Dim di As IO.FileInfo = New IO.FileInfo(fileName)
+            If Not di.Exists Then Return ""
             Dim s As String = di.LastWriteTime.Date.ToShortDateString()
             Return s
         Catch

@@ -56,6 +56,7 @@ Partial Public Class ConfigurationChecker
                 FillSubItems(Item, service)
                 Item.SubItems.Add("")
                 Item.ImageIndex = imageList.Images.Count - 1
+                service.Dispose()
             Next
         Catch ex As Exception
             MessageBox.Show(Localizator.SG.Tr("Something went wrong during system services scanning", 1791))

@@ -40,53 +40,53 @@ Friend NotInheritable Class WmiErrorMapper
             Case 0
                 Return Localizator.SG.Tr("ACCESS_OK", 1752, New Object() {})
             Case 1
-                Return Localizator.SG.Tr("REBOOT_NEED", 1325, New Object() {})
+                Return Localizator.SG.Tr("NOT_SUPPORTED", 1325, New Object() {})
             Case 2
                 Return Localizator.SG.Tr("ACCESS_DENIED", 1753, New Object() {})
             Case 3
-                Return Localizator.SG.Tr("NOT_FOUND", 1754, New Object() {})
+                Return Localizator.SG.Tr("DEPENDENT_SERVICES_RUNNING", 1754, New Object() {})
             Case 4
-                Return Localizator.SG.Tr("NOT_SUPPORTED", 1755, New Object() {})
+                Return Localizator.SG.Tr("INVALID_SERVICE_CONTROL", 1755, New Object() {})
             Case 5
-                Return Localizator.SG.Tr("TIMEOUT", 1756, New Object() {})
+                Return Localizator.SG.Tr("SERVICE_CANNOT_ACCEPT_CONTROL", 1756, New Object() {})
             Case 6
-                Return Localizator.SG.Tr("INVALID_FILE", 1757, New Object() {})
+                Return Localizator.SG.Tr("SERVICE_NOT_ACTIVE", 1757, New Object() {})
             Case 7
-                Return Localizator.SG.Tr("INVALID_HARDWARE", 1758, New Object() {})
+                Return Localizator.SG.Tr("TIMEOUT", 1758, New Object() {})
             Case 8
-                Return Localizator.SG.Tr(Localizator.SG.Tr("CANCEL", 1759, New Object() {}), 1759, New Object() {})
+                Return Localizator.SG.Tr(Localizator.SG.Tr("UNKNOW_ERROR", 1759, New Object() {}), 1759, New Object() {})
             Case 9
-                Return Localizator.SG.Tr("NOT_ENOUGHT_MEMORY", 1760, New Object() {})
+                Return Localizator.SG.Tr("PATH_NOT_FOUND", 1760, New Object() {})
             Case 10
-                Return Localizator.SG.Tr("MEMORY_UNAVAILABLE", 1761, New Object() {})
+                Return Localizator.SG.Tr("SERVICE_ALREADY_RUNNING", 1761, New Object() {})
             Case 11
-                Return Localizator.SG.Tr("KEY_ALREADY_ACTIVATED", 1762, New Object() {})
+                Return Localizator.SG.Tr("DATABASE_LOCKED", 1762, New Object() {})
             Case 12
-                Return Localizator.SG.Tr("INVALID_KEY", 1763, New Object() {})
+                Return Localizator.SG.Tr("DEPENDENCY_DELETED", 1763, New Object() {})
             Case 13
-                Return Localizator.SG.Tr("MISSED_KEY", 1764, New Object() {})
+                Return Localizator.SG.Tr("DEPENDENCY_FAILURE", 1764, New Object() {})
             Case 14
-                Return Localizator.SG.Tr("TAKE_FROM_STORE", 1765, New Object() {})
+                Return Localizator.SG.Tr("SERVICE_DISABLED", 1765, New Object() {})
             Case 15
-                Return Localizator.SG.Tr("NOT_MADE", 1766, New Object() {})
+                Return Localizator.SG.Tr("LOGON_FAILED", 1766, New Object() {})
             Case 16
-                Return Localizator.SG.Tr("OFFLINE", 1767, New Object() {})
+                Return Localizator.SG.Tr("MARKED_FOR_DELETION", 1767, New Object() {})
             Case 17
-                Return Localizator.SG.Tr("TIMEZONE_PROBLEM", 1768, New Object() {})
+                Return Localizator.SG.Tr("NO_THREAD", 1768, New Object() {})
             Case 18
-                Return Localizator.SG.Tr("DUPLICATE_VM", 1769, New Object() {})
+                Return Localizator.SG.Tr("CIRCULAR_DEPENDENCY", 1769, New Object() {})
             Case 19
-                Return Localizator.SG.Tr("NO_MORE_SUBCLASS", 1770, New Object() {})
+                Return Localizator.SG.Tr("DUPLICATE_NAME", 1770, New Object() {})
             Case 20
-                Return Localizator.SG.Tr("MULTIPLE_MATCHES", 1771, New Object() {})
+                Return Localizator.SG.Tr("INVALID_NAME", 1771, New Object() {})
             Case 21
                 Return Localizator.SG.Tr("PARAMETER_PROBLEMS", 1772, New Object() {})
             Case 22
-                Return Localizator.SG.Tr("LOW_DISK_SPACE", 1773, New Object() {})
+                Return Localizator.SG.Tr("INVALID_SERVICE_ACCOUNT", 1773, New Object() {})
             Case 23
-                Return Localizator.SG.Tr("NO_ENOUGH_SYSTEM_RESOURCES", 1774, New Object() {})
+                Return Localizator.SG.Tr("SERVICE_EXISTS", 1774, New Object() {})
             Case 24
-                Return Localizator.SG.Tr("NO_LICENSE", 1775, New Object() {})
+                Return Localizator.SG.Tr("SERVICE_ALREADY_PAUSED", 1775, New Object() {})
             Case Else
                 Return Localizator.SG.Tr(Localizator.SG.Tr("UNKNOW_ERROR", 1759, New Object() {}), 1759, New Object() {})
         End Select
@@ -133,14 +133,16 @@ Friend NotInheritable Class WmiErrorMapper
                     modeName = "Disabled"
             End Select
         End If
-        Dim services As ManagementObjectCollection = New ManagementObjectSearcher("select * from Win32_Service where name Like" & " '" & EscapeWql(serviceName) & "' AND DisplayName like '" & EscapeWql(displayName) & "' ").Get()
-        For Each service As ManagementObject In services
-            If modeName = "" Then
-                result = CInt(service.InvokeMethod(methodName, Nothing).ToString())
-            Else
-                result = CInt(service.InvokeMethod("ChangeStartMode", New Object() {modeName}).ToString())
-            End If
-        Next
+        Using searcher As New ManagementObjectSearcher("select * from Win32_Service where name Like" & " '" & EscapeWql(serviceName) & "' AND DisplayName like '" & EscapeWql(displayName) & "' "), services As ManagementObjectCollection = searcher.Get()
+            For Each service As ManagementObject In services
+                If modeName = "" Then
+                    result = CInt(service.InvokeMethod(methodName, Nothing).ToString())
+                Else
+                    result = CInt(service.InvokeMethod("ChangeStartMode", New Object() {modeName}).ToString())
+                End If
+                service.Dispose()
+            Next
+        End Using
         Return GetErrorMessage(result)
 
     End Function

@@ -10,7 +10,7 @@ Public Class ServicesTests
 
     Public Sub New()
         MakeService(running, 2, "/usr/bin/env", ServiceControllerStatus.Running)
-        MakeService(stopped, 3, "/bin/sh", ServiceControllerStatus.Stopped)
+        MakeService(stopped, 3, "/nonexistent/tool.exe", ServiceControllerStatus.Stopped)
     End Sub
 
     Private Shared Sub MakeService(name As String, start As Integer, path As String, status As ServiceControllerStatus)
@@ -28,18 +28,19 @@ Public Class ServicesTests
     End Sub
 
     <Fact>
-    Public Sub PopulateServicesListsStatusStartTypeAndPath()
+    Public Sub PopulateServicesListsStatusStartTypePathAndDate()
         Using list As New ListView(), images As New ImageList()
             Call New ConfigurationChecker().PopulateServices(list, images)
-            Dim row = Function(name As String) list.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = "Test " & name).SubItems.Cast(Of ListViewItem.ListViewSubItem)().Skip(1).Take(3).Select(Function(s) s.Text)
-            Assert.Equal({"Running", "Automatic", "/usr/bin/env"}, row(running))
-            ' The program's status text for a stopped service is "Disabled" (GetStatusText).
-            Assert.Equal({"Disabled", "Manual", "/bin/sh"}, row(stopped))
+            Dim row = Function(name As String) list.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = "Test " & name).SubItems.Cast(Of ListViewItem.ListViewSubItem)().Skip(1).Take(4).Select(Function(s) s.Text)
+            Assert.Equal({"Running", "Automatic", "/usr/bin/env", IO.File.GetLastWriteTime("/usr/bin/env").Date.ToShortDateString()}, row(running))
+            ' The program's status text for a stopped service is "Disabled" (GetStatusText); a missing file has no date.
+            Assert.Equal({"Disabled", "Manual", "/nonexistent/tool.exe", ""}, row(stopped))
         End Using
     End Sub
 
     <Fact>
-    Public Sub InvokeWmiMethodStopsRunningServiceAndReportsUnknownOne()
+    Public Sub InvokeWmiMethodStopsRunningServiceAndReportsItsCodes()
+        Assert.Equal("SERVICE_ALREADY_RUNNING", WmiErrorMapper.InvokeWmiMethod(running, "Test " & running, WmiErrorMapper.MethodKind.Primary, WmiErrorMapper.InvokeOption.OptionA))
         Assert.Equal("ACCESS_OK", WmiErrorMapper.InvokeWmiMethod(running, "Test " & running, WmiErrorMapper.MethodKind.Secondary, WmiErrorMapper.InvokeOption.OptionA))
         Assert.Equal(ServiceControllerStatus.Stopped, New ServiceController(running).Status)
         Assert.Equal("UNKNOW_ERROR", WmiErrorMapper.InvokeWmiMethod("missing" & running, "%", WmiErrorMapper.MethodKind.Secondary, WmiErrorMapper.InvokeOption.OptionA))

@@ -3,6 +3,7 @@
 Namespace System.Management
 
     Public Class ManagementObject
+        Inherits ComponentModel.Component
 
         Friend ReadOnly ClassName As String
         Friend ReadOnly Properties As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)

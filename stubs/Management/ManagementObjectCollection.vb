@@ -2,7 +2,7 @@
 Namespace System.Management
 
     Public Class ManagementObjectCollection
-        Implements IEnumerable
+        Implements IEnumerable, IDisposable
 
         Private ReadOnly items As IEnumerable(Of ManagementObject)
 
@@ -13,6 +13,9 @@ Namespace System.Management
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
             Return items.GetEnumerator()
         End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
 
     End Class
 

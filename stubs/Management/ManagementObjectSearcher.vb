@@ -5,6 +5,7 @@ Imports System.Text.RegularExpressions
 Namespace System.Management
 
     Public Class ManagementObjectSearcher
+        Inherits ComponentModel.Component
 
         Private Const Condition As String = "(\w+)\s*(=|like)\s*'((?:\\.|[^'\\])*)'"
         Private ReadOnly query As String

@@ -6,6 +6,7 @@ Imports Microsoft.Win32
 Namespace System.ServiceProcess
 
     Public Class ServiceController
+        Inherits ComponentModel.Component
 
         Public Const ServicesKey As String = "SYSTEM\CurrentControlSet\Services"
 
