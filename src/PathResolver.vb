@@ -7,28 +7,28 @@ Friend Module PathResolver
         Try
             If path = "" Then Exit Try
             path = path.ToLower
-            If InStr(path, "/") = 0 AndAlso path.StartsWith("regsvr32") AndAlso path <> "regsvr32" Then
+            If InStr(path, "/") = 0 AndAlso path.StartsWith("regsvr32") AndAlso Not path.StartsWith("regsvr32.exe") AndAlso path <> "regsvr32" Then
                 path = Trim(Regex.Split(path, "regsvr32")(1))
             ElseIf path.StartsWith("regsvr32.exe") AndAlso path <> "regsvr32.exe" Then
                 path = Trim(Regex.Split(path, "regsvr32.exe")(1))
             ElseIf path.StartsWith("/s") AndAlso path <> "/s" Then
                 path = path.Replace("/s", "") : path = Trim(Regex.Split(path, "/s")(1))
             ElseIf path.StartsWith(Environment.SystemDirectory.ToLower + "\") AndAlso Not path = Environment.SystemDirectory.ToLower + "\" Then
-                path = Trim(Regex.Split(path, Environment.SystemDirectory.ToLower + "\")(1))
+                path = Trim(Regex.Split(path, Regex.Escape(Environment.SystemDirectory.ToLower + "\"))(1))
             ElseIf path.StartsWith(Environment.SystemDirectory.Remove(0, 1).ToLower & "\") AndAlso Not path = Environment.SystemDirectory.Remove(0, 1).ToLower & "\" Then
-                path = Trim(Regex.Split(path, Environment.SystemDirectory.Remove(0, 1).ToLower + "\")(1))
+                path = Trim(Regex.Split(path, Regex.Escape(Environment.SystemDirectory.Remove(0, 1).ToLower + "\"))(1))
             ElseIf path.StartsWith("\" + Environment.SystemDirectory.ToLower + "\") AndAlso Not path = "\" + Environment.SystemDirectory.ToLower + "\" Then
-                path = path.Replace("\", "") : path = Trim(Regex.Split(path, Environment.SystemDirectory.ToLower + "\")(1))
+                path = path.Remove(0, 1) : path = Trim(Regex.Split(path, Regex.Escape(Environment.SystemDirectory.ToLower + "\"))(1))
             ElseIf path.StartsWith("\" + Environment.SystemDirectory.Remove(0, 1).ToLower & "\") AndAlso Not path = "\" + Environment.SystemDirectory.Remove(0, 1).ToLower & "\" Then
-                path = path.Replace("\", "") : path = Trim(Regex.Split(path, Environment.SystemDirectory.Remove(0, 1).ToLower + "\")(1))
+                path = path.Remove(0, 1) : path = Trim(Regex.Split(path, Regex.Escape(Environment.SystemDirectory.Remove(0, 1).ToLower + "\"))(1))
             Else
                 Return ""
             End If
             Dim fileName As String
             fileName = Trim(path.Split(",")(0))
             If fileName.StartsWith("""") AndAlso fileName.EndsWith("""") Then fileName = fileName.Split("""")(1)
-            If fileName.StartsWith("\") Then fileName = GetORpaste()(0) + fileName
-            If InStr(fileName, ":\") = 0 Then fileName = fileName + ":\"
+            If fileName.StartsWith("\") Then fileName = GetORpaste()(0) + ":" + fileName
+            If InStr(fileName, ":\") = 0 Then fileName = Environment.SystemDirectory + "\" + fileName
             Return fileName
         Catch
         End Try
@@ -76,7 +76,7 @@ Friend Module PathResolver
                 If InStr(path.ToLower, "\system32\") > 0 Then
                     path = Validate(path)
                     If path = "" Then Return path
-                    If Trim(Regex.Match(path, SYSDIR).ToString) <> "" Then Return path
+                    If Trim(Regex.Match(path, SYSDIR).ToString) <> "" Then Return Trim(Regex.Match(path, SYSDIR).ToString)
                     Return FindInSearchPath(path)
                 End If
             Catch

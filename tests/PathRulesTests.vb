@@ -19,6 +19,7 @@ Public Class PathRulesTests
         Assert.Equal(existing.Replace("/", "\"), PathResolver.ResolveExecutablePath(existing))
         Assert.Equal(Path.Combine(folder, "missing.exe").Replace("/", "\").TrimStart("\"c), PathResolver.ResolveExecutablePath(Path.Combine(folder, "missing.exe")))
         Assert.Equal("", PathResolver.ResolveExecutablePath(""))
+        Assert.Equal("c:\windows\system32\foo.dll", PathResolver.ResolveExecutablePath("regsvr32.exe c:\windows\system32\foo.dll"))
     End Sub
 
     <Fact>
