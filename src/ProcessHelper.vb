@@ -102,7 +102,8 @@ Module ProcessHelper
         Application.DoEvents()
 
         Dim oClass As New ManagementClass("Win32_Process")
-        For Each oObject As Management.ManagementObject In oClass.GetInstances
+        Dim instances As ManagementObjectCollection = oClass.GetInstances
+        For Each oObject As Management.ManagementObject In instances
             Application.DoEvents()
             Dim strRow() As String = New String(10) {}
             Dim args(2) As String
@@ -163,7 +164,10 @@ Module ProcessHelper
             End Try
             strRow(9) = ""
             pp.Add(strRow)
+            oObject.Dispose()
         Next
+        instances.Dispose()
+        oClass.Dispose()
         Return pp
     End Function
 #End Region

@@ -272,10 +272,14 @@ Partial Public Class ProcessTreeForm
 
         System.Threading.Thread.Sleep(3000)
         Dim processClass As New ManagementClass("Win32_Process")
+        Dim instances As ManagementObjectCollection = processClass.GetInstances()
 
-        For Each wmiProcess As ManagementObject In processClass.GetInstances()
+        For Each wmiProcess As ManagementObject In instances
             All_Proc_Node.Add(wmiProcess("ProcessId").ToString())
+            wmiProcess.Dispose()
         Next
+        instances.Dispose()
+        processClass.Dispose()
         Dim IsTouch_ As Boolean = False
         For Each node As DevExpress.XtraTreeList.Nodes.TreeListNode In ProcessHelper.TreeNodes
             'Проврека на существование процесса
