@@ -23,7 +23,7 @@ Partial Public Class BarChartControl
     ''' <summary>
     ''' Самое максимальное время диска за период (в милисекундах)
     ''' </summary>
-    Private maxTime As Single
+    Private maxTime As Single = 500
 
     Public Sub New()
         InitializeComponent()
@@ -70,15 +70,16 @@ Partial Public Class BarChartControl
 
             g.DrawImage(Me.diskIndicator, pos)
 
-            Dim labelBrush As Brush = New SolidBrush(Color.Black)
+            Dim labelBrush As Brush = Brushes.Black
 
-            Dim indexBrush As Brush = New SolidBrush(Color.Gray)
+            Dim indexBrush As Brush = Brushes.Gray
 
-            Dim measureBrush As Brush = New SolidBrush(Color.Gray)
+            Dim measureBrush As Brush = Brushes.Gray
 
             Dim indexFont As Font = New Font(Me.Font, FontStyle.Bold)
 
             g.DrawString(String.Concat(Localizator.SG.Tr(StringDecoder.DecodeString("±–«°¬º­·­,-°°¹£°°°", 4), 1385), StringDecoder.DecodeString("µ¤", 5), (i + 1).ToString), indexFont, labelBrush, pos.X, pos.Y - 35)
+            indexFont.Dispose()
 
             Dim textTime As String = String.Concat(writeTime, StringDecoder.DecodeString("µ", 2))
 
@@ -111,7 +112,7 @@ Partial Public Class BarChartControl
 
             If lastTime <= maxTime Then
                 lastTimeY = pos.Y + Me.barHeight - lastTime * Me.barHeight / maxTime
-                g.DrawLine(New Pen(Color.Black, 1), pos.X + 7, lastTimeY, pos.X + Me.barWidth \ 2, lastTimeY)
+                g.DrawLine(Pens.Black, pos.X + 7, lastTimeY, pos.X + Me.barWidth \ 2, lastTimeY)
             End If
 
             measureStep = Me.barHeight \ 6
@@ -130,26 +131,28 @@ Partial Public Class BarChartControl
 
             lastTimeY = CInt(Fix(pos.Y + Me.barHeight - writeTime * Me.barHeight / maxTime))
             Dim lastTimeX As Integer = pos.X + barWidth \ 2 + 2
-            g.DrawLine(New Pen(Color.Black, 6), lastTimeX, pos.Y + Me.barHeight, lastTimeX, lastTimeY)
+            Using barPen As New Pen(Color.Black, 6)
+                g.DrawLine(barPen, lastTimeX, pos.Y + Me.barHeight, lastTimeX, lastTimeY)
+            End Using
 
             If driveRef.q()(i).d() IsNot Nothing Then
                 Dim measureValue As Single = driveRef.q()(i).d().e()
 
                 lastTimeY = pos.Y + Me.barHeight - driveRef.q()(i).d().g() * Me.barHeight / 120.0F
 
-                g.DrawLine(New Pen(Color.Red, 1), pos.X + Me.barWidth \ 2 + 5, lastTimeY, pos.X + barWidth - 4, lastTimeY)
+                g.DrawLine(Pens.Red, pos.X + Me.barWidth \ 2 + 5, lastTimeY, pos.X + barWidth - 4, lastTimeY)
 
                 Dim labelText As Single = If(showInPercent, ConvertGradusCelsuisToFahrenheit(driveRef.q()(i).d().g()), driveRef.q()(i).d().g())
 
-                g.DrawString(labelText.ToString(), smallFont, New SolidBrush(Color.Red), pos.X + barWidth - 4, lastTimeY - 12)
+                g.DrawString(labelText.ToString(), smallFont, Brushes.Red, pos.X + barWidth - 4, lastTimeY - 12)
 
                 lastTimeY = pos.Y + Me.barHeight - driveRef.q()(i).d().f() * Me.barHeight / 120.0F
 
-                g.DrawLine(New Pen(Color.Green, 1), pos.X + Me.barWidth \ 2 + 5, lastTimeY, pos.X + barWidth - 4, lastTimeY)
+                g.DrawLine(Pens.Green, pos.X + Me.barWidth \ 2 + 5, lastTimeY, pos.X + barWidth - 4, lastTimeY)
 
                 labelText = If(showInPercent, ConvertGradusCelsuisToFahrenheit(driveRef.q()(i).d().f()), driveRef.q()(i).d().f())
 
-                g.DrawString(labelText.ToString(), smallFont, New SolidBrush(Color.Green), pos.X + barWidth - 4, lastTimeY)
+                g.DrawString(labelText.ToString(), smallFont, Brushes.Green, pos.X + barWidth - 4, lastTimeY)
 
                 ' temp
                 Dim tempMeassure As Single = If(measureValue <= 120, measureValue, 120)
@@ -158,9 +161,12 @@ Partial Public Class BarChartControl
 
                 lastTimeX = pos.X + barWidth \ 2 + 4
 
-                g.DrawLine(New Pen(Color.Red, 2), lastTimeX, pos.Y + Me.barHeight, lastTimeX, lastTimeY)
+                Using tempPen As New Pen(Color.Red, 2)
+                    g.DrawLine(tempPen, lastTimeX, pos.Y + Me.barHeight, lastTimeX, lastTimeY)
+                End Using
             End If
         Next
+        smallFont.Dispose()
     End Sub
 
     Private Shared Function ConvertGradusCelsuisToFahrenheit(ByVal value As Single) As Integer
@@ -168,8 +174,8 @@ Partial Public Class BarChartControl
     End Function
 
     Private Sub Form_Click(ByVal sender As Object, ByVal e As EventArgs)
-        Dim infoForm As New InfoDialog()
-
-        infoForm.ShowDialog()
+        Using infoForm As New InfoDialog()
+            infoForm.ShowDialog()
+        End Using
     End Sub
 End Class

@@ -228,7 +228,7 @@ Partial Public Class ClusterRunView
 
 
         Dim minutes, seconds As Integer
-        minutes = elapsed.Minutes
+        minutes = CInt(Fix(elapsed.TotalMinutes))
         seconds = (DateTime.Now - Me.startedAt).Seconds Mod 60
 
         Me._timeInfoLabel.Text = String.Format(Localizator.SG.Tr(StringDecoder.DecodeString("", 4), 1271), minutes, seconds)
@@ -387,8 +387,9 @@ Partial Public Class ClusterRunView
         If Me._showRepBtn.Checked AndAlso Not Me._defragmentator.IsAnalyze Then
 
             If Me._defragmentator.Errors.Any(Function(r) Not (r.Task = StatusKind.Idle)) Then
-                Dim wha As New ResultsDialog(Me._defragmentator.Errors)
-                wha.ShowDialog()
+                Using wha As New ResultsDialog(Me._defragmentator.Errors)
+                    wha.ShowDialog()
+                End Using
             End If
         End If
     End Sub
@@ -525,8 +526,9 @@ Partial Public Class ClusterRunView
     Private Sub labelAnalyze_Click(
         ByVal sender As Object,
         ByVal e As EventArgs)
-        Dim frm As New LegendDialog
-        frm.ShowDialog()
+        Using frm As New LegendDialog
+            frm.ShowDialog()
+        End Using
     End Sub
 
 #End Region

@@ -25,7 +25,6 @@ Partial Public Class SmartDetailsPanel : Inherits BaseForm2
 	                                             12, _
 	                                             13, _
 	                                             190, _
-	                                             190, _
 	                                             191, _
 	                                             192, _
 	                                             193, _
@@ -45,6 +44,9 @@ Partial Public Class SmartDetailsPanel : Inherits BaseForm2
 	                                             207, _
 	                                             208, _
 	                                             209, _
+	                                             210, _
+	                                             211, _
+	                                             212, _
 	                                             220, _
 	                                             221, _
 	                                             222, _
@@ -56,6 +58,7 @@ Partial Public Class SmartDetailsPanel : Inherits BaseForm2
 	                                             228, _
 	                                             230, _
 	                                             231, _
+	                                             232, _
 	                                             240, _
 	                                             250}
 
@@ -75,6 +78,12 @@ Partial Public Class SmartDetailsPanel : Inherits BaseForm2
 		"Recalibration Retries" & vbLf & _
 		"Power Cycle Count" & vbLf & _
 		"Soft Read Error Rate" & vbLf & _
+		"Airflow Temperature" & vbLf & _
+		"G-sense Error Rate" & vbLf & _
+		"Power-off Retract Count" & vbLf & _
+		"Load/Unload Cycle Count" & vbLf & _
+		"Temperature" & vbLf & _
+		"Hardware ECC Recovered" & vbLf & _
 		"Reallocation Event Count" & vbLf & _
 		"Current Pending Sector Count" & vbLf & _
 		"Uncorrectable Sector Count" & vbLf & _
@@ -105,6 +114,7 @@ Partial Public Class SmartDetailsPanel : Inherits BaseForm2
 		"Temperature" & vbLf & _
 		"Endurance Remaining" & vbLf & _
 		"Power-on Hours (High Accuracy)" & vbLf & _
+		"Read Error Retry Rate" & vbLf & _
 		"Spin Retry Count" & vbLf & _
 		"Calibration Retry Count" & vbLf & _
 		"Power Cycle Count" & vbLf & _
@@ -276,12 +286,13 @@ Partial Public Class SmartDetailsPanel : Inherits BaseForm2
 	''' Обновляет информацию о выделенном элементе в таблице S.M.A.R.T.
 	''' </summary>
 	Private Sub UpdateSelectedAttr()
-		lbGraphsError.Text = Localizator.SG.Tr("Attribute description", 1321, New Object() {}) & _
+		If grdSmartView.GetSelectedRows.Length = 0 Then Return
+		lblAtributeDescription.Text = Localizator.SG.Tr("Attribute description", 1321, New Object() {}) & _
 		                     grdSmartView.GetRowCellDisplayText(DirectCast(grdSmartView.GetSelectedRows.GetValue(0), Integer), grdSmartView.Columns("Attribute name"))
-		lbGraphsError.Text &= ": """
-		Dim aDescription As String = grdSmartView.GetRowCellDisplayText(DirectCast(grdSmartView.GetSelectedRows.GetValue(0), Integer), _
-		                                                                grdSmartView.Columns("Description"))
-		lbGraphsError.Text &= aDescription
+		lblAtributeDescription.Text &= ": """
+		Dim aDescription As String = Convert.ToString(grdSmartView.GetRowCellValue(DirectCast(grdSmartView.GetSelectedRows.GetValue(0), Integer), _
+		                                                                "Description"))
+		lblAtributeDescription.Text &= aDescription
 	End Sub
 
 	''' <summary>

@@ -30,7 +30,7 @@ Public Class DiskTests
     End Sub
 
     <Fact>
-    Public Sub DiskHealthShowsTemperatureAndDescriptionsOfTable()
+    Public Sub DiskHealthShowsTemperatureAndDescriptionsOfTableAndOpensWithoutOne()
         Dim table = Path.GetTempFileName()
         File.WriteAllLines(table, {
             "ID# ATTRIBUTE_NAME          FLAG     VALUE WORST THRESH TYPE      UPDATED  WHEN_FAILED RAW_VALUE",
@@ -44,9 +44,16 @@ Public Class DiskTests
                 Assert.Equal("36°C / 96.8°F", page.Controls.Find("lblSmartTemp", True)(0).Text)
                 Dim grid = DirectCast(page.Controls.Find("grdSmart", True)(0), DevExpress.XtraGrid.GridControl)
                 Dim rows = DirectCast(grid.DataSource, DataTable).Rows
-                Assert.Equal({"Reallocated Sectors Count", "Power-on Hours (POH)"}, {rows(0)("Description"), rows(1)("Description")})
+                Assert.Equal({"Reallocated Sectors Count", "Power-on Hours (POH)", "Temperature"}, {rows(0)("Description"), rows(1)("Description"), rows(2)("Description")})
                 Dim view = DirectCast(grid.MainView, DevExpress.XtraGrid.Views.Grid.GridView)
                 Assert.Equal("Temperature Celsius", view.GetRowCellDisplayText(2, view.Columns.First(Function(c) c.Caption = "Attribute name")))
+                ' the selected first row is described in its own label; the graphics-error label keeps its text
+                Assert.EndsWith(": ""Reallocated Sectors Count", page.Controls.Find("lblAtributeDescription", True)(0).Text)
+                Assert.Equal("Failed to initialize graphic module.", page.Controls.Find("lbGraphsError", True)(0).Text)
+            End Using
+            File.WriteAllText(table, "")
+            Using page As New SmartDetailsPanel(New SystemInformer.SmartReader(), 0)
+                Assert.Equal("Attribute description", page.Controls.Find("lblAtributeDescription", True)(0).Text)
             End Using
         Finally
             Using key = Registry.CurrentUser.CreateSubKey(SettingsStore.KeyPath)
@@ -54,6 +61,17 @@ Public Class DiskTests
             End Using
             File.Delete(table)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub ChartPaintsDiskThatHasNotWrittenYet()
+        Dim data = DirectCast(Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(ReadingSet)), ReadingSet)
+        Dim unwritten = DirectCast(Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(ReadingSet.Reading)), ReadingSet.Reading)
+        GetType(ReadingSet).GetField("_readings", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(data, {unwritten})
+        Using chart As New BarChartControl(), picture As New Bitmap(chart.Width, chart.Height)
+            chart.SetData(data)
+            chart.DrawToBitmap(picture, New Rectangle(Point.Empty, chart.Size))
+        End Using
     End Sub
 
     <Fact>
