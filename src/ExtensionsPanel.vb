@@ -105,6 +105,7 @@ Public Class ExtensionsPanel
 
         Catch ex As Exception
             ErrorLogger.Log(ex)
+            MessageBoxHelper.TaskMsg(Localizator.SG.Tr("Ошибка изменения расширения", 1609))
         End Try
 
 

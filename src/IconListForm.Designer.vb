@@ -100,7 +100,7 @@ Partial Class IconListForm
         '
         'btnImportUpdateInfo
         '
-        Me.btnImportUpdateInfo.Caption = "Import update info"
+        Me.btnImportUpdateInfo.Caption = "Change icon"
         Me.btnImportUpdateInfo.Glyph = CType(resources.GetObject("btnImportUpdateInfo.Glyph"), System.Drawing.Image)
         Me.btnImportUpdateInfo.Id = 1
         Me.btnImportUpdateInfo.Name = "btnImportUpdateInfo"
@@ -116,7 +116,7 @@ Partial Class IconListForm
         '
         'btnAddTaskItem
         '
-        Me.btnAddTaskItem.Caption = "Add task item"
+        Me.btnAddTaskItem.Caption = "Restore"
         Me.btnAddTaskItem.Glyph = CType(resources.GetObject("btnAddTaskItem.Glyph"), System.Drawing.Image)
         Me.btnAddTaskItem.Id = 3
         Me.btnAddTaskItem.Name = "btnAddTaskItem"
@@ -124,7 +124,7 @@ Partial Class IconListForm
         '
         'btnSelectAll
         '
-        Me.btnSelectAll.Caption = "Select all"
+        Me.btnSelectAll.Caption = "Restore all"
         Me.btnSelectAll.Glyph = CType(resources.GetObject("btnSelectAll.Glyph"), System.Drawing.Image)
         Me.btnSelectAll.Id = 4
         Me.btnSelectAll.Name = "btnSelectAll"
@@ -132,7 +132,7 @@ Partial Class IconListForm
         '
         'btnDeselectAll
         '
-        Me.btnDeselectAll.Caption = "Deselect all"
+        Me.btnDeselectAll.Caption = "Apply"
         Me.btnDeselectAll.Glyph = CType(resources.GetObject("btnDeselectAll.Glyph"), System.Drawing.Image)
         Me.btnDeselectAll.Id = 5
         Me.btnDeselectAll.Name = "btnDeselectAll"

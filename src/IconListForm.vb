@@ -628,10 +628,10 @@ Public Class IconListForm
                         ifCurrentInfo.SelectedItems(0).Text = .InputEdit.Text
                     ElseIf ifCurrentInfo.SelectedItems(0).SubItems(7).Text = Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr("Enabled", 1602), 1602), 1602) Then
                         ifCurrentInfo.SelectedItems(0).Text = .InputEdit.Text & Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr("Enabled", 1603), 1603), 1603), 1603), 1603)
-                        lvOverView.Items(4).Text = .InputEdit.Text & Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr("Disabled", 1605), 1605), 1605), 1605), 1605)
+                        lvOverView.Items(6).Text = .InputEdit.Text & Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr("Disabled", 1605), 1605), 1605), 1605), 1605)
                     ElseIf ifCurrentInfo.SelectedItems(0).SubItems(7).Text = Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr("Жмяк", 1604), 1604), 1604) Then
                         ifCurrentInfo.SelectedItems(0).Text = .InputEdit.Text & Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr("Disabled", 1605), 1605), 1605), 1605), 1605)
-                        lvOverView.Items(3).Text = .InputEdit.Text & Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr("Enabled", 1603), 1603), 1603), 1603), 1603)
+                        lvOverView.Items(5).Text = .InputEdit.Text & Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr("Enabled", 1603), 1603), 1603), 1603), 1603)
                     End If
                     ifCurrentInfo.SelectedItems(0).SubItems(8).Text = "Waiting"
                 End If
@@ -647,11 +647,11 @@ Public Class IconListForm
 
     Private Sub RecoveryItem(ByVal ifCurrentItem As ListViewItem, ByVal ilCurrentInfo As ImageList)
         Dim icIco As Icon = IconExtractor.GetIcon(ifCurrentItem.SubItems(5).Text, Convert.ToInt32(ifCurrentItem.SubItems(6).Text))
-        ilCurrentInfo.Images.Add(icIco)
+        If icIco IsNot Nothing Then ilCurrentInfo.Images.Add(icIco)
         Windows.Forms.Application.DoEvents()
         ifCurrentItem.ImageIndex = -1
         Windows.Forms.Application.DoEvents()
-        ifCurrentItem.ImageIndex = ilCurrentInfo.Images.Count - 1
+        If icIco IsNot Nothing Then ifCurrentItem.ImageIndex = ilCurrentInfo.Images.Count - 1
         ifCurrentItem.SubItems(3).Text = ""
         ifCurrentItem.SubItems(4).Text = ""
         If ifCurrentItem.SubItems(7).Text = Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr("Disabled", 1602), 1602), 1602) Then
@@ -682,6 +682,7 @@ Public Class IconListForm
     End Sub
 
     Private Sub UpdateItem(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
+        Me.lvOverView.Items.Clear()
         ShowSystemInfo()
     End Sub
 
@@ -704,11 +705,11 @@ Public Class IconListForm
         ' Создаём контекстное меню
         tcmOverView = New ContextMenuStrip()
         tcmOverView.ImageScalingSize = New System.Drawing.Size(24, 24)
-        tcmOverView.Items.Add(Localizator.SG.Tr("Import update info", 1565), ImageLoader.GetImageFromResources("08"), AddressOf ContextImportUpdateInfo)
-        tcmOverView.Items.Add(Localizator.SG.Tr("Optimize of start up", 1563), Nothing, AddressOf ContextAddTaskItem)
-        tcmOverView.Items.Add(Localizator.SG.Tr("Add task item", 1566), ImageLoader.GetImageFromResources("03"), AddressOf ContextRecoveryItem)
-        tcmOverView.Items.Add(Localizator.SG.Tr("Select all", 1567), Nothing, AddressOf ContextDeselectAll)
-        tcmOverView.Items.Add(Localizator.SG.Tr("Deselect all", 1568), ImageLoader.GetImageFromResources("03"), AddressOf ContextAnotherOptimization)
+        tcmOverView.Items.Add(Localizator.SG.Tr("Change icon", 1565), ImageLoader.GetImageFromResources("08"), AddressOf ContextImportUpdateInfo)
+        tcmOverView.Items.Add(Localizator.SG.Tr("Rename", 1563), Nothing, AddressOf ContextAddTaskItem)
+        tcmOverView.Items.Add(Localizator.SG.Tr("Restore", 1566), ImageLoader.GetImageFromResources("03"), AddressOf ContextRecoveryItem)
+        tcmOverView.Items.Add(Localizator.SG.Tr("Restore all", 1567), Nothing, AddressOf ContextDeselectAll)
+        tcmOverView.Items.Add(Localizator.SG.Tr("Apply", 1568), ImageLoader.GetImageFromResources("03"), AddressOf ContextAnotherOptimization)
         ' Добавляем контекстное меню
         lvOverView.ContextMenuStrip = tcmOverView
     End Sub

@@ -2,7 +2,9 @@ Friend NotInheritable Class ShellExtensionRegistry
 
     Public Shared Function SetIconValue(ByVal ProgId As String, ByVal IconPath As String) As Boolean
         Try
-            Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(ProgId & StringDecoder.DecodeString("", 1), True).SetValue(StringDecoder.DecodeString("", 7), IconPath, Microsoft.Win32.RegistryValueKind.ExpandString)
+            Using key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(ProgId & StringDecoder.DecodeString("", 1), True)
+                key.SetValue(StringDecoder.DecodeString("", 7), IconPath, Microsoft.Win32.RegistryValueKind.ExpandString)
+            End Using
         Catch ex As Exception
             ErrorLogger.Log(ex)
             Return False
@@ -12,12 +14,16 @@ Friend NotInheritable Class ShellExtensionRegistry
     End Function
 
     Public Shared Sub SetDefaultValue(ByVal regExtKey As String, ByVal desc As String)
-        Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(regExtKey + StringDecoder.DecodeString("", 5), True).SetValue("", desc, Microsoft.Win32.RegistryValueKind.ExpandString)
+        Using key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(regExtKey + StringDecoder.DecodeString("", 5), True)
+            key.SetValue("", desc, Microsoft.Win32.RegistryValueKind.ExpandString)
+        End Using
     End Sub
 
     Public Shared Sub DeleteIconValue(ByVal regExtKey As String)
         Try
-            Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(regExtKey + StringDecoder.DecodeString("", 4), True).DeleteValue(StringDecoder.DecodeString("", 5))
+            Using key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(regExtKey + StringDecoder.DecodeString("", 4), True)
+                key.DeleteValue(StringDecoder.DecodeString("", 5))
+            End Using
         Catch ex As Exception
             ErrorLogger.Log(ex)
         End Try
@@ -35,6 +41,7 @@ Friend NotInheritable Class ShellExtensionRegistry
                 Dim openWithReg As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(AssKey)
                 If openWithReg IsNot Nothing Then
                     Dim ProgIdKey As String = openWithReg.GetValue("", "").ToString
+                    openWithReg.Close()
                     If ProgIdKey <> "" Then
                         Try
                             Dim HandlersReg As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(ProgIdKey & StringDecoder.DecodeString("", 2))
@@ -42,6 +49,7 @@ Friend NotInheritable Class ShellExtensionRegistry
                             If Not HandlersReg Is Nothing Then
                                 Dim HandlerDesc As String = Environment.ExpandEnvironmentVariables(HandlersReg.GetValue("", "").ToString)
                                 Dim HandlerName As String = Environment.ExpandEnvironmentVariables(HandlersReg.GetValue(StringDecoder.DecodeString("", 5), "").ToString)
+                                HandlersReg.Close()
 
                                 If HandlerDesc <> "" Then
                                     Dim customAssoc As System.Drawing.Icon = (IconExtractor.GetIconFromDll(IconExtractor.GetResourceDll(HandlerDesc)(0), IconExtractor.GetResourceDll(HandlerDesc)(1)))
@@ -79,6 +87,8 @@ Friend NotInheritable Class ShellExtensionRegistry
     Public Shared Function ReadIconPath(ByVal ProgIdKey As String) As String
         Dim openWithReg As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(ProgIdKey)
         Dim rowDesc As String = openWithReg.GetValue(StringDecoder.DecodeString("", 1), "").ToString
+        Dim defaultDesc As String = openWithReg.GetValue("", "").ToString
+        openWithReg.Close()
         If rowDesc <> "" Then
             Dim dllPath As String
             Dim iconIndx As Integer
@@ -103,7 +113,7 @@ Friend NotInheritable Class ShellExtensionRegistry
                 If descDll <> "" Then Return descDll
             End If
         End If
-        Return openWithReg.GetValue("", "").ToString
+        Return defaultDesc
 
     End Function
 

@@ -219,9 +219,12 @@ Friend NotInheritable Class ShellIntegration
         End Sub
 
         Private Function _DefaultIcon(ByVal classKey As String) As System.Drawing.Icon
-            Dim stringu As String = Registry.ClassesRoot.OpenSubKey(classKey & StringDecoder.DecodeString("", 1)).GetValue("", "")
+            Dim stringu As String
+            Using iconKey As RegistryKey = Registry.ClassesRoot.OpenSubKey(classKey & StringDecoder.DecodeString("", 1))
+                stringu = iconKey.GetValue("", "")
+            End Using
             If stringu = "" = False Then
-                Dim icon As System.Drawing.Icon = IconExtractor.b(stringu.Split(","c)(0), CInt(stringu.Split(","c)(1)))
+                Dim icon As System.Drawing.Icon = IconExtractor.b(IconExtractor.GetResourceDll(stringu)(0), CInt(IconExtractor.GetResourceDll(stringu)(1)))
                 If Not icon Is Nothing Then
                     Return icon
                 End If
@@ -230,15 +233,17 @@ Friend NotInheritable Class ShellIntegration
         End Function
 
         Private Function _PathExtension(ByVal classKey As String) As String
-            Dim p As String = Registry.ClassesRoot.OpenSubKey(classKey).GetValue(StringDecoder.DecodeString("", 2), "")
-            If p = "" = False Then
-                p = p.Remove(0, 1)
-                p = NativeResources.LoadResourceString(p.Split(","c)(0), Math.Abs(CInt(p.Split(","c)(1))))
-                If p = "" = False Then Return p
-            End If
-            p = Registry.ClassesRoot.OpenSubKey(classKey).GetValue("", "")
-            If p = "" Then Return classKey
-            Return p
+            Using key As RegistryKey = Registry.ClassesRoot.OpenSubKey(classKey)
+                Dim p As String = key.GetValue(StringDecoder.DecodeString("", 2), "")
+                If p = "" = False Then
+                    p = p.Remove(0, 1)
+                    p = NativeResources.LoadResourceString(IconExtractor.GetResourceDll(p)(0), Math.Abs(CInt(IconExtractor.GetResourceDll(p)(1))))
+                    If p = "" = False Then Return p
+                End If
+                p = key.GetValue("", "")
+                If p = "" Then Return classKey
+                Return p
+            End Using
         End Function
 
         Public Sub LoadCurrentUserNodes(ByVal tree As TreeList, ByVal group As String, ByVal caption As String, ByVal imageIndex As Byte)
@@ -277,7 +282,9 @@ Friend NotInheritable Class ShellIntegration
 
                         For Each sValname As String In newSubKey.GetValueNames
 
-                            action = Registry.ClassesRoot.OpenSubKey(sNameKey).GetValue("", "")
+                            Using classReg As RegistryKey = Registry.ClassesRoot.OpenSubKey(sNameKey)
+                                action = classReg.GetValue("", "")
+                            End Using
 
                             If sValname.ToLower = StringDecoder.DecodeString("", 2) AndAlso newSubKey.GetValue(StringDecoder.DecodeString("", 2)) <> "" Then
 
@@ -292,6 +299,7 @@ Friend NotInheritable Class ShellIntegration
                                         pathapp = newSubKey1.GetValue("", "")
                                         usa = True
                                     End If
+                                    newSubKey1.Close()
                                 End If
 
                             ElseIf sValname.ToLower = StringDecoder.DecodeString("", 5) AndAlso newSubKey.GetValue(StringDecoder.DecodeString("", 7)) <> "" Then
@@ -316,6 +324,7 @@ Friend NotInheritable Class ShellIntegration
 
                             usa = False
                         Next
+                        newSubKey.Close()
 
                     End If
                 Catch : End Try
@@ -541,7 +550,7 @@ Friend NotInheritable Class ShellIntegration
 
             m = Environment.ExpandEnvironmentVariables(value)
 
-            For i As Byte = 0 To paths.Length - 1
+            For i As Integer = 0 To paths.Length - 1
                 If InStr(m.ToLower, paths(i).ToLower) > 0 Then
 
                     Return True

@@ -68,6 +68,21 @@ Public Class FileTypesTests
     End Sub
 
     <Fact>
+    Public Sub LoadClassTreeNodesWithNoExclusionsListsEveryCommand()
+        Try
+            Registry.ClassesRoot.CreateSubKey(unique & "\open").SetValue("", "Open it")
+            Registry.ClassesRoot.CreateSubKey(unique & "\skip").SetValue("", "C:\tool.exe")
+            Using tree As New TreeList()
+                Call New ShellIntegration.RegistryShellMenu().LoadClassTreeNodes(tree, "Classes", unique & "\", "Caption", {}, 0)
+                Dim rows = tree.Nodes(0).Nodes.Select(Function(n) String.Join("|", n.GetValue(0), n.GetValue(1))).OrderBy(Function(r) r)
+                Assert.Equal({"C:\tool.exe|C:\tool.exe", "open|", "Open it|Open it", "skip|"}.OrderBy(Function(r) r), rows)
+            End Using
+        Finally
+            Registry.ClassesRoot.DeleteSubKeyTree(unique, False)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub LoadCurrentUserNodesListsTheUsersKeysWithTheirCommands()
         Try
             Registry.CurrentUser.CreateSubKey(unique).SetValue("", "user command")
@@ -79,6 +94,56 @@ Public Class FileTypesTests
         Finally
             Registry.CurrentUser.DeleteSubKeyTree(unique, False)
         End Try
+    End Sub
+
+    ''' <summary>Runs action on a system overview page of seven rows (the hidden entries of the real list give none here), row 5 in the state "Enabled" and row 6 chosen.</summary>
+    Private Sub OnOverviewRows(action As Action(Of IconListForm, ListView))
+        Using page As New IconListForm()
+            page.CreateControl()
+            Dim list = DirectCast(GetType(IconListForm).GetField("lvOverView", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(page), ListView)
+            For i = 0 To 6
+                list.Items.Add(New ListViewItem({"row" & i, "", "", "", "", Path.Combine(Path.GetTempPath(), unique & ".missing"), "0", "", "Exist", "row" & i}))
+            Next
+            list.Items(5).SubItems(7).Text = "Enabled"
+            list.Items(6).Selected = True
+            action(page, list)
+        End Using
+    End Sub
+
+    Private Sub Click(page As IconListForm, handler As String)
+        GetType(IconListForm).GetMethod(handler, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(page, {Nothing, Nothing})
+    End Sub
+
+    <Fact>
+    Public Sub RenamingAnOverviewRowInAStateRenamesItsPairedRowOnly()
+        OnOverviewRows(Sub(page, list)
+                           Dim answer As EventHandler = Sub()
+                                                            For Each dialog In Application.OpenForms.OfType(Of InputDialog)().ToList()
+                                                                dialog.InputEdit.Text = "new"
+                                                                dialog.DialogResult = DialogResult.Yes
+                                                            Next
+                                                        End Sub
+                           list.Items(5).Selected = True
+                           AddHandler Application.Idle, answer
+                           Try
+                               Click(page, "btnAddTaskItem_ItemClick")
+                           Finally
+                               RemoveHandler Application.Idle, answer
+                           End Try
+                           Assert.Equal({"row3", "row4", "newEnabled", "newDisabled"}, list.Items.Cast(Of ListViewItem).Skip(3).Select(Function(i) i.Text))
+                       End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RestoringAnOverviewRowWithoutIconAndUpdatingTheList()
+        OnOverviewRows(Sub(page, list)
+                           list.Items(6).SubItems(3).Text = "custom.ico"
+                           Click(page, "btnDeselectAll_ItemClick")
+                           Assert.Equal({"", "Waiting"}, {list.Items(6).SubItems(3).Text, list.Items(6).SubItems(8).Text})
+                           ' the hidden icon indexes are empty, so the list can build none of its rows here; the old ones must be gone
+                           Record.Exception(Sub() Click(page, "UpdateItem"))
+                           Assert.Empty(list.Items)
+                       End Sub)
     End Sub
 
     <Fact>
