@@ -43,7 +43,11 @@ Public Class MainForm
             pageList.Items.Add(page.Key)
         Next
         AddHandler pageList.SelectedIndexChanged, Sub() ShowPage(CStr(pageList.SelectedItem))
-        HelpMenu.DropDownItems.Add("About", Nothing, Sub() Call New AboutForm().ShowDialog(Me))
+        HelpMenu.DropDownItems.Add("About", Nothing, Sub()
+                                                        Using about As New AboutForm()
+                                                            about.ShowDialog(Me)
+                                                        End Using
+                                                    End Sub)
         AddHandler MaintenanceChecks.RequestTaskCreated, Sub(type, e) ShowPage(pageTypes.FirstOrDefault(Function(p) p.Key Is type).Value)
         AddHandler Shown, Sub() MaintenanceChecks.StartBackground()
     End Sub
