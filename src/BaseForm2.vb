@@ -7,18 +7,18 @@ Public Class BaseForm2
     Inherits UserControl
 
     ''' <summary>Raised when the focus enters the page.</summary>
-    Public Event a As EventHandler
+    Public Event FocusEntered As EventHandler
     ''' <summary>Raised when the page is opened or closed (its height changed).</summary>
-    Public Event b As EventHandler
+    Public Event OpenedOrClosed As EventHandler
     ''' <summary>Raised when Escape is pressed in the page.</summary>
-    Public Event c As EventHandler
+    Public Event EscapePressed As EventHandler
     ''' <summary>Raised when the focus leaves the page.</summary>
-    Public Event d As EventHandler
+    Public Event FocusLeft As EventHandler
 
     Public ReadOnly TopBanner As New Label()
     Protected _actions As ActionItem()
     Private ReadOnly actionBar As New FlowLayoutPanel()
-    Private isOpen As Boolean = True
+    Private _isOpen As Boolean = True
     Private openHeight As Int32
 
     Public Sub New()
@@ -33,7 +33,7 @@ Public Class BaseForm2
         actionBar.WrapContents = False
         actionBar.Margin = Padding.Empty
         TopBanner.Controls.Add(actionBar)
-        AddHandler TopBanner.Click, Sub() If isOpen Then Close() Else o()
+        AddHandler TopBanner.Click, Sub() If _isOpen Then Close() Else Open()
         Controls.Add(TopBanner)
     End Sub
 
@@ -84,29 +84,29 @@ Public Class BaseForm2
     End Sub
 
     ''' <summary>Whether the page is open (not closed down to its header).</summary>
-    Public ReadOnly Property f As Boolean
+    Public ReadOnly Property IsOpen As Boolean
         Get
-            Return isOpen
+            Return _isOpen
         End Get
     End Property
 
     ''' <summary>Opens the page to its full height.</summary>
-    Public Sub o()
-        If isOpen Then Return
-        isOpen = True
+    Public Sub Open()
+        If _isOpen Then Return
+        _isOpen = True
         Height = openHeight
-        RaiseEvent b(Me, EventArgs.Empty)
+        RaiseEvent OpenedOrClosed(Me, EventArgs.Empty)
     End Sub
 
     Private Sub Close()
-        isOpen = False
+        _isOpen = False
         openHeight = Height
         Height = TopBanner.Height
-        RaiseEvent b(Me, EventArgs.Empty)
+        RaiseEvent OpenedOrClosed(Me, EventArgs.Empty)
     End Sub
 
     ''' <summary>Redraws the page and its controls.</summary>
-    Public Sub v()
+    Public Sub Redraw()
         Invalidate(True)
     End Sub
 
@@ -117,16 +117,16 @@ Public Class BaseForm2
 
     Protected Overrides Sub OnEnter(e As EventArgs)
         MyBase.OnEnter(e)
-        RaiseEvent a(Me, e)
+        RaiseEvent FocusEntered(Me, e)
     End Sub
 
     Protected Overrides Sub OnLeave(e As EventArgs)
         MyBase.OnLeave(e)
-        RaiseEvent d(Me, e)
+        RaiseEvent FocusLeft(Me, e)
     End Sub
 
     Protected Overrides Function ProcessCmdKey(ByRef msg As Message, keyData As Keys) As Boolean
-        If keyData = Keys.Escape Then RaiseEvent c(Me, EventArgs.Empty)
+        If keyData = Keys.Escape Then RaiseEvent EscapePressed(Me, EventArgs.Empty)
         Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
 

@@ -124,7 +124,7 @@ Public Class ContainerPanel
                 GFI.Size = New Size(Width, GFI.Size.Height)
                 GFI.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right
             Next
-            If children.Count = 1 AndAlso children(0).f Then
+            If children.Count = 1 AndAlso children(0).IsOpen Then
                 children(0).Dock = DockStyle.Fill
             End If
         End If
@@ -138,13 +138,13 @@ Public Class ContainerPanel
         Next
 
         For Each GFI As BaseForm2 In children
-            AddHandler GFI.a, AddressOf Child_Entered
-            AddHandler GFI.b, AddressOf Child_Expanded
+            AddHandler GFI.FocusEntered, AddressOf Child_Entered
+            AddHandler GFI.OpenedOrClosed, AddressOf Child_Expanded
         Next
 
         For Each GFI As BaseForm2 In children
-            AddHandler GFI.d, AddressOf Child_Left
-            AddHandler GFI.c, AddressOf Child_Cancelled
+            AddHandler GFI.FocusLeft, AddressOf Child_Left
+            AddHandler GFI.EscapePressed, AddressOf Child_Cancelled
         Next
     End Sub
 
@@ -180,7 +180,7 @@ Public Class ContainerPanel
         RaiseEvent ChildLeft(sender, New jb())
         IsActive = False
         For Each GFI As BaseForm2 In children
-            GFI.v()
+            GFI.Redraw()
         Next
     End Sub
 
@@ -199,8 +199,8 @@ Public Class ContainerPanel
 
     Private Sub ActivateChildren()
         For Each GFI As BaseForm2 In children
-            If Not GFI.f Then
-                GFI.o()
+            If Not GFI.IsOpen Then
+                GFI.Open()
             End If
         Next
     End Sub
