@@ -7,11 +7,11 @@ Public NotInheritable Class AppFlags
     Public Shared ReadOnly BackColor As Color = Color.White
     Public Shared ReadOnly TextColor As Color = Color.Black
     ''' <summary>Colour of the sensor readings.</summary>
-    Public Shared ReadOnly x As Color = Color.Black
+    Public Shared ReadOnly ReadingColor As Color = Color.Black
     ''' <summary>Back colour of a page's header.</summary>
-    Public Shared ReadOnly y As Color = Color.SteelBlue
+    Public Shared ReadOnly HeaderBackColor As Color = Color.SteelBlue
     ''' <summary>Fore colour of a page's header.</summary>
-    Public Shared ReadOnly z As Color = Color.White
+    Public Shared ReadOnly HeaderForeColor As Color = Color.White
     ''' <summary>Show temperatures in Fahrenheit first.</summary>
     Public Shared ReadOnly s As Boolean = False
     Public Shared ReadOnly DontOperate As Boolean = False

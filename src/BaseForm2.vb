@@ -24,8 +24,8 @@ Public Class BaseForm2
     Public Sub New()
         TopBanner.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right
         TopBanner.Size = New Size(Width, 18)
-        TopBanner.BackColor = AppFlags.y
-        TopBanner.ForeColor = AppFlags.z
+        TopBanner.BackColor = AppFlags.HeaderBackColor
+        TopBanner.ForeColor = AppFlags.HeaderForeColor
         TopBanner.Font = New Font(Font, FontStyle.Bold)
         TopBanner.TextAlign = ContentAlignment.MiddleLeft
         actionBar.Dock = DockStyle.Right

@@ -40,8 +40,8 @@ Public Class ContainerPanel
     Public Sub New()
         Try
             InitializeComponent()
-            HeaderLabel.BackColor = AppFlags.y
-            HeaderLabel.ForeColor = AppFlags.z
+            HeaderLabel.BackColor = AppFlags.HeaderBackColor
+            HeaderLabel.ForeColor = AppFlags.HeaderForeColor
             AddHandler Paint, AddressOf Panel_Paint
             AutoScroll = True
 

@@ -11,9 +11,9 @@ Public Class ReadingRow
 
         InitializeComponent()
 
-        CurrentEdit.ForeColor = AppFlags.x
-        MinEdit.ForeColor = AppFlags.x
-        MaxEdit.ForeColor = AppFlags.x
+        CurrentEdit.ForeColor = AppFlags.ReadingColor
+        MinEdit.ForeColor = AppFlags.ReadingColor
+        MaxEdit.ForeColor = AppFlags.ReadingColor
 
         NameLabel.Text = Localizator.SG.Tr(StringDecoder.DecodeString("", 0), 1397)
         MinLabel.Text = Localizator.SG.Tr(StringDecoder.DecodeString("", 7), 1398)
