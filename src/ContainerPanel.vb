@@ -10,7 +10,7 @@ Public Class ContainerPanel
     Private Shared ReadOnly CornerImageHeight As Int32
     Private Shared ReadOnly CornerImageWidth As Int32
 
-    Public Event ChildLeft As EventHandler(Of jb)
+    Public Event ChildLeft As EventHandler(Of ChildLeftEventArgs)
     Private autoLoadOnceValue As Boolean
     Private restoreOnActivateValue As Boolean
     Private isActiveValue As Boolean
@@ -177,7 +177,7 @@ Public Class ContainerPanel
     End Sub
 
     Private Sub Child_Left(ByVal sender As Object, ByVal e As EventArgs)
-        RaiseEvent ChildLeft(sender, New jb())
+        RaiseEvent ChildLeft(sender, New ChildLeftEventArgs())
         IsActive = False
         For Each GFI As BaseForm2 In children
             GFI.Redraw()

@@ -1,4 +1,4 @@
 ''' <summary>The arguments of ContainerPanel.ChildLeft.</summary>
-Public Class jb
+Public Class ChildLeftEventArgs
     Inherits EventArgs
 End Class
