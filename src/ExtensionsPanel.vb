@@ -71,7 +71,7 @@ Public Class ExtensionsPanel
 
         If AssocListView.SelectedItems(0).SubItems(4).Text = "" Then
             If Not ShellExtensionRegistry.SetIconValue(AssocListView.SelectedItems(0).SubItems(3).Text, AssocListView.SelectedItems(0).SubItems(2).Text) Then
-                MessageBoxHelper.TaskMsg(Localizator.SG.Tr("Ошибка изменения расширения", 1609))
+                MessageBoxHelper.ShowInfo(Localizator.SG.Tr("Ошибка изменения расширения", 1609))
                 Exit Sub
             Else
                 AssocListView.SelectedItems(0).SubItems(4).Text = AssocListView.SelectedItems(0).SubItems(2).Text
@@ -105,7 +105,7 @@ Public Class ExtensionsPanel
 
         Catch ex As Exception
             ErrorLogger.Log(ex)
-            MessageBoxHelper.TaskMsg(Localizator.SG.Tr("Ошибка изменения расширения", 1609))
+            MessageBoxHelper.ShowInfo(Localizator.SG.Tr("Ошибка изменения расширения", 1609))
         End Try
 
 

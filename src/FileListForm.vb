@@ -135,7 +135,7 @@ Partial Public Class FileListForm
                 Dim strArray As List(Of String) = New List(Of String)()
 
                 If Not IO.File.Exists(Path) Then
-                    MessageBoxHelper.d(String.Format(SG.Tr(StringDecoder.DecodeString("", 1), 1214), Path))
+                    MessageBoxHelper.ShowError(String.Format(SG.Tr(StringDecoder.DecodeString("", 1), 1214), Path))
                     Exit Sub
                 End If
 
@@ -187,7 +187,7 @@ Partial Public Class FileListForm
 
             Dim lvi As ListViewItem = my._items(CInt(Me.viewTblGridView.GetSelectedRows.GetValue(0)))
 
-            If MessageBoxHelper.b(String.Format(SG.Tr(StringDecoder.DecodeString("", 7), 1216), itemName)) = DialogResult.Yes Then
+            If MessageBoxHelper.AskYesNo(String.Format(SG.Tr(StringDecoder.DecodeString("", 7), 1216), itemName)) = DialogResult.Yes Then
 
                 Try
                     Cursor = Cursors.WaitCursor

@@ -2,17 +2,17 @@
 Public NotInheritable Class MessageBoxHelper
 
     ''' <summary>An information message.</summary>
-    Public Shared Sub TaskMsg(text As String)
+    Public Shared Sub ShowInfo(text As String)
         MessageBox.Show(text, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
     ''' <summary>An error message.</summary>
-    Public Shared Sub d(text As String)
+    Public Shared Sub ShowError(text As String)
         MessageBox.Show(text, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
     End Sub
 
     ''' <summary>A yes/no question.</summary>
-    Public Shared Function b(text As String) As DialogResult
+    Public Shared Function AskYesNo(text As String) As DialogResult
         Return MessageBox.Show(text, Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
     End Function
 

@@ -21,7 +21,7 @@ Partial Public Class OptionsPanel
             Me.cxListBox1.Items.AddRange(entries.ToArray())
         Catch ex As Exception
             ErrorLogger.Log(ex)
-            MessageBoxHelper.d(ex.Message)
+            MessageBoxHelper.ShowError(ex.Message)
         End Try
     End Sub
 
