@@ -11,17 +11,17 @@ Public Class ContainerPanel
     Private Shared ReadOnly CornerImageWidth As Int32
 
     Public Event ChildLeft As EventHandler(Of ChildLeftEventArgs)
-    Private autoLoadOnceValue As Boolean
+    Private isLoadingValue As Boolean
     Private restoreOnActivateValue As Boolean
     Private isActiveValue As Boolean
-    Private hasLoadOnceValue As Boolean
+    Private hasLoadedValue As Boolean
 
-    Public Property AutoLoadOnce As Boolean Implements IContentPage.IsLoading
+    Public Property IsLoading As Boolean Implements IContentPage.IsLoading
         Get
-            Return autoLoadOnceValue
+            Return isLoadingValue
         End Get
         Set(Value As Boolean)
-            autoLoadOnceValue = Value
+            isLoadingValue = Value
         End Set
     End Property
 
@@ -60,7 +60,7 @@ Public Class ContainerPanel
         Me.New()
 
         Try
-            Me.Element = caption
+            Me.HeaderText = caption
             ErrorLogger.Log(Localizator.SG.Tr(StringDecoder.DecodeString("", 6), 1189) & caption)
             SetChildren(items)
         Catch ex As Exception
@@ -75,8 +75,8 @@ Public Class ContainerPanel
         Try
             children = New List(Of BaseForm2)
             If items IsNot Nothing Then
-                For Each GFI As BaseForm2 In items
-                    children.Add(GFI)
+                For Each child As BaseForm2 In items
+                    children.Add(child)
                 Next
             End If
 
@@ -87,7 +87,7 @@ Public Class ContainerPanel
         End Try
     End Sub
 
-    Public Property Element As String
+    Public Property HeaderText As String
         Get
             Return HeaderLabel.Text
         End Get
@@ -105,8 +105,8 @@ Public Class ContainerPanel
 
     Public Sub SetChildren(ParamArray items As BaseForm2())
         children = New List(Of BaseForm2)
-        For Each GFI As BaseForm2 In items
-            children.Add(GFI)
+        For Each child As BaseForm2 In items
+            children.Add(child)
         Next
 
         AttachChildren()
@@ -118,11 +118,11 @@ Public Class ContainerPanel
         HeaderLabel.Width = Width - 1
 
         If children IsNot Nothing Then
-            For Each GFI As BaseForm2 In children
-                GFI.Location = NextLocation
-                NextLocation = New Point(NextLocation.X, NextLocation.Y + GFI.Size.Height + 2)
-                GFI.Size = New Size(Width, GFI.Size.Height)
-                GFI.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right
+            For Each child As BaseForm2 In children
+                child.Location = NextLocation
+                NextLocation = New Point(NextLocation.X, NextLocation.Y + child.Size.Height + ChildSpacing)
+                child.Size = New Size(Width, child.Size.Height)
+                child.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right
             Next
             If children.Count = 1 AndAlso children(0).IsOpen Then
                 children(0).Dock = DockStyle.Fill
@@ -133,18 +133,18 @@ Public Class ContainerPanel
     Private Sub AttachChildren()
         ResizeControls()
 
-        For Each GFI As BaseForm2 In children
-            Controls.Add(GFI)
+        For Each child As BaseForm2 In children
+            Controls.Add(child)
         Next
 
-        For Each GFI As BaseForm2 In children
-            AddHandler GFI.FocusEntered, AddressOf Child_Entered
-            AddHandler GFI.OpenedOrClosed, AddressOf Child_Expanded
+        For Each child As BaseForm2 In children
+            AddHandler child.FocusEntered, AddressOf Child_Entered
+            AddHandler child.OpenedOrClosed, AddressOf Child_OpenedOrClosed
         Next
 
-        For Each GFI As BaseForm2 In children
-            AddHandler GFI.FocusLeft, AddressOf Child_Left
-            AddHandler GFI.EscapePressed, AddressOf Child_Cancelled
+        For Each child As BaseForm2 In children
+            AddHandler child.FocusLeft, AddressOf Child_Left
+            AddHandler child.EscapePressed, AddressOf Child_EscapePressed
         Next
     End Sub
 
@@ -155,23 +155,22 @@ Public Class ContainerPanel
 
     Private Sub ShiftFollowing(ByVal changed As BaseForm2)
         Dim X As Int32
-        Dim obj1 As BaseForm2
+        Dim previous As BaseForm2
         Dim Y As Int32
-        For Each obj As BaseForm2 In children
-            If children.IndexOf(obj) > children.IndexOf(changed) Then
-                Dim loc As Point = obj.Location
-                X = loc.X
-                obj1 = children(children.IndexOf(obj) - 1)
-                Y = obj1.Location.Y + obj1.Size.Height
-                obj.Location = New Point(X, Y + 2)
+        For Each child As BaseForm2 In children
+            If children.IndexOf(child) > children.IndexOf(changed) Then
+                X = child.Location.X
+                previous = children(children.IndexOf(child) - 1)
+                Y = previous.Location.Y + previous.Size.Height
+                child.Location = New Point(X, Y + ChildSpacing)
             End If
         Next
     End Sub
 
-    Private Sub Child_Expanded(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Child_OpenedOrClosed(ByVal sender As Object, ByVal e As EventArgs)
         IsActive = True
         If RestoreOnActivate Then
-            ActivateChildren()
+            OpenClosedChildren()
         End If
         ShiftFollowing(CType(sender, BaseForm2))
     End Sub
@@ -179,12 +178,12 @@ Public Class ContainerPanel
     Private Sub Child_Left(ByVal sender As Object, ByVal e As EventArgs)
         RaiseEvent ChildLeft(sender, New ChildLeftEventArgs())
         IsActive = False
-        For Each GFI As BaseForm2 In children
-            GFI.Redraw()
+        For Each child As BaseForm2 In children
+            child.Redraw()
         Next
     End Sub
 
-    Private Sub Child_Cancelled(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Child_EscapePressed(ByVal sender As Object, ByVal e As EventArgs)
         IsActive = False
     End Sub
 
@@ -197,10 +196,10 @@ Public Class ContainerPanel
         End Set
     End Property
 
-    Private Sub ActivateChildren()
-        For Each GFI As BaseForm2 In children
-            If Not GFI.IsOpen Then
-                GFI.Open()
+    Private Sub OpenClosedChildren()
+        For Each child As BaseForm2 In children
+            If Not child.IsOpen Then
+                child.Open()
             End If
         Next
     End Sub
@@ -226,33 +225,33 @@ Public Class ContainerPanel
         e.Graphics.DrawImage(CornerImage, Width - CornerImageWidth, Height - CornerImageHeight)
     End Sub
 
-    Public Property HasLoadOnce As Boolean
+    Public Property HasLoaded As Boolean
         Get
-            Return hasLoadOnceValue
+            Return hasLoadedValue
         End Get
         Set(Value As Boolean)
-            hasLoadOnceValue = Value
+            hasLoadedValue = Value
         End Set
     End Property
 
-    Public Overridable Sub ExpandChildren() Implements IContentPage.LoadContent
-        If HasLoadOnce Then Return
+    Public Overridable Sub LoadChildren() Implements IContentPage.LoadContent
+        If HasLoaded Then Return
 
         Dim page As IContentPage
-        For Each GFI As BaseForm2 In children
-            page = TryCast(GFI, IContentPage)
+        For Each child As BaseForm2 In children
+            page = TryCast(child, IContentPage)
             If page IsNot Nothing AndAlso Not page.IsLoading Then
                 page.LoadContent()
                 page.IsLoading = True
             End If
         Next
 
-        HasLoadOnce = True
+        HasLoaded = True
     End Sub
 
     Public Sub RefreshChildren()
-        For Each GFI As BaseForm2 In children
-            RefreshTree(GFI)
+        For Each child As BaseForm2 In children
+            RefreshTree(child)
         Next
     End Sub
 

@@ -7,14 +7,14 @@ Public Class SensorPanelHost
     Public Sub New(data As ReportData)
         MyBase.New()
 
-        Element = Localizator.SG.Tr(StringDecoder.DecodeString("", 4), 1043)
+        HeaderText = Localizator.SG.Tr(StringDecoder.DecodeString("", 4), 1043)
 
         Dim chipsets(0) As BaseForm2
         itemPanel = New GroupedItemPanel(data)
         chipsets(0) = itemPanel
         SetChildren(chipsets)
 
-        HasLoadOnce = False
+        HasLoaded = False
     End Sub
 
     Public Sub New(reader As SensorReader)
