@@ -122,7 +122,7 @@ Public Class AboutForm
     ''' <param name="e">Not used.</param>
     Private Shared Sub VisitWebSite(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs)
         Try
-            Process.Start(Resources.WHOMEWITHTHELASTRABBIT, Resources.SiteAddress)
+            Process.Start(Resources.WebAddressOpener, Resources.SiteAddress)
         Catch exc As Exception
             ErrorLogger.Log(exc)
         End Try

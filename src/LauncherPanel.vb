@@ -14,7 +14,7 @@ Public Class LauncherPanel
         Me.btnSite.Program = New Launcher(String.Format(Resources.ScientificWorldUrl, Resources.Version1, Resources.Version1))
 
         Try
-            Me.btnMore.Program = ProcessLauncher.Create(Environment.SystemDirectory & Resources.Utility, Localizator.SG.Tr(Resources.SystemInformerName, 1375), "", Localizator.SG.Tr(Resources.SystemInformerName, 1376), False)
+            Me.btnMore.Program = ProcessLauncher.Create(Environment.SystemDirectory & Resources.SystemInformationFile, Localizator.SG.Tr(Resources.SystemInformerName, 1375), "", Localizator.SG.Tr(Resources.SystemInformerName, 1376), False)
         Catch
             Me.btnMore.Visible = False
         End Try

@@ -32,10 +32,10 @@ Public NotInheritable Class Resources
     Public Const AboutFormRegisterLink As String = "https://example.com/register?version={0}"
     Public Const ScientificWorldUrl As String = "https://example.com/?version={0}&from={1}"
     ''' <summary>The program that opens web addresses.</summary>
-    Public Shared ReadOnly WHOMEWITHTHELASTRABBIT As String = If(Environment.OSVersion.Platform = PlatformID.Unix, "xdg-open", "explorer.exe")
+    Public Shared ReadOnly WebAddressOpener As String = If(Environment.OSVersion.Platform = PlatformID.Unix, "xdg-open", "explorer.exe")
     Public Const HiddenTweakEnable As String = "Enable hidden tweaks"
     ''' <summary>The System Information program, under the system folder.</summary>
-    Public Const Utility As String = "\msinfo32.exe"
+    Public Const SystemInformationFile As String = "\msinfo32.exe"
     Public Const SystemInformerName As String = "System Information"
 
 End Class
