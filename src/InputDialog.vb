@@ -14,13 +14,13 @@ Partial Public Class InputDialog
         InitializeComponent()
 
         ' Add any initialization after the InitializeComponent() call.
-        Call Me.iInitComponent()
+        Call Me.ApplyLocalization()
 
     End Sub
 
     ' Initialize component.
     '================================================================================================================
-    Private Sub iInitComponent()
+    Private Sub ApplyLocalization()
         ' initialize localized values.
         Me.cmdOK.Text = Localizator.SG.Tr("", 1269)
         Me.cmdCancel.Text = Localizator.SG.Tr("", 1016)
