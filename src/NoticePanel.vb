@@ -11,10 +11,10 @@ Public Class NoticePanel
     Public Event CloseRequested As EventHandler
     Public Event ActionInvoked As EventHandler
 
-    Sub New(ByVal task As Notice)
+    Sub New(ByVal notice As Notice)
         InitializeComponent()
         LocalizeControls()
-        Item = task
+        Item = notice
         OnResize(EventArgs.Empty)
     End Sub
 
@@ -24,19 +24,19 @@ Public Class NoticePanel
         gbMain.Text = SG.Tr(StringDecoder.DecodeString("", 8), 1852)
     End Sub
 
-    Dim proc As Notice
+    Dim shownNotice As Notice
     Public Property Item As Notice
         Get
-            Return proc
+            Return shownNotice
         End Get
         Set(ByVal value As Notice)
-            proc = value
-            gbMain.Text = proc.Title
-            lblMessage.Text = proc.Prompt
-            btnHide.Visible = proc.Cancellable
-            If Not proc.Cancellable Then btnAction.Left = btnHide.Right - btnAction.Width
-            btnAction.Text = proc.ActionName
-            If proc.Action Is Nothing AndAlso proc.ActionWithParameters Is Nothing Then
+            shownNotice = value
+            gbMain.Text = shownNotice.Title
+            lblMessage.Text = shownNotice.Prompt
+            btnHide.Visible = shownNotice.Cancellable
+            If Not shownNotice.Cancellable Then btnAction.Left = btnHide.Right - btnAction.Width
+            btnAction.Text = shownNotice.ActionName
+            If shownNotice.Action Is Nothing AndAlso shownNotice.ActionWithParameters Is Nothing Then
                 btnAction.Visible = False
                 btnHide.Visible = True
             End If
@@ -46,7 +46,7 @@ Public Class NoticePanel
 
     Private ReadOnly Property SeverityColor As Color
         Get
-            Select Case proc.Severity
+            Select Case shownNotice.Severity
                 Case NoticeSeverity.Debug : Return Color.LightBlue
                 Case NoticeSeverity.Info : Return Color.Navy
                 Case NoticeSeverity.Informational : Return Color.Navy
