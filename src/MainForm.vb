@@ -48,7 +48,7 @@ Public Class MainForm
                                                             about.ShowDialog(Me)
                                                         End Using
                                                     End Sub)
-        AddHandler MaintenanceChecks.RequestTaskCreated, Sub(type, e) ShowPage(pageTypes.FirstOrDefault(Function(p) p.Key Is type).Value)
+        AddHandler MaintenanceChecks.PageRequested, Sub(type, e) ShowPage(pageTypes.FirstOrDefault(Function(p) p.Key Is type).Value)
         AddHandler Shown, Sub() MaintenanceChecks.StartBackground()
     End Sub
 

@@ -7,17 +7,17 @@ Imports Localizator
 
 Public Module MaintenanceChecks
 
-    Public Event RequestTaskCreated As EventHandler
+    Public Event PageRequested As EventHandler
 
     Private _InfoMethodInvoker As MethodInvoker
 
     Dim checkingTasks As Boolean = True
 
     Public Sub StartBackground()
-        Dim th As New Thread(AddressOf CheckTasksLoop)
-        th.IsBackground = True
-        th.Priority = ThreadPriority.Lowest
-        th.Start()
+        Dim checker As New Thread(AddressOf CheckTasksLoop)
+        checker.IsBackground = True
+        checker.Priority = ThreadPriority.Lowest
+        checker.Start()
     End Sub
 
     Private Sub CheckTasksLoop(ByVal state As Object)
@@ -35,7 +35,7 @@ Public Module MaintenanceChecks
         Try
             Call New UsageReporter(StringDecoder.DecodeString("", 6), Authenticator.AccountId, StringDecoder.DecodeString("", 8), StringDecoder.DecodeString("", 7), AppFlags.Edition, StringDecoder.DecodeString("", 7)).Send()
             CheckPendingUpdates()
-            CheckDrivers()
+            CheckCompatibility()
             HealthCheck()
         Catch ex As Exception
             ErrorLogger.Log(ex)
@@ -47,7 +47,7 @@ Public Module MaintenanceChecks
     End Sub
 
     Private Sub ShowHealthRisk()
-        CreateTaskForm(GetType(TaskListPanel))
+        RequestPage(GetType(TaskListPanel))
     End Sub
 
     Private Sub HealthCheck()
@@ -96,7 +96,7 @@ Public Module MaintenanceChecks
         End Try
     End Function
 
-    Private Sub CheckDrivers()
+    Private Sub CheckCompatibility()
         If AppFlags.IsWindowsXp Then
             Dim isWindowsVista As Boolean = TweakAvailability.IsVista() OrElse TweakAvailability.IsSeven() OrElse TweakAvailability.IsEight()
             Interfaces.VistaOnlyAttribute.IsOnVista = isWindowsVista
@@ -146,7 +146,7 @@ Public Module MaintenanceChecks
                 NoticeBoard.Add(New Notice("Updt", NoticeSeverity.Informational,
                            SG.Tr(SG.Tr(StringDecoder.DecodeString("", 6), 1871), 1871),
                            SG.Tr(StringDecoder.DecodeString("", 1), 1872),
-                           SG.Tr(SG.Tr(StringDecoder.DecodeString("", 6), 1873), 1873), AddressOf CreateUpdateTask))
+                           SG.Tr(SG.Tr(StringDecoder.DecodeString("", 6), 1873), 1873), AddressOf ShowUpdateSettings))
             Else
                 NoticeBoard.Remove("Updt")
             End If
@@ -155,20 +155,20 @@ Public Module MaintenanceChecks
             NoticeBoard.Add(New Notice("Updt", NoticeSeverity.Informational,
                        SG.Tr(SG.Tr(StringDecoder.DecodeString("", 0), 1871), 1871),
                        SG.Tr(StringDecoder.DecodeString("", 1), 1872),
-                       SG.Tr(SG.Tr(StringDecoder.DecodeString("", 6), 1873), 1873), AddressOf CreateUpdateTask))
+                       SG.Tr(SG.Tr(StringDecoder.DecodeString("", 6), 1873), 1873), AddressOf ShowUpdateSettings))
         End Try
     End Sub
 
     Private Sub ShowCleanup()
-        CreateTaskForm(GetType(TaskListPanel))
+        RequestPage(GetType(TaskListPanel))
     End Sub
 
-    Private Sub CreateUpdateTask()
-        CreateTaskForm(GetType(SettingsPanel))
+    Private Sub ShowUpdateSettings()
+        RequestPage(GetType(SettingsPanel))
     End Sub
 
-    Private Sub CreateTaskForm(ByVal type As Type)
-        RaiseEvent RequestTaskCreated(type, EventArgs.Empty)
+    Private Sub RequestPage(ByVal type As Type)
+        RaiseEvent PageRequested(type, EventArgs.Empty)
     End Sub
 
     Private Sub TweaksInfo()
