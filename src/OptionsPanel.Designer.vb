@@ -11,16 +11,16 @@ Partial Class OptionsPanel
 
     Private components As System.ComponentModel.IContainer
 
-    Private cxButton1 As System.Windows.Forms.LinkLabel
-    Private cxButton2 As System.Windows.Forms.LinkLabel
-    Private cxButton3 As System.Windows.Forms.LinkLabel
-    Private cxListBox1 As System.Windows.Forms.ListBox
+    Private lnkDelete As System.Windows.Forms.LinkLabel
+    Private lnkScan As System.Windows.Forms.LinkLabel
+    Private lnkAbout As System.Windows.Forms.LinkLabel
+    Private lstEntries As System.Windows.Forms.ListBox
 
     Private Sub InitializeComponent()
-        Me.cxButton1 = New System.Windows.Forms.LinkLabel()
-        Me.cxButton2 = New System.Windows.Forms.LinkLabel()
-        Me.cxButton3 = New System.Windows.Forms.LinkLabel()
-        Me.cxListBox1 = New System.Windows.Forms.ListBox()
+        Me.lnkDelete = New System.Windows.Forms.LinkLabel()
+        Me.lnkScan = New System.Windows.Forms.LinkLabel()
+        Me.lnkAbout = New System.Windows.Forms.LinkLabel()
+        Me.lstEntries = New System.Windows.Forms.ListBox()
         Me.SuspendLayout()
         '
         'TopBanner
@@ -29,60 +29,60 @@ Partial Class OptionsPanel
         Me.TopBanner.Size = New System.Drawing.Size(528, 18)
         Me.TopBanner.Text = Localizator.SG.Tr(Localizator.SG.Tr("DeviceManager", 1751, New Object() {}), 1751, New Object() {})
         '
-        'cxButton1
+        'lnkDelete
         '
-        Me.cxButton1.AutoSize = True
-        Me.cxButton1.Location = New System.Drawing.Point(18, 33)
-        Me.cxButton1.Name = "cxButton1"
-        Me.cxButton1.Size = New System.Drawing.Size(41, 13)
-        Me.cxButton1.TabIndex = 6
-        Me.cxButton1.TabStop = True
-        Me.cxButton1.Text = Localizator.SG.Tr("Delete", 1589, New Object() {})
+        Me.lnkDelete.AutoSize = True
+        Me.lnkDelete.Location = New System.Drawing.Point(18, 33)
+        Me.lnkDelete.Name = "lnkDelete"
+        Me.lnkDelete.Size = New System.Drawing.Size(41, 13)
+        Me.lnkDelete.TabIndex = 6
+        Me.lnkDelete.TabStop = True
+        Me.lnkDelete.Text = Localizator.SG.Tr("Delete", 1589, New Object() {})
         '
-        'cxButton2
+        'lnkScan
         '
-        Me.cxButton2.AutoSize = True
-        Me.cxButton2.Location = New System.Drawing.Point(107, 33)
-        Me.cxButton2.Name = "cxButton2"
-        Me.cxButton2.Size = New System.Drawing.Size(43, 13)
-        Me.cxButton2.TabIndex = 7
-        Me.cxButton2.TabStop = True
-        Me.cxButton2.Text = Localizator.SG.Tr("Scan", 1298, New Object() {})
+        Me.lnkScan.AutoSize = True
+        Me.lnkScan.Location = New System.Drawing.Point(107, 33)
+        Me.lnkScan.Name = "lnkScan"
+        Me.lnkScan.Size = New System.Drawing.Size(43, 13)
+        Me.lnkScan.TabIndex = 7
+        Me.lnkScan.TabStop = True
+        Me.lnkScan.Text = Localizator.SG.Tr("Scan", 1298, New Object() {})
         '
-        'cxButton3
+        'lnkAbout
         '
-        Me.cxButton3.AutoSize = True
-        Me.cxButton3.Location = New System.Drawing.Point(396, 33)
-        Me.cxButton3.Name = "cxButton3"
-        Me.cxButton3.Size = New System.Drawing.Size(55, 13)
-        Me.cxButton3.TabIndex = 8
-        Me.cxButton3.TabStop = True
-        Me.cxButton3.Text = "About"
+        Me.lnkAbout.AutoSize = True
+        Me.lnkAbout.Location = New System.Drawing.Point(396, 33)
+        Me.lnkAbout.Name = "lnkAbout"
+        Me.lnkAbout.Size = New System.Drawing.Size(55, 13)
+        Me.lnkAbout.TabIndex = 8
+        Me.lnkAbout.TabStop = True
+        Me.lnkAbout.Text = "About"
         '
-        'cxListBox1
+        'lstEntries
         '
-        Me.cxListBox1.BackColor = System.Drawing.Color.FromArgb(CType(CType(48, Byte), Integer), CType(CType(60, Byte), Integer), CType(CType(84, Byte), Integer))
-        Me.cxListBox1.FormattingEnabled = True
-        Me.cxListBox1.Items.AddRange(New Object() {"Name", "Manufacturer", "Description", "Version", "Status", "Type", StringDecoder.DecodeString("", 7), StringDecoder.DecodeString("", 5), StringDecoder.DecodeString("", 5), StringDecoder.DecodeString("", 1), StringDecoder.DecodeString("", 1), StringDecoder.DecodeString("", 0), StringDecoder.DecodeString("", 3), StringDecoder.DecodeString("", 5), StringDecoder.DecodeString("", 3), StringDecoder.DecodeString("", 7)})
-        Me.cxListBox1.Location = New System.Drawing.Point(151, 177)
-        Me.cxListBox1.Name = "cxListBox1"
-        Me.cxListBox1.Size = New System.Drawing.Size(120, 95)
-        Me.cxListBox1.TabIndex = 9
+        Me.lstEntries.BackColor = System.Drawing.Color.FromArgb(CType(CType(48, Byte), Integer), CType(CType(60, Byte), Integer), CType(CType(84, Byte), Integer))
+        Me.lstEntries.FormattingEnabled = True
+        Me.lstEntries.Items.AddRange(New Object() {"Name", "Manufacturer", "Description", "Version", "Status", "Type", StringDecoder.DecodeString("", 7), StringDecoder.DecodeString("", 5), StringDecoder.DecodeString("", 5), StringDecoder.DecodeString("", 1), StringDecoder.DecodeString("", 1), StringDecoder.DecodeString("", 0), StringDecoder.DecodeString("", 3), StringDecoder.DecodeString("", 5), StringDecoder.DecodeString("", 3), StringDecoder.DecodeString("", 7)})
+        Me.lstEntries.Location = New System.Drawing.Point(151, 177)
+        Me.lstEntries.Name = "lstEntries"
+        Me.lstEntries.Size = New System.Drawing.Size(120, 95)
+        Me.lstEntries.TabIndex = 9
         '
         'OptionsPanel
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         MyBase.Caption = Localizator.SG.Tr(Localizator.SG.Tr("DeviceManager", 1751, New Object() {}), 1751, New Object() {})
-        Me.Controls.Add(Me.cxListBox1)
-        Me.Controls.Add(Me.cxButton1)
-        Me.Controls.Add(Me.cxButton3)
-        Me.Controls.Add(Me.cxButton2)
+        Me.Controls.Add(Me.lstEntries)
+        Me.Controls.Add(Me.lnkDelete)
+        Me.Controls.Add(Me.lnkAbout)
+        Me.Controls.Add(Me.lnkScan)
         Me.Name = "OptionsPanel"
         Me.Size = New System.Drawing.Size(526, 397)
-        Me.Controls.SetChildIndex(Me.cxButton2, 0)
-        Me.Controls.SetChildIndex(Me.cxButton3, 0)
-        Me.Controls.SetChildIndex(Me.cxButton1, 0)
-        Me.Controls.SetChildIndex(Me.cxListBox1, 0)
+        Me.Controls.SetChildIndex(Me.lnkScan, 0)
+        Me.Controls.SetChildIndex(Me.lnkAbout, 0)
+        Me.Controls.SetChildIndex(Me.lnkDelete, 0)
+        Me.Controls.SetChildIndex(Me.lstEntries, 0)
         Me.Controls.SetChildIndex(Me.TopBanner, 0)
         Me.ResumeLayout(False)
         Me.PerformLayout()

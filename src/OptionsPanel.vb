@@ -4,21 +4,21 @@ Partial Public Class OptionsPanel
     Public Sub New()
         Me.InitializeComponent()
         Me.ApplyLocalizedText()
-        AddHandler Me.cxButton1.LinkClicked, AddressOf Me.DeleteEntry
-        AddHandler Me.cxButton2.LinkClicked, AddressOf Me.ScanDevices
-        AddHandler Me.cxButton3.LinkClicked, AddressOf Me.ShowAbout
+        AddHandler Me.lnkDelete.LinkClicked, AddressOf Me.DeleteEntry
+        AddHandler Me.lnkScan.LinkClicked, AddressOf Me.ScanDevices
+        AddHandler Me.lnkAbout.LinkClicked, AddressOf Me.ShowAbout
     End Sub
 
     Private Sub DeleteEntry(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs)
-        If Me.cxListBox1.SelectedIndex >= 0 Then Me.cxListBox1.Items.RemoveAt(Me.cxListBox1.SelectedIndex)
+        If Me.lstEntries.SelectedIndex >= 0 Then Me.lstEntries.Items.RemoveAt(Me.lstEntries.SelectedIndex)
     End Sub
 
     ' Lists the devices of the class named by the chosen entry.
     Private Sub ScanDevices(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs)
         Try
-            Dim entries As ArrayList = SystemHelper.GetDeviceEntries(CStr(Me.cxListBox1.SelectedItem))
-            Me.cxListBox1.Items.Clear()
-            Me.cxListBox1.Items.AddRange(entries.ToArray())
+            Dim entries As ArrayList = SystemHelper.GetDeviceEntries(CStr(Me.lstEntries.SelectedItem))
+            Me.lstEntries.Items.Clear()
+            Me.lstEntries.Items.AddRange(entries.ToArray())
         Catch ex As Exception
             ErrorLogger.Log(ex)
             MessageBoxHelper.ShowError(ex.Message)
@@ -33,8 +33,8 @@ Partial Public Class OptionsPanel
 
     Public Sub ApplyLocalizedText()
         Me.TopBanner.Text = Localizator.SG.Tr(Localizator.SG.Tr("DeviceManager", 1751, New Object() {}), 1751, New Object() {})
-        Me.cxButton1.Text = Localizator.SG.Tr("Delete", 1589, New Object() {})
-        Me.cxButton2.Text = Localizator.SG.Tr("Scan", 1298, New Object() {})
+        Me.lnkDelete.Text = Localizator.SG.Tr("Delete", 1589, New Object() {})
+        Me.lnkScan.Text = Localizator.SG.Tr("Scan", 1298, New Object() {})
         MyBase.Caption = Localizator.SG.Tr(Localizator.SG.Tr("DeviceManager", 1751, New Object() {}), 1751, New Object() {})
     End Sub
 
