@@ -5,7 +5,7 @@ Partial Class SettingsPanel
     '============================================================================================================
     Private components As System.ComponentModel.IContainer
     Private grpScripts As System.Windows.Forms.GroupBox
-    Private GroupBox1 As System.Windows.Forms.GroupBox
+    Private grpTroubleshooting As System.Windows.Forms.GroupBox
 
     ' clean up the forms code.
     '============================================================================================================
@@ -23,7 +23,7 @@ Partial Class SettingsPanel
     '================================================================================================================
     Private Sub InitializeComponent()
         Me.grpScripts = New System.Windows.Forms.GroupBox
-        Me.GroupBox1 = New System.Windows.Forms.GroupBox
+        Me.grpTroubleshooting = New System.Windows.Forms.GroupBox
         Me.SuspendLayout()
         '
         'TopBanner
@@ -40,24 +40,24 @@ Partial Class SettingsPanel
         Me.grpScripts.TabStop = False
         Me.grpScripts.Text = "Run scripts after installation"
         '
-        'GroupBox1
+        'grpTroubleshooting
         '
-        Me.GroupBox1.Location = New System.Drawing.Point(3, 225)
-        Me.GroupBox1.Name = "GroupBox1"
-        Me.GroupBox1.Size = New System.Drawing.Size(518, 169)
-        Me.GroupBox1.TabIndex = 7
-        Me.GroupBox1.TabStop = False
-        Me.GroupBox1.Text = "Troubleshooting"
+        Me.grpTroubleshooting.Location = New System.Drawing.Point(3, 225)
+        Me.grpTroubleshooting.Name = "grpTroubleshooting"
+        Me.grpTroubleshooting.Size = New System.Drawing.Size(518, 169)
+        Me.grpTroubleshooting.TabIndex = 7
+        Me.grpTroubleshooting.TabStop = False
+        Me.grpTroubleshooting.Text = "Troubleshooting"
         '
         'SettingsPanel
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.Text = Localizator.SG.Tr("", 1562)
         Me.Controls.Add(Me.grpScripts)
-        Me.Controls.Add(Me.GroupBox1)
+        Me.Controls.Add(Me.grpTroubleshooting)
         Me.Name = "grpScripts"
         Me.Size = New System.Drawing.Size(524, 397)
-        Me.Controls.SetChildIndex(Me.GroupBox1, 0)
+        Me.Controls.SetChildIndex(Me.grpTroubleshooting, 0)
         Me.Controls.SetChildIndex(Me.grpScripts, 0)
         Me.Controls.SetChildIndex(Me.TopBanner, 0)
         Me.ResumeLayout(False)
