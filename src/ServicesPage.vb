@@ -23,15 +23,15 @@ Public Class ServicesPage
         Next
         Dim menu As New ContextMenuStrip()
         menu.Items.Add("Refresh", Nothing, Sub() LoadContent())
-        menu.Items.Add("Start", Nothing, Sub() RunWmi(WmiErrorMapper.MethodKind.Primary, WmiErrorMapper.InvokeOption.OptionA))
-        menu.Items.Add("Stop", Nothing, Sub() RunWmi(WmiErrorMapper.MethodKind.Secondary, WmiErrorMapper.InvokeOption.OptionA))
-        menu.Items.Add("Pause", Nothing, Sub() RunWmi(WmiErrorMapper.MethodKind.Tertiary, WmiErrorMapper.InvokeOption.OptionA))
-        menu.Items.Add("Resume", Nothing, Sub() RunWmi(WmiErrorMapper.MethodKind.Quaternary, WmiErrorMapper.InvokeOption.OptionA))
+        menu.Items.Add("Start", Nothing, Sub() RunWmi(WmiErrorMapper.ServiceMethod.StartService, WmiErrorMapper.StartModeChange.None))
+        menu.Items.Add("Stop", Nothing, Sub() RunWmi(WmiErrorMapper.ServiceMethod.StopService, WmiErrorMapper.StartModeChange.None))
+        menu.Items.Add("Pause", Nothing, Sub() RunWmi(WmiErrorMapper.ServiceMethod.PauseService, WmiErrorMapper.StartModeChange.None))
+        menu.Items.Add("Resume", Nothing, Sub() RunWmi(WmiErrorMapper.ServiceMethod.ResumeService, WmiErrorMapper.StartModeChange.None))
         Dim modes As New ToolStripMenuItem("Start mode")
-        modes.DropDownItems.Add("Manual", Nothing, Sub() RunWmi(WmiErrorMapper.MethodKind.Primary, WmiErrorMapper.InvokeOption.OptionB))
-        modes.DropDownItems.Add("System", Nothing, Sub() RunWmi(WmiErrorMapper.MethodKind.Primary, WmiErrorMapper.InvokeOption.OptionC))
-        modes.DropDownItems.Add("Automatic", Nothing, Sub() RunWmi(WmiErrorMapper.MethodKind.Primary, WmiErrorMapper.InvokeOption.OptionD))
-        modes.DropDownItems.Add("Disabled", Nothing, Sub() RunWmi(WmiErrorMapper.MethodKind.Primary, WmiErrorMapper.InvokeOption.OptionE))
+        modes.DropDownItems.Add("Manual", Nothing, Sub() RunWmi(WmiErrorMapper.ServiceMethod.StartService, WmiErrorMapper.StartModeChange.Manual))
+        modes.DropDownItems.Add("System", Nothing, Sub() RunWmi(WmiErrorMapper.ServiceMethod.StartService, WmiErrorMapper.StartModeChange.System))
+        modes.DropDownItems.Add("Automatic", Nothing, Sub() RunWmi(WmiErrorMapper.ServiceMethod.StartService, WmiErrorMapper.StartModeChange.Automatic))
+        modes.DropDownItems.Add("Disabled", Nothing, Sub() RunWmi(WmiErrorMapper.ServiceMethod.StartService, WmiErrorMapper.StartModeChange.Disabled))
         menu.Items.Add(modes)
         menu.Items.Add("Stop and wait", Nothing, AddressOf StopAndWait)
         menu.Items.Add("List through WMI", Nothing, Sub() checker.Populate(serviceList, icons))
@@ -53,7 +53,7 @@ Public Class ServicesPage
         Return ServiceController.GetServices().FirstOrDefault(Function(s) s.DisplayName = serviceList.SelectedItems(0).Text)
     End Function
 
-    Private Sub RunWmi(method As WmiErrorMapper.MethodKind, mode As WmiErrorMapper.InvokeOption)
+    Private Sub RunWmi(method As WmiErrorMapper.ServiceMethod, mode As WmiErrorMapper.StartModeChange)
         Dim service = SelectedService()
         If service Is Nothing Then Return
         MessageBox.Show(WmiErrorMapper.InvokeWmiMethod(service.ServiceName, service.DisplayName, method, mode), service.DisplayName)

@@ -11,20 +11,20 @@ Friend NotInheritable Class WmiErrorMapper
 
 #Region " Enumerations "
 
-    Public Enum MethodKind
-        Primary = 0
-        Secondary = 1
-        Tertiary = 2
-        Quaternary = 3
+    Public Enum ServiceMethod
+        StartService = 0
+        StopService = 1
+        PauseService = 2
+        ResumeService = 3
     End Enum
 
 
-    Public Enum InvokeOption
-        OptionA = 0
-        OptionB = 1
-        OptionC = 2
-        OptionD = 3
-        OptionE = 4
+    Public Enum StartModeChange
+        None = 0
+        Manual = 1
+        System = 2
+        Automatic = 3
+        Disabled = 4
     End Enum
 
 #End Region
@@ -106,30 +106,30 @@ Friend NotInheritable Class WmiErrorMapper
 #Region " Public Methods "
 
 
-    Public Shared Function InvokeWmiMethod(ByVal serviceName As String, ByVal displayName As String, ByVal method As MethodKind, ByVal startMode As InvokeOption) As String
+    Public Shared Function InvokeWmiMethod(ByVal serviceName As String, ByVal displayName As String, ByVal method As ServiceMethod, ByVal startMode As StartModeChange) As String
 
         Dim result As Integer = -1
         Dim methodName As String = ""
         Select Case method
-            Case MethodKind.Primary
+            Case ServiceMethod.StartService
                 methodName = "StartService"
-            Case MethodKind.Secondary
+            Case ServiceMethod.StopService
                 methodName = "StopService"
-            Case MethodKind.Tertiary
+            Case ServiceMethod.PauseService
                 methodName = "PauseService"
-            Case MethodKind.Quaternary
+            Case ServiceMethod.ResumeService
                 methodName = "ResumeService"
         End Select
         Dim modeName As String = ""
-        If startMode <> InvokeOption.OptionA Then
+        If startMode <> StartModeChange.None Then
             Select Case startMode
-                Case InvokeOption.OptionB
+                Case StartModeChange.Manual
                     modeName = "Manual"
-                Case InvokeOption.OptionC
+                Case StartModeChange.System
                     modeName = "System"
-                Case InvokeOption.OptionD
+                Case StartModeChange.Automatic
                     modeName = "Automatic"
-                Case InvokeOption.OptionE
+                Case StartModeChange.Disabled
                     modeName = "Disabled"
             End Select
         End If

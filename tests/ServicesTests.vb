@@ -40,15 +40,15 @@ Public Class ServicesTests
 
     <Fact>
     Public Sub InvokeWmiMethodStopsRunningServiceAndReportsItsCodes()
-        Assert.Equal("SERVICE_ALREADY_RUNNING", WmiErrorMapper.InvokeWmiMethod(running, "Test " & running, WmiErrorMapper.MethodKind.Primary, WmiErrorMapper.InvokeOption.OptionA))
-        Assert.Equal("ACCESS_OK", WmiErrorMapper.InvokeWmiMethod(running, "Test " & running, WmiErrorMapper.MethodKind.Secondary, WmiErrorMapper.InvokeOption.OptionA))
+        Assert.Equal("SERVICE_ALREADY_RUNNING", WmiErrorMapper.InvokeWmiMethod(running, "Test " & running, WmiErrorMapper.ServiceMethod.StartService, WmiErrorMapper.StartModeChange.None))
+        Assert.Equal("ACCESS_OK", WmiErrorMapper.InvokeWmiMethod(running, "Test " & running, WmiErrorMapper.ServiceMethod.StopService, WmiErrorMapper.StartModeChange.None))
         Assert.Equal(ServiceControllerStatus.Stopped, New ServiceController(running).Status)
-        Assert.Equal("UNKNOW_ERROR", WmiErrorMapper.InvokeWmiMethod("missing" & running, "%", WmiErrorMapper.MethodKind.Secondary, WmiErrorMapper.InvokeOption.OptionA))
+        Assert.Equal("UNKNOW_ERROR", WmiErrorMapper.InvokeWmiMethod("missing" & running, "%", WmiErrorMapper.ServiceMethod.StopService, WmiErrorMapper.StartModeChange.None))
     End Sub
 
     <Fact>
     Public Sub InvokeWmiMethodWithStartModeChangesStartModeOnly()
-        Assert.Equal("ACCESS_OK", WmiErrorMapper.InvokeWmiMethod(stopped, "Test " & stopped, WmiErrorMapper.MethodKind.Primary, WmiErrorMapper.InvokeOption.OptionE))
+        Assert.Equal("ACCESS_OK", WmiErrorMapper.InvokeWmiMethod(stopped, "Test " & stopped, WmiErrorMapper.ServiceMethod.StartService, WmiErrorMapper.StartModeChange.Disabled))
         Assert.Equal(4, CInt(Registry.GetValue("HKEY_LOCAL_MACHINE\" & ServicesKey & stopped, "Start", 0)))
         Assert.Equal(ServiceControllerStatus.Stopped, New ServiceController(stopped).Status)
     End Sub
