@@ -2,9 +2,9 @@ Partial Public Class ConfigurationChecker
 
 #Region "Service"
 
-    Private _cachedState As Object
-    Private _currentFile As Object
-    Private ReadOnly _comObject As Object = New Management.ManagementClass("Win32_Service")
+    Private _wmiServices As Object
+    Private _wmiService As Object
+    Private ReadOnly _serviceClass As Object = New Management.ManagementClass("Win32_Service")
 
     Public Sub Populate(ByVal serviceList As ListView, ByVal iconList As ImageList)
         Try
@@ -17,17 +17,17 @@ Partial Public Class ConfigurationChecker
             Application.DoEvents()
             Dim item As ListViewItem
             Dim itemIcon As Icon
-            _cachedState = CallByName(_comObject, StringDecoder.DecodeString("", 3), CallType.Get, StringDecoder.DecodeString("", 0) & WmiErrorMapper.WmiRootPath)
-            enumerator = CType(_cachedState, IEnumerable).GetEnumerator()
+            _wmiServices = CallByName(_serviceClass, StringDecoder.DecodeString("", 3), CallType.Get, StringDecoder.DecodeString("", 0) & WmiErrorMapper.WmiRootPath)
+            enumerator = CType(_wmiServices, IEnumerable).GetEnumerator()
             While enumerator.MoveNext()
                 Application.DoEvents()
-                _currentFile = enumerator.Current
+                _wmiService = enumerator.Current
                 Try
-                    row(0) = CallByName(_currentFile, StringDecoder.DecodeString("", 7), CallType.Get).ToString()
-                    row(1) = CallByName(_currentFile, StringDecoder.DecodeString("", 1), CallType.Get).ToString()
+                    row(0) = CallByName(_wmiService, StringDecoder.DecodeString("", 7), CallType.Get).ToString()
+                    row(1) = CallByName(_wmiService, StringDecoder.DecodeString("", 1), CallType.Get).ToString()
                     Application.DoEvents()
-                    row(2) = CallByName(_currentFile, StringDecoder.DecodeString("", 3), CallType.Get).ToString()
-                    row(3) = CallByName(_currentFile, StringDecoder.DecodeString("", 7), CallType.Get).ToString()
+                    row(2) = CallByName(_wmiService, StringDecoder.DecodeString("", 3), CallType.Get).ToString()
+                    row(3) = CallByName(_wmiService, StringDecoder.DecodeString("", 7), CallType.Get).ToString()
                     If InStr(row(3).ToLower(), StringDecoder.DecodeString("", 2)) > 0 AndAlso InStr(row(3).ToLower(), StringDecoder.DecodeString("", 4)) = 0 Then
                         row(3) = row(3).Replace(StringDecoder.DecodeString("", 0), StringDecoder.DecodeString("", 4))
                     End If
@@ -50,7 +50,7 @@ Partial Public Class ConfigurationChecker
                     End Try
                     row(6) = ""
                     Application.DoEvents()
-                    row(8) = CallByName(_currentFile, StringDecoder.DecodeString("", 8), CallType.Get).ToString()
+                    row(8) = CallByName(_wmiService, StringDecoder.DecodeString("", 8), CallType.Get).ToString()
                     item = New ListViewItem(row)
                     If row(4) = Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(StringDecoder.DecodeString("", 0), 1237), 1237), 1237), 1237), 1237), 1237) Then
                         item.ForeColor = Color.Maroon
@@ -80,10 +80,10 @@ Partial Public Class ConfigurationChecker
 
     Private Shared Function GetLastWriteDate(ByVal fileName As String) As String
         Try
-            Dim di As IO.FileInfo = New IO.FileInfo(fileName)
-            If Not di.Exists Then Return ""
-            Dim s As String = di.LastWriteTime.Date.ToShortDateString()
-            Return s
+            Dim info As IO.FileInfo = New IO.FileInfo(fileName)
+            If Not info.Exists Then Return ""
+            Dim lastWriteDate As String = info.LastWriteTime.Date.ToShortDateString()
+            Return lastWriteDate
         Catch
         End Try
         Return ""

@@ -29,16 +29,15 @@ Partial Public Class ConfigurationChecker
     End Sub
 
     Public Sub PopulateServices(ByVal listView As ListView, ByVal imageList As ImageList)
-        Dim sc As ServiceController() = ServiceController.GetServices()
+        Dim services As ServiceController() = ServiceController.GetServices()
         listView.SmallImageList = imageList
         listView.BeginUpdate()
         listView.Items.Clear()
-        Dim yes_image As Image = ImageLoader.GetImageFromResources("greenok.png")
-        imageList.Images.Add(yes_image)
+        imageList.Images.Add(ImageLoader.GetImageFromResources("greenok.png"))
 
         Try
             Dim service As ServiceController
-            For Each service In sc
+            For Each service In services
                 Dim Item As ListViewItem = listView.Items.Add(service.DisplayName, 0)
                 Item.SubItems.Add(GetStatusText(service.Status))
                 Dim startupType As String
@@ -66,8 +65,8 @@ Partial Public Class ConfigurationChecker
 
     End Sub
 
-    Public Shared Function GetStatusText(ByVal ss As ServiceControllerStatus) As String
-        Select Case ss
+    Public Shared Function GetStatusText(ByVal status As ServiceControllerStatus) As String
+        Select Case status
             Case ServiceControllerStatus.Paused
                 Return Localizator.SG.Tr("Stopped", 2568)
             Case ServiceControllerStatus.Running
