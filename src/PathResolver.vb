@@ -3,7 +3,7 @@ Imports System.IO
 Imports System.Environment
 
 Friend Module PathResolver
-    Private Function Validate(ByVal path As String) As String
+    Private Function ExtractCommandFile(ByVal path As String) As String
         Try
             If path = "" Then Exit Try
             path = path.ToLower
@@ -27,7 +27,7 @@ Friend Module PathResolver
             Dim fileName As String
             fileName = Trim(path.Split(",")(0))
             If fileName.StartsWith("""") AndAlso fileName.EndsWith("""") Then fileName = fileName.Split("""")(1)
-            If fileName.StartsWith("\") Then fileName = GetORpaste()(0) + ":" + fileName
+            If fileName.StartsWith("\") Then fileName = GetSystemDriveRoot()(0) + ":" + fileName
             If InStr(fileName, ":\") = 0 Then fileName = Environment.SystemDirectory + "\" + fileName
             Return fileName
         Catch
@@ -43,27 +43,27 @@ Friend Module PathResolver
         Return False
     End Function
     Public Function FindInSearchPath(ByVal path As String) As String
-        Dim fileNAme As String = ""
-        For Each Entry As DictionaryEntry In GetEnvironmentVariables()
-            If Entry.Key.ToString.ToLower = "path" Then fileNAme = Entry.Value
+        Dim searchPath As String = ""
+        For Each entry As DictionaryEntry In GetEnvironmentVariables()
+            If entry.Key.ToString.ToLower = "path" Then searchPath = entry.Value
         Next
-        For Each Path_Program As String In fileNAme.Split(";")
-            Dim t As String
-            If Path_Program.EndsWith("\") Then
-                t = Path_Program & path
+        For Each folder As String In searchPath.Split(";")
+            Dim candidate As String
+            If folder.EndsWith("\") Then
+                candidate = folder & path
             Else
-                t = Path_Program & "\" & path
+                candidate = folder & "\" & path
             End If
-            If PathExists(t) = True Then
-                Return t
+            If PathExists(candidate) = True Then
+                Return candidate
             End If
         Next
         Return ""
     End Function
-    Private Function GetORpaste() As String
-        Return Directory.GetParent(Directory.GetParent(Environment.SystemDirectory.ToString).ToString).ToString
+    Private Function GetSystemDriveRoot() As String
+        Return Directory.GetParent(Directory.GetParent(Environment.SystemDirectory).ToString).ToString
     End Function
-    Private SYSDIR As String = "((\b[^.]+).[\..^ ][a-z]{3,7})"
+    Private FileNamePattern As String = "((\b[^.]+).[\..^ ][a-z]{3,7})"
     Private lastMatch As String
     Public Function ResolveExecutablePath(ByVal path As String) As String
         If path <> "" Then
@@ -74,16 +74,16 @@ Friend Module PathResolver
             If PathExists(path) = True Then Return path
             Try
                 If InStr(path.ToLower, "\system32\") > 0 Then
-                    path = Validate(path)
+                    path = ExtractCommandFile(path)
                     If path = "" Then Return path
-                    If Trim(Regex.Match(path, SYSDIR).ToString) <> "" Then Return Trim(Regex.Match(path, SYSDIR).ToString)
+                    If Trim(Regex.Match(path, FileNamePattern).ToString) <> "" Then Return Trim(Regex.Match(path, FileNamePattern).ToString)
                     Return FindInSearchPath(path)
                 End If
             Catch
             End Try
             If path.Length > 3 Then
                 If path.EndsWith(".dll") = False Then
-                    lastMatch = Trim(Regex.Match(path, SYSDIR).ToString)
+                    lastMatch = Trim(Regex.Match(path, FileNamePattern).ToString)
                     If lastMatch <> "" AndAlso lastMatch.Length > 3 Then Return lastMatch
                     Return FindInSearchPath(path)
                 Else
