@@ -418,12 +418,12 @@ Partial Public Class ConfigurationChecker
                 item.SubItems.Add(StringDecoder.DecodeString("", 6))
                 item.SubItems.Add(SG.Tr(StringDecoder.DecodeString("", 8), 1792))
             Else
-                Dim StartType As String = CStr(Registry.GetValue("HKEY_LOCAL_MACHINE\SYSTEM\CurrentControlSet\services\" & service.ServiceName, StringDecoder.DecodeString("", 6), SG.Tr(SG.Tr("4", 1664), 1664)))
+                Dim StartType As String = CStr(Registry.GetValue("HKEY_LOCAL_MACHINE\SYSTEM\CurrentControlSet\services\" & service.ServiceName, StringDecoder.DecodeString("", 6), SG.Tr("4", 1664)))
                 item.SubItems.Add(StartType)
                 item.SubItems.Add(SG.Tr("Unknown_Service_Name", 1792))
             End If
             If AppFlags.s Then
-                Dim Path As String = CStr(Registry.GetValue("HKEY_LOCAL_MACHINE\SYSTEM\CurrentControlSet\services\" & service.ServiceName, StringDecoder.DecodeString("", 1), SG.Tr(SG.Tr("1", 1664), 1664)))
+                Dim Path As String = CStr(Registry.GetValue("HKEY_LOCAL_MACHINE\SYSTEM\CurrentControlSet\services\" & service.ServiceName, StringDecoder.DecodeString("", 1), SG.Tr("1", 1664)))
                 item.SubItems(5).Text = Path
             End If
         Catch ex As Exception

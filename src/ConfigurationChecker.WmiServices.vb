@@ -35,12 +35,12 @@ Partial Public Class ConfigurationChecker
                     Application.DoEvents()
                     If row(7) <> "" Then
                         If PathResolver.PathExists(row(7)) Then
-                            row(4) = Localizator.SG.Tr(Localizator.SG.Tr(StringDecoder.DecodeString("", 7), 1034), 1034)
+                            row(4) = Localizator.SG.Tr(StringDecoder.DecodeString("", 7), 1034)
                         Else
-                            row(4) = Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(StringDecoder.DecodeString("", 4), 1237), 1237), 1237), 1237), 1237), 1237)
+                            row(4) = Localizator.SG.Tr(StringDecoder.DecodeString("", 4), 1237)
                         End If
                     Else
-                        row(4) = Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(StringDecoder.DecodeString("", 2), 1237), 1237), 1237), 1237), 1237), 1237)
+                        row(4) = Localizator.SG.Tr(StringDecoder.DecodeString("", 2), 1237)
                     End If
                     Try
                         row(5) = GetLastWriteDate(row(7))
@@ -52,7 +52,7 @@ Partial Public Class ConfigurationChecker
                     Application.DoEvents()
                     row(8) = CallByName(_wmiService, StringDecoder.DecodeString("", 8), CallType.Get).ToString()
                     item = New ListViewItem(row)
-                    If row(4) = Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(StringDecoder.DecodeString("", 0), 1237), 1237), 1237), 1237), 1237), 1237) Then
+                    If row(4) = Localizator.SG.Tr(StringDecoder.DecodeString("", 0), 1237) Then
                         item.ForeColor = Color.Maroon
                     End If
                     Application.DoEvents()

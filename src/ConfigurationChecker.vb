@@ -41,7 +41,7 @@ Partial Public Class ConfigurationChecker
                 Dim Item As ListViewItem = listView.Items.Add(service.DisplayName, 0)
                 Item.SubItems.Add(GetStatusText(service.Status))
                 Dim startupType As String
-                startupType = CStr(Registry.GetValue("HKEY_LOCAL_MACHINE\SYSTEM\CurrentControlSet\Services\" + service.ServiceName, "Start", Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr("Error", 1237), 1237), 1237), 1237), 1237), 1237)))
+                startupType = CStr(Registry.GetValue("HKEY_LOCAL_MACHINE\SYSTEM\CurrentControlSet\Services\" + service.ServiceName, "Start", Localizator.SG.Tr("Error", 1237)))
                 If Math.Abs(CDbl(startupType) - 2) < 0.01 Then
                     Item.SubItems.Add(Localizator.SG.Tr("Automatic", 1777))
                 ElseIf Math.Abs(CDbl(startupType) - 4) < 0.01 Then
@@ -49,7 +49,7 @@ Partial Public Class ConfigurationChecker
                 ElseIf Math.Abs(CDbl(startupType) - 3) < 0.01 Then
                     Item.SubItems.Add(Localizator.SG.Tr("Manual", 1778))
                 End If
-                Dim path As String = CStr(Registry.GetValue("HKEY_LOCAL_MACHINE\SYSTEM\CurrentControlSet\Services\" + service.ServiceName, "ImagePath", Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr("Error", 1237), 1237), 1237), 1237), 1237), 1237)))
+                Dim path As String = CStr(Registry.GetValue("HKEY_LOCAL_MACHINE\SYSTEM\CurrentControlSet\Services\" + service.ServiceName, "ImagePath", Localizator.SG.Tr("Error", 1237)))
                 Item.SubItems.Add(path)
                 Item.SubItems.Add(GetLastWriteDate(PathResolver.ResolveExecutablePath(path)))
                 FillSubItems(Item, service)

@@ -54,7 +54,7 @@ Friend NotInheritable Class WmiErrorMapper
             Case 7
                 Return Localizator.SG.Tr("TIMEOUT", 1758, New Object() {})
             Case 8
-                Return Localizator.SG.Tr(Localizator.SG.Tr("UNKNOW_ERROR", 1759, New Object() {}), 1759, New Object() {})
+                Return Localizator.SG.Tr("UNKNOW_ERROR", 1759, New Object() {})
             Case 9
                 Return Localizator.SG.Tr("PATH_NOT_FOUND", 1760, New Object() {})
             Case 10
@@ -88,7 +88,7 @@ Friend NotInheritable Class WmiErrorMapper
             Case 24
                 Return Localizator.SG.Tr("SERVICE_ALREADY_PAUSED", 1775, New Object() {})
             Case Else
-                Return Localizator.SG.Tr(Localizator.SG.Tr("UNKNOW_ERROR", 1759, New Object() {}), 1759, New Object() {})
+                Return Localizator.SG.Tr("UNKNOW_ERROR", 1759, New Object() {})
         End Select
 
     End Function
