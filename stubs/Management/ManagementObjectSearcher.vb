@@ -15,16 +15,16 @@ Namespace System.Management
         End Sub
 
         Public Function [Get]() As ManagementObjectCollection
-            Dim m = Regex.Match(query, "^\s*select\s+\*\s+from\s+(\w+)(?:\s+where\s+((?:" & Condition & "\s+and\s+)*" & Condition & "))?\s*$", RegexOptions.IgnoreCase)
-            If Not m.Success Then Throw New ManagementException(ManagementStatus.InvalidQuery)
-            Dim conditions = Regex.Matches(m.Groups(2).Value, Condition, RegexOptions.IgnoreCase).Cast(Of Match)().ToList()
-            Return New ManagementObjectCollection(WmiClasses.GetInstances(m.Groups(1).Value).Where(Function(o) conditions.All(Function(c) Fits(o, c))).ToList())
+            Dim parsed = Regex.Match(query, "^\s*select\s+\*\s+from\s+(\w+)(?:\s+where\s+((?:" & Condition & "\s+and\s+)*" & Condition & "))?\s*$", RegexOptions.IgnoreCase)
+            If Not parsed.Success Then Throw New ManagementException(ManagementStatus.InvalidQuery)
+            Dim conditions = Regex.Matches(parsed.Groups(2).Value, Condition, RegexOptions.IgnoreCase).Cast(Of Match)().ToList()
+            Return New ManagementObjectCollection(WmiClasses.GetInstances(parsed.Groups(1).Value).Where(Function(o) conditions.All(Function(c) Fits(o, c))).ToList())
         End Function
 
-        Private Shared Function Fits(o As ManagementObject, c As Match) As Boolean
-            Dim actual = Convert.ToString(o(c.Groups(1).Value))
-            Dim value = Regex.Replace(c.Groups(3).Value, "\\(.)", "$1")
-            If c.Groups(2).Value = "=" Then Return String.Equals(actual, value, StringComparison.OrdinalIgnoreCase)
+        Private Shared Function Fits(instance As ManagementObject, condition As Match) As Boolean
+            Dim actual = Convert.ToString(instance(condition.Groups(1).Value))
+            Dim value = Regex.Replace(condition.Groups(3).Value, "\\(.)", "$1")
+            If condition.Groups(2).Value = "=" Then Return String.Equals(actual, value, StringComparison.OrdinalIgnoreCase)
             Dim pattern = String.Join(".*", value.Split("%"c).Select(Function(p) String.Join(".", p.Split("_"c).Select(AddressOf Regex.Escape))))
             Return Regex.IsMatch(actual, "^" & pattern & "$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
         End Function

@@ -28,61 +28,61 @@ Namespace System.Management
             Try
                 Dim stat = File.ReadAllText("/proc/" & pid & "/stat")
                 Dim name = stat.Substring(stat.IndexOf("("c) + 1, stat.LastIndexOf(")"c) - stat.IndexOf("("c) - 1)
-                Dim f = stat.Substring(stat.LastIndexOf(")"c) + 2).Split(" "c)
-                Dim nice = CInt(f(16))
-                Dim o As New ManagementObject("Win32_Process")
-                o.Properties("ProcessId") = CUInt(pid)
-                o.Properties("ParentProcessId") = CUInt(f(1))
-                o.Properties("Name") = name
-                o.Properties("CommandLine") = File.ReadAllText("/proc/" & pid & "/cmdline").Replace(ChrW(0), " ").Trim()
-                o.Properties("Priority") = CUInt(If(nice >= 15, 4, If(nice >= 5, 6, If(nice >= -2, 8, If(nice >= -8, 10, If(nice >= -15, 13, 24))))))
-                o.Properties("WorkingSetSize") = CULng(f(21)) * CULng(Environment.SystemPageSize)
-                o.Properties("CreationDate") = ManagementDateTimeConverter.ToDmtfDateTime(bootTime.AddSeconds(CLng(f(19)) / 100))
-                o.Properties("ExecutablePath") = Nothing
+                Dim fields = stat.Substring(stat.LastIndexOf(")"c) + 2).Split(" "c)
+                Dim nice = CInt(fields(16))
+                Dim instance As New ManagementObject("Win32_Process")
+                instance.Properties("ProcessId") = CUInt(pid)
+                instance.Properties("ParentProcessId") = CUInt(fields(1))
+                instance.Properties("Name") = name
+                instance.Properties("CommandLine") = File.ReadAllText("/proc/" & pid & "/cmdline").Replace(ChrW(0), " ").Trim()
+                instance.Properties("Priority") = CUInt(If(nice >= 15, 4, If(nice >= 5, 6, If(nice >= -2, 8, If(nice >= -8, 10, If(nice >= -15, 13, 24))))))
+                instance.Properties("WorkingSetSize") = CULng(fields(21)) * CULng(Environment.SystemPageSize)
+                instance.Properties("CreationDate") = ManagementDateTimeConverter.ToDmtfDateTime(bootTime.AddSeconds(CLng(fields(19)) / 100))
+                instance.Properties("ExecutablePath") = Nothing
                 Try
-                    o.Properties("ExecutablePath") = Process.GetProcessById(CInt(pid)).MainModule.FileName
+                    instance.Properties("ExecutablePath") = Process.GetProcessById(CInt(pid)).MainModule.FileName
                 Catch
                 End Try
-                Return o
+                Return instance
             Catch
                 Return Nothing
             End Try
         End Function
 
-        Private Function ReadService(sc As ServiceController) As ManagementObject
-            Dim o As New ManagementObject("Win32_Service")
-            o.Properties("Name") = sc.ServiceName
-            o.Properties("DisplayName") = sc.DisplayName
-            o.Properties("State") = States(sc.Status)
-            o.Properties("Started") = sc.Status <> ServiceControllerStatus.Stopped
-            o.Properties("StartMode") = StartModes.ElementAtOrDefault(CInt(ServiceValue(sc.ServiceName, "Start", 3)))
-            o.Properties("PathName") = ServiceValue(sc.ServiceName, "ImagePath", Nothing)
-            Return o
+        Private Function ReadService(controller As ServiceController) As ManagementObject
+            Dim service As New ManagementObject("Win32_Service")
+            service.Properties("Name") = controller.ServiceName
+            service.Properties("DisplayName") = controller.DisplayName
+            service.Properties("State") = States(controller.Status)
+            service.Properties("Started") = controller.Status <> ServiceControllerStatus.Stopped
+            service.Properties("StartMode") = StartModes.ElementAtOrDefault(CInt(ServiceValue(controller.ServiceName, "Start", 3)))
+            service.Properties("PathName") = ServiceValue(controller.ServiceName, "ImagePath", Nothing)
+            Return service
         End Function
 
-        Function Invoke(o As ManagementObject, methodName As String, args As Object()) As Object
-            If o.ClassName <> "Win32_Service" Then Throw New ManagementException(ManagementStatus.NotFound)
-            Dim sc As New ServiceController(CStr(o("Name")))
-            Dim state = sc.Status
+        Function Invoke(instance As ManagementObject, methodName As String, args As Object()) As Object
+            If instance.ClassName <> "Win32_Service" Then Throw New ManagementException(ManagementStatus.NotFound)
+            Dim controller As New ServiceController(CStr(instance("Name")))
+            Dim state = controller.Status
             Select Case methodName.ToLowerInvariant()
                 Case "startservice"
                     If state <> ServiceControllerStatus.Stopped Then Return 10UI
-                    If CInt(ServiceValue(sc.ServiceName, "Start", 3)) = 4 Then Return 14UI
-                    sc.Start()
+                    If CInt(ServiceValue(controller.ServiceName, "Start", 3)) = 4 Then Return 14UI
+                    controller.Start()
                 Case "stopservice"
                     If state = ServiceControllerStatus.Stopped Then Return 5UI
-                    sc.Stop()
+                    controller.Stop()
                 Case "pauseservice"
                     If state = ServiceControllerStatus.Stopped Then Return 5UI
                     If state = ServiceControllerStatus.Paused Then Return 24UI
-                    sc.Pause()
+                    controller.Pause()
                 Case "resumeservice"
                     If state = ServiceControllerStatus.Stopped Then Return 5UI
-                    sc.Continue()
+                    controller.Continue()
                 Case "changestartmode"
                     Dim mode = Array.FindIndex({"Boot", "System", "Automatic", "Manual", "Disabled"}, Function(m) String.Equals(m, CStr(args(0)), StringComparison.OrdinalIgnoreCase))
                     If mode < 0 Then Return 21UI
-                    Registry.SetValue(ServiceValueKey & sc.ServiceName, "Start", mode, RegistryValueKind.DWord)
+                    Registry.SetValue(ServiceValueKey & controller.ServiceName, "Start", mode, RegistryValueKind.DWord)
                 Case Else
                     Throw New ManagementException(ManagementStatus.NotFound)
             End Select
