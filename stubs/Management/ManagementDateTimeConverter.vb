@@ -10,8 +10,8 @@ Namespace System.Management
             Return New DateTimeOffset(local, TimeSpan.FromMinutes(CInt(dmtfDate.Substring(21)))).LocalDateTime
         End Function
 
-        Friend Shared Function ToDmtfDateTime(d As DateTime) As String
-            Return d.ToString("yyyyMMddHHmmss.ffffff", CultureInfo.InvariantCulture) & TimeZoneInfo.Local.GetUtcOffset(d).TotalMinutes.ToString("+000;-000")
+        Friend Shared Function ToDmtfDateTime(time As DateTime) As String
+            Return time.ToString("yyyyMMddHHmmss.ffffff", CultureInfo.InvariantCulture) & TimeZoneInfo.Local.GetUtcOffset(time).TotalMinutes.ToString("+000;-000")
         End Function
 
     End Class
