@@ -16,9 +16,9 @@ Public Class GroupedItemPanel
 
         AddHandler ItemsPanel.Layout, AddressOf ItemsPanel_Layout
 
-        For sectionIndex As Int32 = 0 To data.f().Length - 1
-            AddSection(data.f()(sectionIndex), sectionIndex, data)
-            Height = If(sectionIndex = 0, 0, Height) + 27 + data.f()(sectionIndex).e().Length * 23
+        For sectionIndex As Int32 = 0 To data.GetSections().Length - 1
+            AddSection(data.GetSections()(sectionIndex), sectionIndex, data)
+            Height = If(sectionIndex = 0, 0, Height) + 27 + data.GetSections()(sectionIndex).GetItems().Length * 23
         Next
     End Sub
 
@@ -80,12 +80,12 @@ Public Class GroupedItemPanel
 
     Private Sub AddSection(section As ReportSection, sectionIndex As Int32, data As ReportData)
         Dim groupControl As GroupControl = New GroupControl()
-        groupControl.Text = section.a().Replace(StringDecoder.DecodeString("", 1), Localizator.SG.Tr(StringDecoder.DecodeString("", 6), 2561))
+        groupControl.Text = section.GetName().Replace(StringDecoder.DecodeString("", 1), Localizator.SG.Tr(StringDecoder.DecodeString("", 6), 2561))
         groupControl.Size = New Size(430, 10)
 
         Dim ctrlContainer As GroupControl = groupControl
 
-        For rowIndex As Int32 = 0 To section.e().Length - 1
+        For rowIndex As Int32 = 0 To section.GetItems().Length - 1
             Dim row As ReadingRow = New ReadingRow(data, sectionIndex, rowIndex)
 
             rows.Add(row)

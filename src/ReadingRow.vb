@@ -24,13 +24,13 @@ Public Class ReadingRow
 
     Public Sub UpdateRow(data As ReportData)
         Try
-            Dim item As ReportItem = data.f()(sectionIndex).e()(itemIndex)
+            Dim item As ReportItem = data.GetSections()(sectionIndex).GetItems()(itemIndex)
 
             Dim description As String = GetDescription(item)
             Dim caption As String
             If description.Length > 0 Then
                 If AppFlags.s Then
-                    caption = item.a()
+                    caption = item.GetName()
                     caption = caption.Replace(StringDecoder.DecodeString("", 5), StringDecoder.DecodeString("", 4))
                     caption = caption.Replace(StringDecoder.DecodeString("", 3), StringDecoder.DecodeString("", 0))
                     caption = caption.Replace(StringDecoder.DecodeString("", 5), StringDecoder.DecodeString("", 2))
@@ -38,10 +38,10 @@ Public Class ReadingRow
                     caption = caption.Replace(StringDecoder.DecodeString("", 6), StringDecoder.DecodeString("", 8))
                     description = String.Format(StringDecoder.DecodeString("", 7), description, caption)
                 Else
-                    description = String.Format(StringDecoder.DecodeString("", 8), item.a(), description)
+                    description = String.Format(StringDecoder.DecodeString("", 8), item.GetName(), description)
                 End If
             Else
-                description = item.a()
+                description = item.GetName()
             End If
 
             NameLabel.Text = description
@@ -77,14 +77,14 @@ Public Class ReadingRow
             Dim II As String
             Dim III As String
             Dim unit As String = GetUnit(item)
-            If item.h() = ItemFlags.Temperature Then
-                value = String.Format(StringDecoder.DecodeString("", 3), item.e(), item.e() * 1.8 + 32)
-                II = String.Format(StringDecoder.DecodeString("", 0), item.f(), item.f() * 1.8 + 32)
-                III = String.Format(StringDecoder.DecodeString("", 4), item.g(), item.g() * 1.8 + 32)
+            If item.GetKind() = ItemFlags.Temperature Then
+                value = String.Format(StringDecoder.DecodeString("", 3), item.GetValue(), item.GetValue() * 1.8 + 32)
+                II = String.Format(StringDecoder.DecodeString("", 0), item.GetMinimum(), item.GetMinimum() * 1.8 + 32)
+                III = String.Format(StringDecoder.DecodeString("", 4), item.GetMaximum(), item.GetMaximum() * 1.8 + 32)
             Else
-                value = String.Format(StringDecoder.DecodeString("", 2), item.e(), unit)
-                II = String.Format(StringDecoder.DecodeString("", 0), item.f(), unit)
-                III = String.Format(StringDecoder.DecodeString("", 1), item.g(), unit)
+                value = String.Format(StringDecoder.DecodeString("", 2), item.GetValue(), unit)
+                II = String.Format(StringDecoder.DecodeString("", 0), item.GetMinimum(), unit)
+                III = String.Format(StringDecoder.DecodeString("", 1), item.GetMaximum(), unit)
             End If
 
             CurrentEdit.Text = value
@@ -96,7 +96,7 @@ Public Class ReadingRow
     End Sub
 
     Private Shared Function GetDescription(item As ReportItem) As String
-        Select Case item.h()
+        Select Case item.GetKind()
             Case ItemFlags.Current
                 Return ""
             Case ItemFlags.Factor
@@ -127,7 +127,7 @@ Public Class ReadingRow
     End Function
 
     Private Shared Function GetUnit(item As ReportItem) As String
-        Select Case item.h()
+        Select Case item.GetKind()
             Case ItemFlags.Current
                 Return StringDecoder.DecodeString("", 2)
             Case ItemFlags.Factor

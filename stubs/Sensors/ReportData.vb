@@ -7,7 +7,7 @@ Public Class ReportData
         Me.sections = sections
     End Sub
 
-    Public Function f() As ReportSection()
+    Public Function GetSections() As ReportSection()
         Return sections
     End Function
 

@@ -13,23 +13,23 @@ Public Class ReportItem
         maximum = value
     End Sub
 
-    Public Function a() As String
+    Public Function GetName() As String
         Return name
     End Function
 
-    Public Function e() As Single
+    Public Function GetValue() As Single
         Return value
     End Function
 
-    Public Function f() As Single
+    Public Function GetMinimum() As Single
         Return minimum
     End Function
 
-    Public Function g() As Single
+    Public Function GetMaximum() As Single
         Return maximum
     End Function
 
-    Public Function h() As ItemFlags
+    Public Function GetKind() As ItemFlags
         Return kind
     End Function
 

@@ -9,11 +9,11 @@ Public Class ReportSection
         Me.items = items
     End Sub
 
-    Public Function a() As String
+    Public Function GetName() As String
         Return name
     End Function
 
-    Public Function e() As ReportItem()
+    Public Function GetItems() As ReportItem()
         Return items
     End Function
 

@@ -31,7 +31,7 @@ Public Class SensorReader
             Select(Function(zone) Reading(zone, If(ReadText(Path.Combine(zone, "type")), Path.GetFileName(zone)),
                                           ItemFlags.Temperature, ReadNumber(Path.Combine(zone, "temp")) / 1000)).
             Where(Function(item) item IsNot Nothing).ToArray()))
-        Return New ReportData(sections.Where(Function(s) s.e().Length > 0).ToArray())
+        Return New ReportData(sections.Where(Function(s) s.GetItems().Length > 0).ToArray())
     End Function
 
     ' Load of each processor line of /proc/stat since the last read (since start at the first read).
@@ -47,7 +47,7 @@ Public Class SensorReader
             If Not lastTicks.TryGetValue(fields(0), last) Then last = {0, 0}
             lastTicks(fields(0)) = {idle, total}
             Dim name = If(fields(0) = "cpu", "CPU Total", "CPU Core #" & (CInt(fields(0).Substring(3)) + 1))
-            Dim load = If(total = last(1), items(fields(0)).e(), CSng(100 * (1 - (idle - last(0)) / (total - last(1)))))
+            Dim load = If(total = last(1), items(fields(0)).GetValue(), CSng(100 * (1 - (idle - last(0)) / (total - last(1)))))
             Yield Reading(fields(0), name, ItemFlags.Load, load)
         Next
     End Function
