@@ -55,17 +55,17 @@ Public Class EntryProvider
     End Function
 
     ''' <summary>The group's name.</summary>
-    Public Function a() As String
+    Public Function GetGroupName() As String
         Return Name
     End Function
 
     ''' <summary>The processor time of the group's entries, in seconds.</summary>
-    Public Function b() As String
+    Public Function GetUsageSeconds() As String
         Return String.Format("{0:0.0}", Usage / 1000.0)
     End Function
 
     ''' <summary>The number of the group's entries.</summary>
-    Public Function d() As Integer
+    Public Function GetEntryCount() As Integer
         Return _entries.Length
     End Function
 

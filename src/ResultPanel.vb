@@ -9,9 +9,9 @@ Public Class ResultPanel
     _okButton.LookAndFeel.SkinName = StringDecoder.DecodeString("", 1)
     _tweakBox.Properties.LookAndFeel.SkinName = StringDecoder.DecodeString("", 4)
     _cancelButton.LookAndFeel.SkinName = StringDecoder.DecodeString("", 0)
-    _titleLabel.Text = String.Format(Localizator.SG.Tr(StringDecoder.DecodeString("", 7), 1310), entry.a(), entry.d(), entry.b())
-    _tweakBox.Tweaker = New BooleanTweaker(String.Format(StringDecoder.DecodeString("", 3), entry.a()))
-    _tweakBox.Text = entry.a()
+    _titleLabel.Text = String.Format(Localizator.SG.Tr(StringDecoder.DecodeString("", 7), 1310), entry.GetGroupName(), entry.GetEntryCount(), entry.GetUsageSeconds())
+    _tweakBox.Tweaker = New BooleanTweaker(String.Format(StringDecoder.DecodeString("", 3), entry.GetGroupName()))
+    _tweakBox.Text = entry.GetGroupName()
     Br()
 
   End Sub
