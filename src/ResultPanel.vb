@@ -1,10 +1,10 @@
 Public Class ResultPanel
 
-  Public Info As EntryProvider
+  Public Group As EntryProvider
 
   Public Sub New(entry As EntryProvider)
 
-    Info = entry
+    Group = entry
     InitializeComponent()
     _okButton.LookAndFeel.SkinName = StringDecoder.DecodeString("", 1)
     _tweakBox.Properties.LookAndFeel.SkinName = StringDecoder.DecodeString("", 4)
@@ -12,13 +12,13 @@ Public Class ResultPanel
     _titleLabel.Text = String.Format(Localizator.SG.Tr(StringDecoder.DecodeString("", 7), 1310), entry.GetGroupName(), entry.GetEntryCount(), entry.GetUsageSeconds())
     _tweakBox.Tweaker = New BooleanTweaker(String.Format(StringDecoder.DecodeString("", 3), entry.GetGroupName()))
     _tweakBox.Text = entry.GetGroupName()
-    Br()
+    TranslateButtons()
 
   End Sub
 
-#Region "BR"
+#Region "Translation"
 
-  Private Sub Br()
+  Private Sub TranslateButtons()
 
     _okButton.Text = Localizator.SG.Tr(StringDecoder.DecodeString("", 3), 1236)
     _cancelButton.Text = Localizator.SG.Tr(StringDecoder.DecodeString("", 3), 1307)

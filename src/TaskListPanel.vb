@@ -42,8 +42,8 @@ Partial Public Class TaskListPanel
         Dim control As ItemGroup(Of ProcessEntry)
 
         For Each par As ResultPanel In tweakers
-            If DirectCast(par.Info, Object) IsNot Nothing Then
-                control = New ItemGroup(Of ProcessEntry)(par._tweakBox, par._cancelButton, par._detailLabel, New ItemSource(par.Info.FindTweaks()), par._okButton, AppFlags.GetTheme())
+            If par.Group IsNot Nothing Then
+                control = New ItemGroup(Of ProcessEntry)(par._tweakBox, par._cancelButton, par._detailLabel, New ItemSource(par.Group.FindTweaks()), par._okButton, AppFlags.GetTheme())
                 control.Tag = par
                 _controls.Add(control)
                 _lvfilter.SetRow(control.RowControl, 4, i)
