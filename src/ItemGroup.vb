@@ -48,7 +48,7 @@ Public Class ItemGroup(Of T)
     End Sub
 
     Public Sub UpdateRow()
-        Dim tweaked = Items.Where(Function(i) DirectCast(CObj(i), Interfaces.IBooleanTweaker).Value).Count()
+        Dim tweaked = Items.Where(Function(i) DirectCast(i, Interfaces.IBooleanTweaker).Value).Count()
         RowControl.Position = If(Items.Count = 0, 0, tweaked * 100 \ Items.Count)
     End Sub
 

@@ -68,7 +68,7 @@ Partial Class TaskListPanel
         ' 
         ' btnApplySelection
         ' 
-        Me.btnApplySelection.Anchor = DirectCast((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnApplySelection.Anchor = System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right
         Me.btnApplySelection.Enabled = False
         Me.btnApplySelection.Location = New System.Drawing.Point(701, 30)
         Me.btnApplySelection.LookAndFeel.SkinName = "Blue"
@@ -80,7 +80,7 @@ Partial Class TaskListPanel
         ' 
         ' lvupdown
         ' 
-        Me.lvupdown.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.lvupdown.Anchor = System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right
         Me.lvupdown.BackColor = System.Drawing.SystemColors.Window
         Me.lvupdown.CheckBoxes = True
         Me.lvupdown.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.columnHeader1, Me.Column24, Me.colTweaksListTweak, Me.Column9, Me.Column2})
@@ -132,7 +132,7 @@ Partial Class TaskListPanel
         ' 
         ' _lvfilter
         ' 
-        Me._lvfilter.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me._lvfilter.Anchor = System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right
         Me._lvfilter.BackColor = System.Drawing.SystemColors.Window
         Me._lvfilter.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.Column3, Me.colDescription, Me.Column5, Me.colTweaksListGroup, Me.colTweaksListRisk, Me.Column7, Me.Column8, Me.Column1})
         Me._lvfilter.FullRowSelect = True
@@ -193,7 +193,7 @@ Partial Class TaskListPanel
         ' 
         ' btnUndoChanges
         ' 
-        Me.btnUndoChanges.Anchor = DirectCast((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnUndoChanges.Anchor = System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right
         Me.btnUndoChanges.Cursor = System.Windows.Forms.Cursors.Default
         Me.btnUndoChanges.Location = New System.Drawing.Point(701, 283)
         Me.btnUndoChanges.LookAndFeel.SkinName = "McSkin"

@@ -199,7 +199,7 @@ Partial Public Class TaskListPanel
         Dim elem As New ListViewItem(New String() {"", z.Name, time, z.State, z.Key}) With {
             .ToolTipText = z.Description,
             .Tag = z,
-            .Checked = DirectCast(z, Interfaces.IBooleanTweaker).Value,
+            .Checked = z.Value,
             .Name = GetItemKey(z)
         }
         Return elem

@@ -54,7 +54,7 @@ Partial Class TweakOptionsForm
         '
         'okButton
         '
-        Me.okButton.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.okButton.Anchor = System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right
         Me.okButton.Location = New System.Drawing.Point(277, 140)
         Me.okButton.LookAndFeel.SkinName = "Blue"
         Me.okButton.LookAndFeel.UseDefaultLookAndFeel = False
@@ -66,8 +66,7 @@ Partial Class TweakOptionsForm
         '
         'optionsGroup
         '
-        Me.optionsGroup.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
-            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.optionsGroup.Anchor = System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right
         Me.optionsGroup.Controls.Add(Me.tweakCheckBox1)
         Me.optionsGroup.Controls.Add(Me.tweakCheckBox4)
         Me.optionsGroup.Controls.Add(Me.tweakCheckBox2)
