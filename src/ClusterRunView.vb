@@ -121,10 +121,10 @@ Partial Public Class ClusterRunView
             item.SubItems.Add(String.Format("{0:0}%", drive.GetUsedSpace() / drive.GetTotalSize() * 100.0))
             item.SubItems.Add(String.Format("{0:0.0} GB", drive.GetTotalSize() / 1000000000.0))
             Me._drives(i) = New CheckEditor With {.Checked = True}
-            Me.listWithDrives.SetRow(Me._drives(i), 0, i)
-            Me.listWithDrives.SetRow(New ProgressBarControl(), 5, i)
-            Me.listWithDrives.SetRow(New Label(), 6, i)
-            Me.listWithDrives.SetRow(New ProgressBarControl(), 7, i)
+            Me.listWithDrives.SetEmbeddedControl(Me._drives(i), 0, i)
+            Me.listWithDrives.SetEmbeddedControl(New ProgressBarControl(), 5, i)
+            Me.listWithDrives.SetEmbeddedControl(New Label(), 6, i)
+            Me.listWithDrives.SetEmbeddedControl(New ProgressBarControl(), 7, i)
         Next
     End Sub
 

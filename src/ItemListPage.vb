@@ -14,14 +14,14 @@ Public MustInherit Class ItemListPage(Of T)
     Public Shadows MustOverride ReadOnly Property Title As String
 
     ''' <summary>The page's header.</summary>
-    Protected ReadOnly Property cpiSettingsTitle As Label
+    Protected ReadOnly Property TitleLabel As Label
         Get
             Return TopBanner
         End Get
     End Property
 
     ''' <summary>The page's actions, shown in its header.</summary>
-    Public Property Groups As ActionItem()
+    Public Property Actions As ActionItem()
         Get
             Return Buttons
         End Get
@@ -64,7 +64,7 @@ Public MustInherit Class ItemListPage(Of T)
                     row.Checked = False
                 Next
             End Sub
-        Groups = New ActionItem() {New ActionItem("Refresh", "refresh", Sub() LoadContent(), Function() IsLoading)}
+        Actions = New ActionItem() {New ActionItem("Refresh", "refresh", Sub() LoadContent(), Function() IsLoading)}
     End Sub
 
     ''' <summary>Has every group take its items again.</summary>

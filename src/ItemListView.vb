@@ -19,7 +19,7 @@ Public Class ItemListView
     End Sub
 
     ''' <summary>Puts a control into the cell of that column and row (replacing the one there).</summary>
-    Public Sub SetRow(ctrl As Control, column As Integer, row As Integer)
+    Public Sub SetEmbeddedControl(ctrl As Control, column As Integer, row As Integer)
         Dim cell As New Point(column, row)
         Dim old As Control = Nothing
         If _embedded.TryGetValue(cell, old) AndAlso old IsNot ctrl Then Controls.Remove(old)

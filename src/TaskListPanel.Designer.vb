@@ -40,11 +40,11 @@ Partial Class TaskListPanel
         Me.btnUndoChanges = New ActionButton()
         Me.SuspendLayout()
         ' 
-        ' cpiSettingsTitle
+        ' TitleLabel
         ' 
-        Me.cpiSettingsTitle.Location = New System.Drawing.Point(0, 0)
-        Me.cpiSettingsTitle.Size = New System.Drawing.Size(863, 18)
-        Me.cpiSettingsTitle.Text = ""
+        Me.TitleLabel.Location = New System.Drawing.Point(0, 0)
+        Me.TitleLabel.Size = New System.Drawing.Size(863, 18)
+        Me.TitleLabel.Text = ""
         ' 
         ' buttonResults
         ' 
@@ -219,7 +219,7 @@ Partial Class TaskListPanel
         Me.Controls.SetChildIndex(Me.btnApplySelection, 0)
         Me.Controls.SetChildIndex(Me.buttonFavorites, 0)
         Me.Controls.SetChildIndex(Me.buttonResults, 0)
-        Me.Controls.SetChildIndex(Me.cpiSettingsTitle, 0)
+        Me.Controls.SetChildIndex(Me.TitleLabel, 0)
         Me.Controls.SetChildIndex(Me._lvfilter, 0)
         Me.Controls.SetChildIndex(Me.lblTweaksFilter, 0)
         Me.Controls.SetChildIndex(Me.lvupdown, 0)

@@ -46,7 +46,7 @@ Partial Public Class TaskListPanel
                 control = New ItemGroup(Of ProcessEntry)(par._tweakBox, par._cancelButton, par._detailLabel, New ItemSource(par.Group.FindTweaks()), par._okButton, AppFlags.GetTheme())
                 control.Tag = par
                 _controls.Add(control)
-                _lvfilter.SetRow(control.RowControl, 4, i)
+                _lvfilter.SetEmbeddedControl(control.RowControl, 4, i)
                 i += 1
             End If
         Next
@@ -59,7 +59,7 @@ Partial Public Class TaskListPanel
 
     Private Sub FillOptimizatorSpecific()
         Dim lst As New List(Of ActionItem)
-        lst.AddRange(MyBase.Groups)
+        lst.AddRange(MyBase.Actions)
 
         Dim extremeGroup = New ActionItem("Extreme Mode", "extreme", Sub() ExtremeModeClick(), New Func(Of Boolean)(AddressOf EmpryFunc))
         extremeGroup.Image = ImageLoader.GetImageFromResources("img_extreme")
@@ -68,11 +68,11 @@ Partial Public Class TaskListPanel
         lst.Add(extremeGroup2)
         lst.Add(Nothing)
 
-        MyBase.Groups = lst.ToArray()
+        MyBase.Actions = lst.ToArray()
     End Sub
 
     Private Sub ApplyTranslation()
-        cpiSettingsTitle.Text = Localizator.SG.Tr("feat_optimizator", 1092)
+        TitleLabel.Text = Localizator.SG.Tr("feat_optimizator", 1092)
         buttonResults.Text = Localizator.SG.Tr("lastresults", 1297)
         buttonFavorites.Text = Localizator.SG.Tr("selecteditems", 1298)
         btnApplySelection.Text = Localizator.SG.Tr("copytoresults", 1299)
@@ -131,11 +131,11 @@ Partial Public Class TaskListPanel
         _lvfilter.Items.AddRange(li)
 
         For j = 0 To _tweaks.Length - 1
-            _lvfilter.SetRow(tweakers(j)._tweakBox, 0, j)
-            _lvfilter.SetRow(tweakers(j)._detailLabel, 3, j)
-            _lvfilter.SetRow(tweakers(j)._footerLabel, 5, j)
-            _lvfilter.SetRow(tweakers(j)._cancelButton, 6, j)
-            _lvfilter.SetRow(tweakers(j)._okButton, 7, j)
+            _lvfilter.SetEmbeddedControl(tweakers(j)._tweakBox, 0, j)
+            _lvfilter.SetEmbeddedControl(tweakers(j)._detailLabel, 3, j)
+            _lvfilter.SetEmbeddedControl(tweakers(j)._footerLabel, 5, j)
+            _lvfilter.SetEmbeddedControl(tweakers(j)._cancelButton, 6, j)
+            _lvfilter.SetEmbeddedControl(tweakers(j)._okButton, 7, j)
         Next
     End Sub
 
