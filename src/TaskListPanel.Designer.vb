@@ -19,7 +19,7 @@ Partial Class TaskListPanel
         Dim listViewItem6 As New System.Windows.Forms.ListViewItem("")
         Dim listViewItem7 As New System.Windows.Forms.ListViewItem("")
         Me.buttonResults = New DevExpress.XtraEditors.SimpleButton()
-        Me.buttonFavorites = New DevExpress.XtraEditors.SimpleButton()
+        Me.buttonExtremeMode = New DevExpress.XtraEditors.SimpleButton()
         Me.btnApplySelection = New DevExpress.XtraEditors.SimpleButton()
         Me.lvupdown = New ItemListView()
         Me.columnHeader1 = New System.Windows.Forms.ColumnHeader()
@@ -56,15 +56,15 @@ Partial Class TaskListPanel
         Me.buttonResults.TabIndex = 30
         Me.buttonResults.Text = "buttonResults"
         ' 
-        ' buttonFavorites
+        ' buttonExtremeMode
         ' 
-        Me.buttonFavorites.Location = New System.Drawing.Point(208, 30)
-        Me.buttonFavorites.LookAndFeel.SkinName = "McSkin"
-        Me.buttonFavorites.LookAndFeel.UseDefaultLookAndFeel = False
-        Me.buttonFavorites.Name = "buttonFavorites"
-        Me.buttonFavorites.Size = New System.Drawing.Size(168, 31)
-        Me.buttonFavorites.TabIndex = 31
-        Me.buttonFavorites.Text = "buttonFavorites"
+        Me.buttonExtremeMode.Location = New System.Drawing.Point(208, 30)
+        Me.buttonExtremeMode.LookAndFeel.SkinName = "McSkin"
+        Me.buttonExtremeMode.LookAndFeel.UseDefaultLookAndFeel = False
+        Me.buttonExtremeMode.Name = "buttonFavorites"
+        Me.buttonExtremeMode.Size = New System.Drawing.Size(168, 31)
+        Me.buttonExtremeMode.TabIndex = 31
+        Me.buttonExtremeMode.Text = "buttonFavorites"
         ' 
         ' btnApplySelection
         ' 
@@ -212,12 +212,12 @@ Partial Class TaskListPanel
         Me.Controls.Add(Me.lblTweaksFilter)
         Me.Controls.Add(Me._lvfilter)
         Me.Controls.Add(Me.buttonResults)
-        Me.Controls.Add(Me.buttonFavorites)
+        Me.Controls.Add(Me.buttonExtremeMode)
         Me.Controls.Add(Me.btnApplySelection)
         Me.Name = "Optimizator"
         Me.Size = New System.Drawing.Size(863, 493)
         Me.Controls.SetChildIndex(Me.btnApplySelection, 0)
-        Me.Controls.SetChildIndex(Me.buttonFavorites, 0)
+        Me.Controls.SetChildIndex(Me.buttonExtremeMode, 0)
         Me.Controls.SetChildIndex(Me.buttonResults, 0)
         Me.Controls.SetChildIndex(Me.TitleLabel, 0)
         Me.Controls.SetChildIndex(Me._lvfilter, 0)
@@ -230,7 +230,7 @@ Partial Class TaskListPanel
     End Sub
 
     Friend buttonResults As DevExpress.XtraEditors.SimpleButton
-    Friend buttonFavorites As DevExpress.XtraEditors.SimpleButton
+    Friend buttonExtremeMode As DevExpress.XtraEditors.SimpleButton
     Friend btnApplySelection As DevExpress.XtraEditors.SimpleButton
     Friend lvupdown As ItemListView
     Friend columnHeader1 As System.Windows.Forms.ColumnHeader

@@ -23,9 +23,9 @@ Partial Public Class TaskListPanel
 
         btnUndoChanges.LookAndFeel.SkinName = ""
         buttonResults.LookAndFeel.SkinName = ""
-        buttonFavorites.LookAndFeel.SkinName = ""
+        buttonExtremeMode.LookAndFeel.SkinName = ""
         btnApplySelection.LookAndFeel.SkinName = ""
-        AddHandler buttonFavorites.Click, AddressOf buttonMassAnalyiser_Click
+        AddHandler buttonExtremeMode.Click, AddressOf buttonExtremeMode_Click
 
         CustomizeControl()
 
@@ -74,7 +74,7 @@ Partial Public Class TaskListPanel
     Private Sub ApplyTranslation()
         TitleLabel.Text = Localizator.SG.Tr("feat_optimizator", 1092)
         buttonResults.Text = Localizator.SG.Tr("lastresults", 1297)
-        buttonFavorites.Text = Localizator.SG.Tr("selecteditems", 1298)
+        buttonExtremeMode.Text = Localizator.SG.Tr("selecteditems", 1298)
         btnApplySelection.Text = Localizator.SG.Tr("copytoresults", 1299)
         Column24.Text = Localizator.SG.Tr("feat_optimizator", 1251)
         colTweaksListTweak.Text = Localizator.SG.Tr("simple", 1300)
@@ -105,7 +105,7 @@ Partial Public Class TaskListPanel
 
     End Sub
 
-    Private Shared Sub buttonMassAnalyiser_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Shared Sub buttonExtremeMode_Click(ByVal sender As Object, ByVal e As EventArgs)
         ExtremeModeClick()
     End Sub
 
