@@ -94,7 +94,7 @@ Partial Class TaskListPanel
         Me.lvupdown.ThemeBackColor = System.Drawing.SystemColors.Control
         Me.lvupdown.UseCompatibleStateImageBehavior = False
         AddHandler Me.lvupdown.ColumnClick, AddressOf Me.lvupdown_ColumnClick
-        AddHandler Me.lvupdown.Resize, AddressOf Me.MyListView1_Resize
+        AddHandler Me.lvupdown.Resize, AddressOf Me.lvupdown_Resize
         ' 
         ' columnHeader1
         ' 
@@ -147,7 +147,7 @@ Partial Class TaskListPanel
         Me._lvfilter.TabIndex = 65
         Me._lvfilter.ThemeBackColor = System.Drawing.SystemColors.Control
         Me._lvfilter.UseCompatibleStateImageBehavior = False
-        AddHandler Me._lvfilter.Resize, AddressOf Me.listView2_Resize
+        AddHandler Me._lvfilter.Resize, AddressOf Me._lvfilter_Resize
         ' 
         ' Column3
         ' 

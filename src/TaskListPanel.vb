@@ -61,11 +61,10 @@ Partial Public Class TaskListPanel
         Dim lst As New List(Of ActionItem)
         lst.AddRange(MyBase.Actions)
 
-        Dim extremeGroup = New ActionItem("Extreme Mode", "extreme", Sub() ExtremeModeClick(), New Func(Of Boolean)(AddressOf EmpryFunc))
-        extremeGroup.Image = ImageLoader.GetImageFromResources("img_extreme")
-        Dim extremeGroup2 As ActionItem = extremeGroup
+        Dim extremeMode = New ActionItem("Extreme Mode", "extreme", Sub() ExtremeModeClick(), New Func(Of Boolean)(AddressOf IsNeverPressed))
+        extremeMode.Image = ImageLoader.GetImageFromResources("img_extreme")
 
-        lst.Add(extremeGroup2)
+        lst.Add(extremeMode)
         lst.Add(Nothing)
 
         MyBase.Actions = lst.ToArray()
@@ -179,17 +178,17 @@ Partial Public Class TaskListPanel
         SyncLock lvupdown
             Dim control As ItemGroup(Of ProcessEntry) = DirectCast(sender, ItemGroup(Of ProcessEntry))
             Dim xc As ResultPanel = DirectCast(control.Tag, ResultPanel)
-            Dim sum As Int64 = Enumerable.Sum(control.Items, New Func(Of ProcessEntry, Long)(AddressOf GainSelector))
+            Dim sum As Int64 = Enumerable.Sum(control.Items, New Func(Of ProcessEntry, Long)(AddressOf SelectUsage))
             xc._footerLabel.Text = String.Format("{0:0.0}sec", sum / 1000.0)
         End SyncLock
         MyBase.OnItemsUpdated(sender, item)
     End Sub
 
-    Private Shared Function EmpryFunc() As Boolean
+    Private Shared Function IsNeverPressed() As Boolean
         Return False
     End Function
 
-    Private Shared Function GainSelector(z As ProcessEntry) As Long
+    Private Shared Function SelectUsage(z As ProcessEntry) As Long
         Return z.Usage
     End Function
 
@@ -210,11 +209,11 @@ Partial Public Class TaskListPanel
         UpdateState()
     End Sub
 
-    Private Sub MyListView1_Resize(sender As Object, e As EventArgs)
+    Private Sub lvupdown_Resize(sender As Object, e As EventArgs)
         Column2.Width = lvupdown.Width - colTweaksListTweak.Width - Column9.Width - Column24.Width - columnHeader1.Width - 30
     End Sub
 
-    Private Sub listView2_Resize(sender As Object, e As EventArgs)
+    Private Sub _lvfilter_Resize(sender As Object, e As EventArgs)
         Dim counter = 15
         If lvupdown.Items.Count > 7 Then
             counter = 30
