@@ -83,18 +83,16 @@ Public Class GroupedItemPanel
         groupControl.Text = section.GetName().Replace(StringDecoder.DecodeString("", 1), Localizator.SG.Tr(StringDecoder.DecodeString("", 6), 2561))
         groupControl.Size = New Size(430, 10)
 
-        Dim ctrlContainer As GroupControl = groupControl
-
         For rowIndex As Int32 = 0 To section.GetItems().Length - 1
             Dim row As ReadingRow = New ReadingRow(data, sectionIndex, rowIndex)
 
             rows.Add(row)
-            AddRow(ctrlContainer, rowIndex, row)
+            AddRow(groupControl, rowIndex, row)
         Next
 
-        groups.Add(ctrlContainer)
+        groups.Add(groupControl)
         groups.Sort(AddressOf CompareByHeight)
-        ItemsPanel.Controls.Add(ctrlContainer)
+        ItemsPanel.Controls.Add(groupControl)
     End Sub
 
     Private Shared Sub AddRow(ctrlContainer As GroupControl, rowIndex As Int32, row As ReadingRow)
