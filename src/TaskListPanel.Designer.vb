@@ -24,16 +24,16 @@ Partial Class TaskListPanel
         Me.lvupdown = New ItemListView()
         Me.columnHeader1 = New System.Windows.Forms.ColumnHeader()
         Me.Column24 = New System.Windows.Forms.ColumnHeader()
-        Me.colTweaksListTweak = New System.Windows.Forms.ColumnHeader()
+        Me.colItemTime = New System.Windows.Forms.ColumnHeader()
         Me.Column9 = New System.Windows.Forms.ColumnHeader()
         Me.Column2 = New System.Windows.Forms.ColumnHeader()
         Me.lblTweaksFilter = New DevExpress.XtraEditors.LabelControl()
         Me._lvfilter = New ItemListView()
         Me.Column3 = New System.Windows.Forms.ColumnHeader()
-        Me.colDescription = New System.Windows.Forms.ColumnHeader()
+        Me.colGroupCategory = New System.Windows.Forms.ColumnHeader()
         Me.Column5 = New System.Windows.Forms.ColumnHeader()
-        Me.colTweaksListGroup = New System.Windows.Forms.ColumnHeader()
-        Me.colTweaksListRisk = New System.Windows.Forms.ColumnHeader()
+        Me.colGroupCount = New System.Windows.Forms.ColumnHeader()
+        Me.colGroupShare = New System.Windows.Forms.ColumnHeader()
         Me.Column7 = New System.Windows.Forms.ColumnHeader()
         Me.Column8 = New System.Windows.Forms.ColumnHeader()
         Me.Column1 = New System.Windows.Forms.ColumnHeader()
@@ -83,7 +83,7 @@ Partial Class TaskListPanel
         Me.lvupdown.Anchor = System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right
         Me.lvupdown.BackColor = System.Drawing.SystemColors.Window
         Me.lvupdown.CheckBoxes = True
-        Me.lvupdown.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.columnHeader1, Me.Column24, Me.colTweaksListTweak, Me.Column9, Me.Column2})
+        Me.lvupdown.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.columnHeader1, Me.Column24, Me.colItemTime, Me.Column9, Me.Column2})
         Me.lvupdown.FullRowSelect = True
         Me.lvupdown.HighlightBackColor = System.Drawing.SystemColors.Highlight
         Me.lvupdown.HighlightForeColor = System.Drawing.SystemColors.HighlightText
@@ -106,11 +106,11 @@ Partial Class TaskListPanel
         Me.Column24.Text = "Tweak"
         Me.Column24.Width = 291
         ' 
-        ' colTweaksListTweak
+        ' colItemTime
         ' 
-        Me.colTweaksListTweak.Text = "Time"
-        Me.colTweaksListTweak.Width = 71
-        Me.colTweaksListTweak.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.colItemTime.Text = "Time"
+        Me.colItemTime.Width = 71
+        Me.colItemTime.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         ' 
         ' Column9
         ' 
@@ -134,7 +134,7 @@ Partial Class TaskListPanel
         ' 
         Me._lvfilter.Anchor = System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right
         Me._lvfilter.BackColor = System.Drawing.SystemColors.Window
-        Me._lvfilter.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.Column3, Me.colDescription, Me.Column5, Me.colTweaksListGroup, Me.colTweaksListRisk, Me.Column7, Me.Column8, Me.Column1})
+        Me._lvfilter.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.Column3, Me.colGroupCategory, Me.Column5, Me.colGroupCount, Me.colGroupShare, Me.Column7, Me.Column8, Me.Column1})
         Me._lvfilter.FullRowSelect = True
         Me._lvfilter.HeaderStyle = System.Windows.Forms.ColumnHeaderStyle.Nonclickable
         Me._lvfilter.HighlightBackColor = System.Drawing.SystemColors.Highlight
@@ -154,25 +154,25 @@ Partial Class TaskListPanel
         Me.Column3.Text = "Group"
         Me.Column3.Width = 76
         ' 
-        ' colDescription
+        ' colGroupCategory
         ' 
-        Me.colDescription.Text = "Category"
-        Me.colDescription.Width = 92
+        Me.colGroupCategory.Text = "Category"
+        Me.colGroupCategory.Width = 92
         ' 
         ' Column5
         ' 
         Me.Column5.Text = "Region"
         Me.Column5.Width = 76
         ' 
-        ' colTweaksListGroup
+        ' colGroupCount
         ' 
-        Me.colTweaksListGroup.Text = "Tweak"
-        Me.colTweaksListGroup.Width = 295
+        Me.colGroupCount.Text = "Tweak"
+        Me.colGroupCount.Width = 295
         ' 
-        ' colTweaksListRisk
+        ' colGroupShare
         ' 
-        Me.colTweaksListRisk.Text = "Gain"
-        Me.colTweaksListRisk.Width = 80
+        Me.colGroupShare.Text = "Gain"
+        Me.colGroupShare.Width = 80
         ' 
         ' Column7
         ' 
@@ -235,16 +235,16 @@ Partial Class TaskListPanel
     Friend lvupdown As ItemListView
     Friend columnHeader1 As System.Windows.Forms.ColumnHeader
     Friend Column24 As System.Windows.Forms.ColumnHeader
-    Friend colTweaksListTweak As System.Windows.Forms.ColumnHeader
+    Friend colItemTime As System.Windows.Forms.ColumnHeader
     Friend Column9 As System.Windows.Forms.ColumnHeader
     Friend Column2 As System.Windows.Forms.ColumnHeader
     Friend lblTweaksFilter As DevExpress.XtraEditors.LabelControl
     Friend _lvfilter As ItemListView
     Friend Column3 As System.Windows.Forms.ColumnHeader
-    Friend colDescription As System.Windows.Forms.ColumnHeader
+    Friend colGroupCategory As System.Windows.Forms.ColumnHeader
     Friend Column5 As System.Windows.Forms.ColumnHeader
-    Friend colTweaksListGroup As System.Windows.Forms.ColumnHeader
-    Friend colTweaksListRisk As System.Windows.Forms.ColumnHeader
+    Friend colGroupCount As System.Windows.Forms.ColumnHeader
+    Friend colGroupShare As System.Windows.Forms.ColumnHeader
     Friend Column7 As System.Windows.Forms.ColumnHeader
     Friend Column8 As System.Windows.Forms.ColumnHeader
     Friend Column1 As System.Windows.Forms.ColumnHeader

@@ -76,15 +76,15 @@ Partial Public Class TaskListPanel
         buttonExtremeMode.Text = Localizator.SG.Tr("selecteditems", 1298)
         btnApplySelection.Text = Localizator.SG.Tr("copytoresults", 1299)
         Column24.Text = Localizator.SG.Tr("feat_optimizator", 1251)
-        colTweaksListTweak.Text = Localizator.SG.Tr("simple", 1300)
+        colItemTime.Text = Localizator.SG.Tr("simple", 1300)
         Column9.Text = Localizator.SG.Tr("apply", 1301)
         Column2.Text = Localizator.SG.Tr("undo_changes", 1302)
         lblTweaksFilter.Text = Localizator.SG.Tr("filters", 1236)
         Column3.Text = Localizator.SG.Tr("state", 1291)
-        colDescription.Text = Localizator.SG.Tr("actual", 1129)
+        colGroupCategory.Text = Localizator.SG.Tr("actual", 1129)
         Column5.Text = Localizator.SG.Tr("gain", 1303)
-        colTweaksListGroup.Text = Localizator.SG.Tr("tweak", 1304)
-        colTweaksListRisk.Text = Localizator.SG.Tr("risk", 1305)
+        colGroupCount.Text = Localizator.SG.Tr("tweak", 1304)
+        colGroupShare.Text = Localizator.SG.Tr("risk", 1305)
         Column7.Text = Localizator.SG.Tr("result_automation", 1306)
         Column8.Text = Localizator.SG.Tr("group", 1307)
         Column1.Text = Localizator.SG.Tr("resources", 1308)
@@ -210,7 +210,7 @@ Partial Public Class TaskListPanel
     End Sub
 
     Private Sub lvupdown_Resize(sender As Object, e As EventArgs)
-        Column2.Width = lvupdown.Width - colTweaksListTweak.Width - Column9.Width - Column24.Width - columnHeader1.Width - 30
+        Column2.Width = lvupdown.Width - colItemTime.Width - Column9.Width - Column24.Width - columnHeader1.Width - 30
     End Sub
 
     Private Sub _lvfilter_Resize(sender As Object, e As EventArgs)
@@ -218,7 +218,7 @@ Partial Public Class TaskListPanel
         If lvupdown.Items.Count > 7 Then
             counter = 30
         End If
-        colTweaksListGroup.Width = _lvfilter.Width - Column3.Width - colDescription.Width - Column5.Width - colTweaksListRisk.Width - Column7.Width - Column8.Width - Column1.Width - counter
+        colGroupCount.Width = _lvfilter.Width - Column3.Width - colGroupCategory.Width - Column5.Width - colGroupShare.Width - Column7.Width - Column8.Width - Column1.Width - counter
     End Sub
 
 
