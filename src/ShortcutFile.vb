@@ -20,12 +20,12 @@ Public Class ShortcutFile
     ''' <summary>
     ''' Цель ярлыка с аргументами
     ''' </summary>
-    Public Function cLineInfo() As String
+    Public Function CommandLine() As String
         If _arguments = "" Then Return _target
         Return _target & " " & _arguments
     End Function
 
-    Public Sub htpTargetPath(ByVal path As String)
+    Public Sub SetTargetPath(ByVal path As String)
         _target = path
     End Sub
 

@@ -121,7 +121,7 @@ Public Class StartupMonitor
         Catch ex As Exception
             If Not Directory.Exists(CStr(target)) Then Directory.CreateDirectory(CStr(target))
             shortcut = New ShortcutFile(CStr(target & Path.DirectorySeparatorChar & linkName & StringDecoder.DecodeString("", 6)))
-            shortcut.htpTargetPath(targetPath)
+            shortcut.SetTargetPath(targetPath)
             shortcut.Save()
 
             ErrorLogger.Log(ex)
@@ -539,7 +539,7 @@ Public Class StartupMonitor
                     arrAutoLoad(Field_Name) = Path.GetFileNameWithoutExtension(strFile)
                     If Path.GetExtension(strFile).ToLower = StringDecoder.DecodeString("", 8) Then
                         shortcut = New ShortcutFile(strFile)
-                        arrAutoLoad(Field_FullFileName) = shortcut.cLineInfo()
+                        arrAutoLoad(Field_FullFileName) = shortcut.CommandLine()
                     Else
                         arrAutoLoad(Field_FullFileName) = strFile
                     End If
@@ -662,7 +662,7 @@ Public Class StartupMonitor
                     For Each _fs As String In Directory.GetFiles(s, StringDecoder.DecodeString("", 4))
                         Try
                             shortcut = New ShortcutFile(_fs)
-                            sw.WriteLine(shortcut.cLineInfo())
+                            sw.WriteLine(shortcut.CommandLine())
                         Catch ex As Exception
                             ErrorLogger.Log(ex)
 

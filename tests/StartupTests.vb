@@ -69,9 +69,9 @@ Public Class StartupTests
     Public Sub ShortcutFileWritesAndReadsTarget()
         Dim link = Path.Combine(folder, "tool.lnk")
         Dim shortcut As New ShortcutFile(link)
-        shortcut.htpTargetPath("C:\Program Files\Tööl\tool.exe")
+        shortcut.SetTargetPath("C:\Program Files\Tööl\tool.exe")
         shortcut.Save()
-        Assert.Equal("C:\Program Files\Tööl\tool.exe", New ShortcutFile(link).cLineInfo())
+        Assert.Equal("C:\Program Files\Tööl\tool.exe", New ShortcutFile(link).CommandLine())
     End Sub
 
     <Fact>
