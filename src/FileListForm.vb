@@ -191,7 +191,7 @@ Partial Public Class FileListForm
 
                 Try
                     Cursor = Cursors.WaitCursor
-                    my.ProcessItem(lvi)
+                    my.RemoveItem(lvi)
                 Catch x As Exception
                     ErrorLogger.Log(x)
                 Finally

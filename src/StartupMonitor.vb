@@ -6,18 +6,18 @@ Imports Localizator
 ''' Авто-загрузки
 ''' </summary>
 Public Class StartupMonitor
-    Private dbS As String()                                '  Белый список
+    Private _whiteList As String()                         '  Белый список
 
     Private knownNames As String()
 
-    Private st As String                                   '  ПутьПриложения 
-    Private rt As String()                                 ' Запущенные процессы
+    Private _appPath As String                             '  ПутьПриложения 
+    Private _runningProcesses As String()                  ' Запущенные процессы
     Private arrAutoLoad As String()                        ' Массив autoload
 
     Public _icons As List(Of Icon)        ' Иконки
     Public _items As List(Of ListViewItem)        ' Элементы списка
 
-    Private recsTotal As Int16
+    Private _flaggedCount As Int16
 
     Private shortcut As ShortcutFile
 
@@ -35,10 +35,10 @@ Public Class StartupMonitor
 
         arrAutoLoad = New String(6) {}
 
-        st = Application.StartupPath
-        recsTotal = 0
+        _appPath = Application.StartupPath
+        _flaggedCount = 0
 
-        dbS = WhiteList
+        _whiteList = WhiteList
 
         knownNames = New String(1) {StringDecoder.DecodeString("", 1), StringDecoder.DecodeString("", 8)}
 
@@ -52,11 +52,11 @@ Public Class StartupMonitor
     Private ReadOnly Property WhiteList() As String()
         Get
 
-            If Not File.Exists(st + StringDecoder.DecodeString("", 4)) Then
+            If Not File.Exists(_appPath + StringDecoder.DecodeString("", 4)) Then
 
                 Return Nothing
             End If
-            Dim fs As New StreamReader(st + StringDecoder.DecodeString("", 1))
+            Dim fs As New StreamReader(_appPath + StringDecoder.DecodeString("", 1))
             Dim f As String() = Nothing
             Dim idx As Int16 = 0
             Try
@@ -77,7 +77,7 @@ Public Class StartupMonitor
 
     Public ReadOnly Property FlaggedCount() As Int16
         Get
-            Return recsTotal
+            Return _flaggedCount
         End Get
     End Property
 
@@ -210,7 +210,7 @@ Public Class StartupMonitor
     ''' <summary>
     ''' Отмена Автозагрузки
     ''' </summary>
-    Public Sub ProcessItem(ByVal itm As ListViewItem)
+    Public Sub RemoveItem(ByVal itm As ListViewItem)
         Try
             If itm.SubItems(6).Text = StringDecoder.DecodeString("", 2) Then
                 ' Объект реестра
@@ -268,7 +268,7 @@ Public Class StartupMonitor
             If Directory.Exists(folder) Then
                 ' Пути любого файла 
                 Dim files As String() = Directory.GetFiles(folder, StringDecoder.DecodeString("", 7))
-                LoadFilesShared(files, True, StringDecoder.DecodeString("", 7), allUsers)
+                AddFileItems(files, True, StringDecoder.DecodeString("", 7), allUsers)
             End If
         Catch ex As Exception
             ErrorLogger.Log(ex)
@@ -279,7 +279,7 @@ Public Class StartupMonitor
             If Directory.Exists(folder) Then
                 ' Пути любого файла 
                 Dim files As String() = Directory.GetFiles(folder, StringDecoder.DecodeString("", 5))
-                LoadFilesShared(files, False, StringDecoder.DecodeString("", 4), allUsers)
+                AddFileItems(files, False, StringDecoder.DecodeString("", 4), allUsers)
             End If
         Catch ex As Exception
             ErrorLogger.Log(ex)
@@ -296,7 +296,7 @@ Public Class StartupMonitor
             If Directory.Exists(folder) Then
                 ' Пути любого файла 
                 Dim files As String() = Directory.GetFiles(folder, StringDecoder.DecodeString("", 3))
-                LoadFilesShared(files, True, StringDecoder.DecodeString("", 1), allUsers)
+                AddFileItems(files, True, StringDecoder.DecodeString("", 1), allUsers)
             End If
         Catch ex As Exception
             ErrorLogger.Log(ex)
@@ -307,7 +307,7 @@ Public Class StartupMonitor
             If Directory.Exists(folder) Then
                 ' Пути любого файла 
                 Dim files As String() = Directory.GetFiles(folder, StringDecoder.DecodeString("", 2))
-                LoadFilesShared(files, False, StringDecoder.DecodeString("", 1), allUsers)
+                AddFileItems(files, False, StringDecoder.DecodeString("", 1), allUsers)
             End If
         Catch ex As Exception
             ErrorLogger.Log(ex)
@@ -327,16 +327,16 @@ Public Class StartupMonitor
             For Each theprocess As Process In processlist
                 Try
                     Application.DoEvents()
-                    ReDim Preserve rt(_intProcessCount)
+                    ReDim Preserve _runningProcesses(_intProcessCount)
                     Try
                         If theprocess.ProcessName = StringDecoder.DecodeString("", 6) OrElse
                            theprocess.ProcessName = StringDecoder.DecodeString("", 1) Then
-                            rt(_intProcessCount) = theprocess.ProcessName
+                            _runningProcesses(_intProcessCount) = theprocess.ProcessName
                         Else
-                            rt(_intProcessCount) = theprocess.MainModule.ModuleName
+                            _runningProcesses(_intProcessCount) = theprocess.MainModule.ModuleName
                         End If
                     Catch ex As Exception
-                        rt(_intProcessCount) = theprocess.ProcessName
+                        _runningProcesses(_intProcessCount) = theprocess.ProcessName
                         ErrorLogger.Log(ex)
                     End Try
                     _intProcessCount += 1
@@ -437,7 +437,7 @@ Public Class StartupMonitor
             Dim _objAutorunKey As RegistryKey = _objRoot.OpenSubKey(strObjKey)
             If _objAutorunKey IsNot Nothing Then
                 For Each key As String In _objAutorunKey.GetValueNames()
-                    LoadFilesShared(_objAutorunKey, key, _isAutoFLItemStartUpCanceled,
+                    AddRegistryItem(_objAutorunKey, key, _isAutoFLItemStartUpCanceled,
                                     strStartUpObjParent, _isAllUsers)
                 Next key
                 _objAutorunKey.Close()
@@ -462,7 +462,7 @@ Public Class StartupMonitor
             For Each key As String In _objMainKey.GetValueNames()
                 Try
                     If key.ToLower = StringDecoder.DecodeString("", 4) OrElse
-                       key.ToLower = StringDecoder.DecodeString("", 4) Then LoadFilesShared(
+                       key.ToLower = StringDecoder.DecodeString("", 4) Then AddRegistryItem(
                         _objMainKey, key, _isAutoFLItemStartUpCanceled, strStartUpObjParent, _isAllUsers)
                 Catch ex As Exception
                     ErrorLogger.Log(ex)
@@ -477,7 +477,7 @@ Public Class StartupMonitor
     Private Function IsTrusted(ByVal validatefilename As String) As Boolean
         If validatefilename = "" Then Return False
         Try
-            For Each s As String In rt
+            For Each s As String In _runningProcesses
                 If Trim(s).ToUpper = Trim(validatefilename).ToUpper OrElse
                    Trim(s).ToUpper = Path.GetFileNameWithoutExtension(validatefilename).ToUpper Then Return True
             Next
@@ -493,7 +493,7 @@ Public Class StartupMonitor
         End Try
     End Function
 
-    Private Sub LoadFilesShared(ByVal _objAutorunKey As RegistryKey, ByVal strObjKey As String, ByVal b As Boolean,
+    Private Sub AddRegistryItem(ByVal _objAutorunKey As RegistryKey, ByVal strObjKey As String, ByVal b As Boolean,
                                 ByVal strStartUpObjParent As String, ByVal _isAllUsers As Boolean)
         Try
             If strObjKey = "" Then Exit Sub
@@ -523,7 +523,7 @@ Public Class StartupMonitor
                 itm.ImageIndex = 0
             End If
             itm.Checked = b
-            If b Then ListViewItemRec(itm, _isAllUsers)
+            If b Then FlagIfNotWhiteListed(itm, _isAllUsers)
             _items.Add(itm)
         Catch ex As Exception
             ErrorLogger.Log(ex)
@@ -531,7 +531,7 @@ Public Class StartupMonitor
     End Sub
 
 
-    Private Sub LoadFilesShared(ByVal strFilesList As String(), ByVal b As Boolean, ByVal strStartUpObjParent As String, ByVal _isAllUsers As Boolean)
+    Private Sub AddFileItems(ByVal strFilesList As String(), ByVal b As Boolean, ByVal strStartUpObjParent As String, ByVal _isAllUsers As Boolean)
         Try
             For Each strFile As String In strFilesList
                 Try
@@ -568,7 +568,7 @@ Public Class StartupMonitor
                         _icons.Add(Nothing)
                     End If
                     itm.Checked = b
-                    If b Then ListViewItemRec(itm, _isAllUsers)
+                    If b Then FlagIfNotWhiteListed(itm, _isAllUsers)
                     _items.Add(itm)
                 Catch ex As Exception
                     ErrorLogger.Log(ex)
@@ -580,12 +580,12 @@ Public Class StartupMonitor
     End Sub
 
 
-    Private Sub ListViewItemRec(ByVal itm As ListViewItem, ByVal isAllUsers As Boolean)
+    Private Sub FlagIfNotWhiteListed(ByVal itm As ListViewItem, ByVal isAllUsers As Boolean)
         Try
-            If Not dbS Is Nothing AndAlso Array.IndexOf(dbS, arrAutoLoad(Field_FullFileName)) < 0 Then
+            If Not _whiteList Is Nothing AndAlso Array.IndexOf(_whiteList, arrAutoLoad(Field_FullFileName)) < 0 Then
                 itm.BackColor = Color.Red
                 itm.ForeColor = Color.White
-                If Not isAllUsers Then recsTotal += 1
+                If Not isAllUsers Then _flaggedCount += 1
             End If
         Catch ex As Exception
             ErrorLogger.Log(ex)
@@ -598,7 +598,7 @@ Public Class StartupMonitor
     Public Sub ExportReport()
         Dim sw As StreamWriter
         ' ПутьПриложения
-        sw = New StreamWriter(st + StringDecoder.DecodeString("", 8), False)
+        sw = New StreamWriter(_appPath + StringDecoder.DecodeString("", 8), False)
         Try
             Dim _reg As RegistryKey() = New RegistryKey(19) {}
             ' Реестр

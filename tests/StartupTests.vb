@@ -46,7 +46,7 @@ Public Class StartupTests
     Public Sub ProcessItemRemovesRegistryEntry()
         Registry.LocalMachine.SetValue(name, "")
         Dim monitor = Scan()
-        monitor.ProcessItem(monitor._items.First(Function(i) i.Text = name))
+        monitor.RemoveItem(monitor._items.First(Function(i) i.Text = name))
         Assert.Null(Registry.LocalMachine.GetValue(name))
     End Sub
 
