@@ -232,11 +232,11 @@ Public Class ProfileTransferForm
             If Flagg <> 0 Then
                 If Flag = StringDecoder.DecodeString("", 7) Then
                     ' перемещаем папку с удалением источника
-                    DeleteFolder(src, dsk, True)
+                    MoveFolder(src, dsk, True)
                     If Not _isDone Then Exit Sub
                 ElseIf Flag = StringDecoder.DecodeString("", 4) Then
                     ' копируем папку
-                    MovingFolder(src, dsk, True)
+                    CopyFolder(src, dsk, True)
                     If Not _isDone Then Exit Sub
                 End If
             End If
@@ -413,7 +413,7 @@ Public Class ProfileTransferForm
     ''' <summary>
     ''' Копирование компонента и заполнение файлами
     ''' </summary>
-    Public Sub MovingFolder(ByVal source As String, ByVal dest As String, ByVal CreateDest As Boolean)
+    Public Sub CopyFolder(ByVal source As String, ByVal dest As String, ByVal CreateDest As Boolean)
         ' задаем
         _sourceDirectory = source
         _targetDirectory = dest
@@ -421,13 +421,13 @@ Public Class ProfileTransferForm
         _isDone = CreateDest
         _Component = StringDecoder.DecodeString("", 2)
         ' выполняем копирование
-        MovingFolder()
+        CopyFolder()
     End Sub
 
     ''' <summary>
     ''' Перемещение папки с удалением источника
     ''' </summary>
-    Public Sub DeleteFolder(ByVal source As String, ByVal dest As String, ByVal CreateDest As Boolean)
+    Public Sub MoveFolder(ByVal source As String, ByVal dest As String, ByVal CreateDest As Boolean)
         ' задаем
         _sourceDirectory = source
         _targetDirectory = dest
@@ -435,7 +435,7 @@ Public Class ProfileTransferForm
         _isDone = CreateDest
         _Component = StringDecoder.DecodeString("", 4)
         ' выполняем копирование
-        MovingFolder()
+        CopyFolder()
         ' удаляем исходную папку, если всё скопировано
         Try
             If _isDone Then Directory.Delete(_sourceDirectory, True)
@@ -447,7 +447,7 @@ Public Class ProfileTransferForm
     ''' <summary>
     ''' Копирование папки
     ''' </summary>
-    Private Sub MovingFolder()
+    Private Sub CopyFolder()
         Try
             ' проверяем, само местоположение
             If Not Directory.Exists(_targetDirectory) Then
@@ -458,7 +458,7 @@ Public Class ProfileTransferForm
             ' копируем файлы в папке
             CopyFiles(_sourceDirectory, _targetDirectory)
             ' и обходим подкаталоги
-            CountingTheFilesNeeded(_sourceDirectory)
+            CopySubfolders(_sourceDirectory)
         Catch ex As Exception
             ErrorLogger.Log(ex)
             _isDone = False
@@ -468,12 +468,12 @@ Public Class ProfileTransferForm
     ''' <summary>
     ''' Подсчет файлов папки
     ''' </summary>
-    Private Sub DeletingFolder()
+    Private Sub CountSourceFiles()
         Try
             ' считаем файлы
             Count(_sourceDirectory)
             ' и рекурсивно внутри папок
-            DeletePartForPart(_sourceDirectory)
+            CountSubfolderFiles(_sourceDirectory)
 
         Catch ex As Exception
             ErrorLogger.Log(ex)
@@ -483,14 +483,14 @@ Public Class ProfileTransferForm
     ''' <summary>
     ''' Подсчет частями
     ''' </summary>
-    Private Sub DeletePartForPart(ByVal source As String)
+    Private Sub CountSubfolderFiles(ByVal source As String)
         ' обходим папку рекурсивно
         ' перебираем в цикле каталоги в папке
         For Each file As String In Directory.GetDirectories(source)
             Try
                 Count(file)
                 ' рекурсия
-                DeletePartForPart(file)
+                CountSubfolderFiles(file)
             Catch ex As Exception
                 ErrorLogger.Log(ex)
             End Try
@@ -508,7 +508,7 @@ Public Class ProfileTransferForm
     ''' <summary>
     ''' Копирование подкаталогов
     ''' </summary>
-    Private Sub CountingTheFilesNeeded(ByVal source As String)
+    Private Sub CopySubfolders(ByVal source As String)
         Dim FileName As String = ""
         ' обходим папку рекурсивно
         ' перебираем в цикле каталоги в папке
@@ -520,7 +520,7 @@ Public Class ProfileTransferForm
                 ' копируем файлы
                 CopyFiles(file, FileName)
                 ' рекурсия
-                CountingTheFilesNeeded(file)
+                CopySubfolders(file)
             Catch ex As Exception
                 ErrorLogger.Log(ex)
                 _isDone = False
@@ -564,11 +564,11 @@ Public Class ProfileTransferForm
             '--------LEVEL 02--LEVEL----------------------
             ' выбираем действие по отмеченному пункту
             If radioGroup1.SelectedIndex.ToString() = StringDecoder.DecodeString("", 4) Then
-                DeleteThe(StringDecoder.DecodeString("", 4), _listContext.lvMenuPerform.SelectedItems(0).SubItems(3).Text, _listContext.lvMenuPerform.SelectedItems(0).SubItems(2).Text, Me.Label2.Text)
+                MoveToDefaultLocation(StringDecoder.DecodeString("", 4), _listContext.lvMenuPerform.SelectedItems(0).SubItems(3).Text, _listContext.lvMenuPerform.SelectedItems(0).SubItems(2).Text, Me.Label2.Text)
             ElseIf radioGroup1.SelectedIndex.ToString() = StringDecoder.DecodeString("", 3) Then
-                DeleteThe(StringDecoder.DecodeString("", 5), _listContext.lvMenuPerform.SelectedItems(0).SubItems(3).Text, _listContext.lvMenuPerform.SelectedItems(0).SubItems(2).Text, Me.Label2.Text)
+                MoveToDefaultLocation(StringDecoder.DecodeString("", 5), _listContext.lvMenuPerform.SelectedItems(0).SubItems(3).Text, _listContext.lvMenuPerform.SelectedItems(0).SubItems(2).Text, Me.Label2.Text)
             Else
-                DeleteThe(StringDecoder.DecodeString("", 7), _listContext.lvMenuPerform.SelectedItems(0).SubItems(3).Text, _listContext.lvMenuPerform.SelectedItems(0).SubItems(2).Text, Me.Label2.Text)
+                MoveToDefaultLocation(StringDecoder.DecodeString("", 7), _listContext.lvMenuPerform.SelectedItems(0).SubItems(3).Text, _listContext.lvMenuPerform.SelectedItems(0).SubItems(2).Text, Me.Label2.Text)
             End If
             '--------LEVEL 02-----------------------------
             ' чистим всё (полностью удаляем строки из списка)
@@ -587,7 +587,7 @@ Public Class ProfileTransferForm
     ''' <summary>
     ''' Перемещение компонента в стандартное расположение и перезапись ключа автозапуска
     ''' </summary>
-    Public Sub DeleteThe(ByVal source As String, ByVal DirectoryDefault As String, ByVal ExportKey As String, ByVal dest As String)
+    Public Sub MoveToDefaultLocation(ByVal source As String, ByVal DirectoryDefault As String, ByVal ExportKey As String, ByVal dest As String)
         Dim str As String = ""
         Dim destt As String = ""
         Dim WindowsTemp As String = Path.GetPathRoot(Environment.SystemDirectory) + "Users\" + Environment.UserName
@@ -670,10 +670,10 @@ Public Class ProfileTransferForm
         '--------LEVEL 0---------------------------
         ' выбираем действие с файлами
         If source = StringDecoder.DecodeString("", 8) Then
-            Me.DeleteFolder(dest, destt, True)
+            Me.MoveFolder(dest, destt, True)
             If Not _isDone Then Exit Sub
         ElseIf source = StringDecoder.DecodeString("", 7) Then
-            Me.MovingFolder(dest, destt, True)
+            Me.CopyFolder(dest, destt, True)
             If Not _isDone Then Exit Sub
         End If
         '--------LEVEL 0---------------------------
