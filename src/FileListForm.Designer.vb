@@ -27,10 +27,10 @@ Partial Class FileListForm
         Me.LanguageColumn = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.BarManager2 = New DevExpress.XtraBars.BarManager(Me.components)
         Me.Bar11 = New DevExpress.XtraBars.Bar()
-        Me.BarBtnOpenFile = New DevExpress.XtraBars.BarButtonItem()
+        Me.btnRefresh = New DevExpress.XtraBars.BarButtonItem()
         Me.barBtnFileProptypes = New DevExpress.XtraBars.BarButtonItem()
         Me.btnRemove = New DevExpress.XtraBars.BarButtonItem()
-        Me.btnRemoveFromBD = New DevExpress.XtraBars.BarButtonItem()
+        Me.btnOpenFile = New DevExpress.XtraBars.BarButtonItem()
         Me.Bar2 = New DevExpress.XtraBars.Bar()
         Me.BarAndDockingController1 = New DevExpress.XtraBars.BarAndDockingController(Me.components)
         Me.BarDockControl1 = New DevExpress.XtraBars.BarDockControl()
@@ -198,7 +198,7 @@ Partial Class FileListForm
         Me.BarManager2.DockControls.Add(Me.BarDockControl3)
         Me.BarManager2.DockControls.Add(Me.BarDockControl4)
         Me.BarManager2.Form = Me
-        Me.BarManager2.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.BarBtnOpenFile, Me.barBtnFileProptypes, Me.btnRemove, Me.btnRemoveFromBD})
+        Me.BarManager2.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.btnRefresh, Me.barBtnFileProptypes, Me.btnRemove, Me.btnOpenFile})
         Me.BarManager2.MainMenu = Me.Bar2
         Me.BarManager2.MaxItemId = 4
         '
@@ -208,16 +208,16 @@ Partial Class FileListForm
         Me.Bar11.DockCol = 0
         Me.Bar11.DockRow = 1
         Me.Bar11.DockStyle = DevExpress.XtraBars.BarDockStyle.Top
-        Me.Bar11.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.BarBtnOpenFile, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph), New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.barBtnFileProptypes, "", True, True, True, 0, Nothing, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph), New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.btnRemove, "", True, True, True, 0, Nothing, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph), New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.btnRemoveFromBD, "", True, True, True, 0, Nothing, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph)})
+        Me.Bar11.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.btnRefresh, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph), New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.barBtnFileProptypes, "", True, True, True, 0, Nothing, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph), New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.btnRemove, "", True, True, True, 0, Nothing, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph), New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.btnOpenFile, "", True, True, True, 0, Nothing, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph)})
         Me.Bar11.Text = StringDecoder.DecodeString("", 0)
         '
-        'BarBtnOpenFile
+        'btnRefresh
         '
-        Me.BarBtnOpenFile.Caption = StringDecoder.DecodeString("", 2)
-        Me.BarBtnOpenFile.Glyph = CType(resources.GetObject(StringDecoder.DecodeString("", 3)), System.Drawing.Image)
-        Me.BarBtnOpenFile.Id = 0
-        Me.BarBtnOpenFile.Name = StringDecoder.DecodeString("", 1)
-        AddHandler Me.BarBtnOpenFile.ItemClick, AddressOf Me.BarBtnOpenFile_ItemClick
+        Me.btnRefresh.Caption = StringDecoder.DecodeString("", 2)
+        Me.btnRefresh.Glyph = CType(resources.GetObject(StringDecoder.DecodeString("", 3)), System.Drawing.Image)
+        Me.btnRefresh.Id = 0
+        Me.btnRefresh.Name = StringDecoder.DecodeString("", 1)
+        AddHandler Me.btnRefresh.ItemClick, AddressOf Me.btnRefresh_ItemClick
         '
         'barBtnFileProptypes
         '
@@ -235,13 +235,13 @@ Partial Class FileListForm
         Me.btnRemove.Name = StringDecoder.DecodeString("", 4)
         AddHandler Me.btnRemove.ItemClick, AddressOf Me.btnRemove_ItemClick
         '
-        'btnRemoveFromBD
+        'btnOpenFile
         '
-        Me.btnRemoveFromBD.Caption = StringDecoder.DecodeString("", 3)
-        Me.btnRemoveFromBD.Glyph = CType(resources.GetObject(StringDecoder.DecodeString("", 0)), System.Drawing.Image)
-        Me.btnRemoveFromBD.Id = 3
-        Me.btnRemoveFromBD.Name = StringDecoder.DecodeString("", 8)
-        AddHandler Me.btnRemoveFromBD.ItemClick, AddressOf Me.btnRemoveFromBD_ItemClick
+        Me.btnOpenFile.Caption = StringDecoder.DecodeString("", 3)
+        Me.btnOpenFile.Glyph = CType(resources.GetObject(StringDecoder.DecodeString("", 0)), System.Drawing.Image)
+        Me.btnOpenFile.Id = 3
+        Me.btnOpenFile.Name = StringDecoder.DecodeString("", 8)
+        AddHandler Me.btnOpenFile.ItemClick, AddressOf Me.btnOpenFile_ItemClick
         '
         'Bar2
         '
@@ -332,8 +332,8 @@ Partial Class FileListForm
     Private BarDockControl2 As DevExpress.XtraBars.BarDockControl
     Private BarDockControl3 As DevExpress.XtraBars.BarDockControl
     Private BarDockControl4 As DevExpress.XtraBars.BarDockControl
-    Private BarBtnOpenFile As DevExpress.XtraBars.BarButtonItem
+    Private btnRefresh As DevExpress.XtraBars.BarButtonItem
     Private barBtnFileProptypes As DevExpress.XtraBars.BarButtonItem
     Private btnRemove As DevExpress.XtraBars.BarButtonItem
-    Private btnRemoveFromBD As DevExpress.XtraBars.BarButtonItem
+    Private btnOpenFile As DevExpress.XtraBars.BarButtonItem
 End Class

@@ -21,10 +21,10 @@ Partial Public Class FileListForm
         BarManager2.AllowCustomization = False
         BarManager2.ShowFullMenus = False
 
-        BarBtnOpenFile.Glyph = ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 2))
+        btnRefresh.Glyph = ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 2))
         barBtnFileProptypes.Glyph = ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 7))
         btnRemove.Glyph = ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 1))
-        btnRemoveFromBD.Glyph = ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 5))
+        btnOpenFile.Glyph = ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 5))
 
         ApplyLocalizedTexts()
     End Sub
@@ -52,9 +52,9 @@ Partial Public Class FileListForm
             menu.ImageScalingSize = New Size(24, 24)
             With menu
                 .Items.Add(SG.Tr(StringDecoder.DecodeString("", 4), 1243), ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 6)), New EventHandler(AddressOf RefreshMenuItem_Click))
-                .Items.Add(SG.Tr(StringDecoder.DecodeString("", 2), 1236), ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 4)), New EventHandler(AddressOf btnOpenProcInfo_Click))
-                .Items.Add(SG.Tr(StringDecoder.DecodeString("", 1), 1221), ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 6)), New EventHandler(AddressOf btnRemoveFromBD_Click))
-                .Items.Add(SG.Tr(StringDecoder.DecodeString("", 1), 1247), ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 3)), New EventHandler(AddressOf btnOpenFileInExplorer_Click))
+                .Items.Add(SG.Tr(StringDecoder.DecodeString("", 2), 1236), ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 4)), New EventHandler(AddressOf PropertiesMenuItem_Click))
+                .Items.Add(SG.Tr(StringDecoder.DecodeString("", 1), 1221), ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 6)), New EventHandler(AddressOf RemoveMenuItem_Click))
+                .Items.Add(SG.Tr(StringDecoder.DecodeString("", 1), 1247), ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 3)), New EventHandler(AddressOf OpenFileMenuItem_Click))
             End With
             viewList.ContextMenuStrip = menu
         Catch x As Exception
@@ -100,17 +100,17 @@ Partial Public Class FileListForm
         Bar11.BarName = SG.Tr(SG.Tr(StringDecoder.DecodeString("", 8), 1081), 1081)
         Bar11.Text = SG.Tr(SG.Tr(StringDecoder.DecodeString("", 6), 1081), 1081)
 
-        BarBtnOpenFile.Caption = SG.Tr(StringDecoder.DecodeString("", 2), 1243)
+        btnRefresh.Caption = SG.Tr(StringDecoder.DecodeString("", 2), 1243)
         barBtnFileProptypes.Caption = SG.Tr(StringDecoder.DecodeString("", 7), 1236)
         btnRemove.Caption = SG.Tr(StringDecoder.DecodeString("", 3), 1221)
-        btnRemoveFromBD.Caption = SG.Tr(StringDecoder.DecodeString("", 3), 1247)
+        btnOpenFile.Caption = SG.Tr(StringDecoder.DecodeString("", 3), 1247)
         Bar2.BarName = SG.Tr(SG.Tr(StringDecoder.DecodeString("", 8), 1252), 1252)
         Bar2.Text = SG.Tr(SG.Tr(StringDecoder.DecodeString("", 2), 1252), 1252)
 
         MyBase.Caption = SG.Tr(StringDecoder.DecodeString("", 3), 1094)
     End Sub
 
-    Private Sub btnOpenFileInExplorer_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OpenFileMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
 
         Try
             Dim Path As String = viewTblGridView.GetRowCellDisplayText(CInt(Me.viewTblGridView.GetSelectedRows.GetValue(0)),
@@ -124,7 +124,7 @@ Partial Public Class FileListForm
         End Try
     End Sub
 
-    Private Sub btnOpenProcInfo_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub PropertiesMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
         Try
             Dim Path As String = viewTblGridView.GetRowCellDisplayText(CInt(Me.viewTblGridView.GetSelectedRows.GetValue(0)),
                                                               Me.viewTblGridView.Columns(StringDecoder.DecodeString("", 5)))
@@ -179,7 +179,7 @@ Partial Public Class FileListForm
         End Try
     End Sub
 
-    Private Sub btnRemoveFromBD_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RemoveMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
         Try
             Dim itemName As String =
                 viewTblGridView.GetRowCellDisplayText(
@@ -287,28 +287,28 @@ Partial Public Class FileListForm
     End Sub
 
     Private Sub viewTblGridView_DoubleClick(ByVal sender As Object, ByVal e As EventArgs)
-        btnOpenProcInfo_Click(sender, e)
+        PropertiesMenuItem_Click(sender, e)
     End Sub
 
-    Private Sub BarBtnOpenFile_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
+    Private Sub btnRefresh_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
         createPopMenu()
     End Sub
 
     Private Sub barBtnFileProptypes_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
         If Not e Is Nothing Then
-            btnOpenProcInfo_Click(sender, e)
+            PropertiesMenuItem_Click(sender, e)
         End If
     End Sub
 
     Private Sub btnRemove_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
         If Not e Is Nothing Then
-            btnRemoveFromBD_Click(sender, e)
+            RemoveMenuItem_Click(sender, e)
         End If
     End Sub
 
-    Private Sub btnRemoveFromBD_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
+    Private Sub btnOpenFile_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
         If Not e Is Nothing Then
-            btnOpenFileInExplorer_Click(sender, e)
+            OpenFileMenuItem_Click(sender, e)
         End If
     End Sub
 
