@@ -47,7 +47,7 @@ Partial Public Class FileListForm
             _table.Columns.Add(SG.Tr(StringDecoder.DecodeString("", 3), 1020), GetType(Boolean))
             _table.Columns.Add(SG.Tr(SG.Tr(StringDecoder.DecodeString("", 0), 1242), 1242), GetType(Boolean))
             _table.Columns.Add(SG.Tr(StringDecoder.DecodeString("", 8), 1221), GetType(String))
-            createPopMenu()
+            LoadItems()
             Dim menu As New ContextMenuStrip
             menu.ImageScalingSize = New Size(24, 24)
             With menu
@@ -118,7 +118,7 @@ Partial Public Class FileListForm
 
             Diagnostics.Process.Start(Path)
 
-            createPopMenu()
+            LoadItems()
         Catch x As Exception
             ErrorLogger.Log(x)
         End Try
@@ -128,7 +128,7 @@ Partial Public Class FileListForm
         Try
             Dim Path As String = viewTblGridView.GetRowCellDisplayText(CInt(Me.viewTblGridView.GetSelectedRows.GetValue(0)),
                                                               Me.viewTblGridView.Columns(StringDecoder.DecodeString("", 5)))
-            Dim ServiceName As String = viewTblGridView.GetRowCellDisplayText(CInt(Me.viewTblGridView.GetSelectedRows.GetValue(0)),
+            Dim itemName As String = viewTblGridView.GetRowCellDisplayText(CInt(Me.viewTblGridView.GetSelectedRows.GetValue(0)),
                                                               Me.viewTblGridView.Columns(StringDecoder.DecodeString("", 1)))
             Try
 
@@ -143,7 +143,7 @@ Partial Public Class FileListForm
 
                 Try
 
-                    strArray.Add(ServiceName)
+                    strArray.Add(itemName)
                     strArray.Add(info.OriginalFilename)
                     strArray.Add(info.InternalName)
                     strArray.Add(Path)
@@ -167,7 +167,7 @@ Partial Public Class FileListForm
                     ErrorLogger.Log(e1)
                 End Try
 
-                Using frmInfo = New FilePropertiesForm(strArray, icon, ServiceName)
+                Using frmInfo = New FilePropertiesForm(strArray, icon, itemName)
                     frmInfo.ShowDialog()
                 End Using
             Catch ex As Exception
@@ -199,13 +199,13 @@ Partial Public Class FileListForm
                 End Try
             End If
 
-            createPopMenu()
+            LoadItems()
         Catch x As Exception
             ErrorLogger.Log(x)
         End Try
     End Sub
 
-    Private Sub createPopMenu()
+    Private Sub LoadItems()
         Try
             _table.Clear()
             Cursor = Cursors.WaitCursor
@@ -233,9 +233,9 @@ Partial Public Class FileListForm
 
     End Sub
 
-    Private Sub ChangeServiceStartType(ByVal a As EventArgs)
+    Private Sub MoveSelectedItem(ByVal e As EventArgs)
 
-        If a Is Nothing Then
+        If e Is Nothing Then
             Throw New ArgumentNullException(StringDecoder.DecodeString("", 4))
         End If
 
@@ -260,7 +260,7 @@ Partial Public Class FileListForm
     End Sub
 
     Private Sub RefreshMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
-        createPopMenu()
+        LoadItems()
     End Sub
 
     Private Sub Form1_Load(ByVal sender As Object, ByVal e As EventArgs)
@@ -283,7 +283,7 @@ Partial Public Class FileListForm
     End Sub
 
     Private Sub View_GridView1_CellValueChanging(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Base.CellValueChangedEventArgs)
-        ChangeServiceStartType(e)
+        MoveSelectedItem(e)
     End Sub
 
     Private Sub viewTblGridView_DoubleClick(ByVal sender As Object, ByVal e As EventArgs)
@@ -291,7 +291,7 @@ Partial Public Class FileListForm
     End Sub
 
     Private Sub btnRefresh_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
-        createPopMenu()
+        LoadItems()
     End Sub
 
     Private Sub barBtnFileProptypes_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
