@@ -153,7 +153,7 @@ Public Class ProfileTransferForm
             ' открытие подключа чтобы проверить его на наличие значений
             TempKeys = Registry.LocalMachine.OpenSubKey(StringDecoder.DecodeString("", 3))
             ' имя
-            Values(0) = ReturnNamePoint(StringDecoder.DecodeString("", 3))
+            Values(0) = GetDisplayName(StringDecoder.DecodeString("", 3))
             ' директория
             Values(1) = Convert.ToString(TempKeys.GetValue(StringDecoder.DecodeString("", 1)))
             ' ключ, где расположен этот подключ
@@ -181,7 +181,7 @@ Public Class ProfileTransferForm
             For Each Item As String In TempKeys.GetValueNames()
                 _temp_privat = Item
                 ' имя
-                Values(0) = ReturnNamePoint(_temp_privat)
+                Values(0) = GetDisplayName(_temp_privat)
                 ' директория
                 Values(1) = Convert.ToString(TempKeys.GetValue(_temp_privat))
                 ' ключ, где расположен этот подключ
@@ -313,7 +313,7 @@ Public Class ProfileTransferForm
     ''' <summary>
     ''' Возвращаем отображаемое имя ключа
     ''' </summary>
-    Public Function ReturnNamePoint(ByVal name As String) As String
+    Public Function GetDisplayName(ByVal name As String) As String
         name = name.ToLower()
         Select Case name
             Case "{f3aa016d-743f-46b5-956d-d8811d543838}" : Return SG.Tr(StringDecoder.DecodeString("", 5), 1620, New Object() {})
