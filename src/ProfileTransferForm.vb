@@ -8,7 +8,6 @@ Public Class ProfileTransferForm
     '---------------------------------------------------------------------------------------------------------
     '  Объявление переменных
     '---------------------------------------------------------------------------------------------------------
-    Private Shared _temp_privat As String
     Public Shared _listContext As ListContext
     '``````````````````````````````````````````````````````````````````````````````````````````````````````
     Private Shared TempLVItem As ListViewItem                       ' переменная для добавления значений
@@ -179,13 +178,12 @@ Public Class ProfileTransferForm
             TempKeys = Registry.CurrentUser.OpenSubKey(StringDecoder.DecodeString("", 8))
             ' перебираем в цикле
             For Each Item As String In TempKeys.GetValueNames()
-                _temp_privat = Item
                 ' имя
-                Values(0) = GetDisplayName(_temp_privat)
+                Values(0) = GetDisplayName(Item)
                 ' директория
-                Values(1) = Convert.ToString(TempKeys.GetValue(_temp_privat))
+                Values(1) = Convert.ToString(TempKeys.GetValue(Item))
                 ' ключ, где расположен этот подключ
-                Values(2) = _temp_privat
+                Values(2) = Item
                 ' расположение
                 Values(3) = StringDecoder.DecodeString("", 1)
                 ' создаем новый элемент
