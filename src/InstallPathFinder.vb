@@ -71,7 +71,7 @@ Friend NotInheritable Class InstallPathFinder
         'Если путь не относительный то и вставлять нечего C:\windows\system32\setup.exe
         If filePath.StartsWith(StringDecoder.DecodeString("", 1)) Then
 
-          filePath = Hdd()(0) & ":" & filePath
+          filePath = SystemDriveRoot()(0) & ":" & filePath
 
         End If
 
@@ -93,7 +93,7 @@ Friend NotInheritable Class InstallPathFinder
 
   End Function
 
-  Private Shared Function Hdd() As String
+  Private Shared Function SystemDriveRoot() As String
 
     Return Directory.GetParent(Directory.GetParent(Environment.SystemDirectory.ToString).ToString).ToString
 
