@@ -95,7 +95,7 @@ Friend NotInheritable Class InstallPathFinder
 
   Private Shared Function SystemDriveRoot() As String
 
-    Return Directory.GetParent(Directory.GetParent(Environment.SystemDirectory.ToString).ToString).ToString
+    Return Directory.GetParent(Directory.GetParent(Environment.SystemDirectory).ToString).ToString
 
   End Function
 
