@@ -33,7 +33,7 @@ Public Class ProfileTransferForm
         If _listContext.lvMenuPerform.SelectedItems.Count <> 0 Then
             label1.Text = _listContext.lvMenuPerform.SelectedItems(0).Text
             Me.Label2.Text = _listContext.lvMenuPerform.SelectedItems(0).SubItems(1).Text         ' Отображаем путь расположения
-            Del.Enabled = Not (Me.IsTheSame(_listContext.lvMenuPerform.SelectedItems(0).SubItems(2).Text, Me.Label2.Text))
+            Del.Enabled = Not (Me.IsDefaultPath(_listContext.lvMenuPerform.SelectedItems(0).SubItems(2).Text, Me.Label2.Text))
         End If
         Me.Retranslate()
     End Sub
@@ -163,7 +163,7 @@ Public Class ProfileTransferForm
             TempLVItem = New Global.System.Windows.Forms.ListViewItem(Values)
             If Me.NeedDelete(Values(2), Values(1)) Then
                 TempLVItem.ForeColor = Color.Maroon
-            ElseIf Not IsTheSame(Values(2), Values(1)) Then
+            ElseIf Not IsDefaultPath(Values(2), Values(1)) Then
                 TempLVItem.ForeColor = Color.Navy
             Else
                 TempLVItem.ForeColor = Color.Black
@@ -190,7 +190,7 @@ Public Class ProfileTransferForm
                 TempLVItem = New Global.System.Windows.Forms.ListViewItem(Values)
                 If Me.NeedDelete(Values(2), Values(1)) Then
                     TempLVItem.ForeColor = Color.Maroon
-                ElseIf Not IsTheSame(Values(2), Values(1)) Then
+                ElseIf Not IsDefaultPath(Values(2), Values(1)) Then
                     TempLVItem.ForeColor = Color.Navy
                 Else
                     TempLVItem.ForeColor = Color.Black
@@ -350,7 +350,7 @@ Public Class ProfileTransferForm
         Dim mas As String() = New String(5) {"browser helper objects", "policies", "component categories", "wenaccess exec", "{f3aa016d-743f-46b5-956d-d8811d543838}", "autocheck select"}
         For Each temp In mas
             If _temp_PathKeys = temp Then
-                If Me.IsTheSame(_temp_PathKeys, _temp_Path) Then
+                If Me.IsDefaultPath(_temp_PathKeys, _temp_Path) Then
                     Return True
                 End If
             End If
@@ -361,7 +361,7 @@ Public Class ProfileTransferForm
     ''' <summary>
     ''' Проверяем путь каталога
     ''' </summary>
-    Public Function IsTheSame(ByVal name As String, ByVal pathToComponent As String) As Boolean
+    Public Function IsDefaultPath(ByVal name As String, ByVal pathToComponent As String) As Boolean
         Dim status As Boolean = False
         Dim WindowsSystem As String = ""                                        ' папка системы
         Dim WindowsTemp As String = Path.GetPathRoot(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile)) + "Users\" + Environment.UserName      ' папка пользователя
