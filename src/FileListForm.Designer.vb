@@ -298,7 +298,7 @@ Partial Class FileListForm
         Me.Controls.Add(Me.BarDockControl1)
         Me.Name = StringDecoder.DecodeString("", 6)
         Me.Size = New System.Drawing.Size(900, 413)
-        AddHandler Me.Load, AddressOf Me.Form1_Load
+        AddHandler Me.Load, AddressOf Me.FileListForm_Load
         Me.Controls.SetChildIndex(Me.BarDockControl1, 0)
         Me.Controls.SetChildIndex(Me.BarDockControl2, 0)
         Me.Controls.SetChildIndex(Me.BarDockControl4, 0)

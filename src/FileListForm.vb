@@ -263,7 +263,7 @@ Partial Public Class FileListForm
         LoadItems()
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub FileListForm_Load(ByVal sender As Object, ByVal e As EventArgs)
 
     End Sub
 
