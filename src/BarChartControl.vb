@@ -57,12 +57,12 @@ Partial Public Class BarChartControl
 
         Dim showInPercent As Boolean = SettingsStore.GetValue(Of Boolean)(StringDecoder.DecodeString("–_x™ž’whŠ!767805/", 8), False)
 
-        For i As Integer = 0 To Me.driveRef.q().Length - 1
+        For i As Integer = 0 To Me.driveRef.Readings().Length - 1
             Dim pos As New Point(30 + BarChartControl.MAX_CELS * i, 40)
 
-            Dim lastTime As Integer = Me.driveRef.__n5feceb66ffc86f38d952786c()
+            Dim lastTime As Integer = Me.driveRef.MeanWriteTime()
 
-            Dim writeTime As Single = Me.driveRef.q()(i).b()
+            Dim writeTime As Single = Me.driveRef.Readings()(i).WriteTime()
 
             If (maxTime < writeTime) Then
                 maxTime = writeTime - writeTime Mod 500 + 500
@@ -83,13 +83,13 @@ Partial Public Class BarChartControl
 
             Dim textTime As String = String.Concat(writeTime, StringDecoder.DecodeString("µ", 2))
 
-            If driveRef.q()(i).d() IsNot Nothing Then
-                Dim avgTemp As String = If(showInPercent, String.Concat(BarChartControl.ConvertGradusCelsuisToFahrenheit(driveRef.q()(i).d().e()), StringDecoder.DecodeString("´", 3)), String.Concat(CInt(Fix(driveRef.q()(i).d().e())), StringDecoder.DecodeString("µ¤", 0)))
+            If driveRef.Readings()(i).Temperature() IsNot Nothing Then
+                Dim avgTemp As String = If(showInPercent, String.Concat(BarChartControl.ConvertGradusCelsuisToFahrenheit(driveRef.Readings()(i).Temperature().Current()), StringDecoder.DecodeString("´", 3)), String.Concat(CInt(Fix(driveRef.Readings()(i).Temperature().Current())), StringDecoder.DecodeString("µ¤", 0)))
 
                 textTime = String.Concat(textTime, StringDecoder.DecodeString("µ¤", 1), avgTemp)
             End If
 
-            Dim labelWidth As Integer = TextMeasure.a(smallFont, textTime)
+            Dim labelWidth As Integer = TextMeasure.TextWidth(smallFont, textTime)
 
             g.DrawString(textTime, smallFont, labelBrush, pos.X + 20 - labelWidth \ 2, pos.Y - 23)
 
@@ -103,7 +103,7 @@ Partial Public Class BarChartControl
                     measureText = measureText + Localizator.SG.Tr(StringDecoder.DecodeString("•±¤", 1), 1386)
                 End If
 
-                Dim measureLabelWidth As Integer = TextMeasure.a(smallFont, measureText)
+                Dim measureLabelWidth As Integer = TextMeasure.TextWidth(smallFont, measureText)
 
                 g.DrawString(measureText, smallFont, indexBrush, pos.X - measureLabelWidth, Me.barHeight + pos.Y - measureStep * k - 5)
             Next
@@ -135,22 +135,22 @@ Partial Public Class BarChartControl
                 g.DrawLine(barPen, lastTimeX, pos.Y + Me.barHeight, lastTimeX, lastTimeY)
             End Using
 
-            If driveRef.q()(i).d() IsNot Nothing Then
-                Dim measureValue As Single = driveRef.q()(i).d().e()
+            If driveRef.Readings()(i).Temperature() IsNot Nothing Then
+                Dim measureValue As Single = driveRef.Readings()(i).Temperature().Current()
 
-                lastTimeY = pos.Y + Me.barHeight - driveRef.q()(i).d().g() * Me.barHeight / 120.0F
+                lastTimeY = pos.Y + Me.barHeight - driveRef.Readings()(i).Temperature().Highest() * Me.barHeight / 120.0F
 
                 g.DrawLine(Pens.Red, pos.X + Me.barWidth \ 2 + 5, lastTimeY, pos.X + barWidth - 4, lastTimeY)
 
-                Dim labelText As Single = If(showInPercent, ConvertGradusCelsuisToFahrenheit(driveRef.q()(i).d().g()), driveRef.q()(i).d().g())
+                Dim labelText As Single = If(showInPercent, ConvertGradusCelsuisToFahrenheit(driveRef.Readings()(i).Temperature().Highest()), driveRef.Readings()(i).Temperature().Highest())
 
                 g.DrawString(labelText.ToString(), smallFont, Brushes.Red, pos.X + barWidth - 4, lastTimeY - 12)
 
-                lastTimeY = pos.Y + Me.barHeight - driveRef.q()(i).d().f() * Me.barHeight / 120.0F
+                lastTimeY = pos.Y + Me.barHeight - driveRef.Readings()(i).Temperature().Lowest() * Me.barHeight / 120.0F
 
                 g.DrawLine(Pens.Green, pos.X + Me.barWidth \ 2 + 5, lastTimeY, pos.X + barWidth - 4, lastTimeY)
 
-                labelText = If(showInPercent, ConvertGradusCelsuisToFahrenheit(driveRef.q()(i).d().f()), driveRef.q()(i).d().f())
+                labelText = If(showInPercent, ConvertGradusCelsuisToFahrenheit(driveRef.Readings()(i).Temperature().Lowest()), driveRef.Readings()(i).Temperature().Lowest())
 
                 g.DrawString(labelText.ToString(), smallFont, Brushes.Green, pos.X + barWidth - 4, lastTimeY)
 

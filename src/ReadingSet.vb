@@ -12,13 +12,13 @@ Public Class ReadingSet
         _readings = Enumerable.Range(0, reader.DisksCount).Select(Function(i) New Reading(reader, i)).ToArray()
     End Sub
 
-    Public Function q() As Reading()
+    Public Function Readings() As Reading()
         Return _readings
     End Function
 
     ''' <summary>The disks' mean write time, the mark each bar is drawn against.</summary>
-    Public Function __n5feceb66ffc86f38d952786c() As Integer
-        Return If(_readings.Length = 0, 0, CInt(_readings.Average(Function(r) r.b())))
+    Public Function MeanWriteTime() As Integer
+        Return If(_readings.Length = 0, 0, CInt(_readings.Average(Function(r) r.WriteTime())))
     End Function
 
     Public Class Reading
@@ -34,11 +34,11 @@ Public Class ReadingSet
             End If
         End Sub
 
-        Public Function b() As Single
+        Public Function WriteTime() As Single
             Return _writeTime
         End Function
 
-        Public Function d() As Temperature
+        Public Function Temperature() As Temperature
             Return _temperature
         End Function
 
@@ -54,15 +54,15 @@ Public Class ReadingSet
             _highest = highest
         End Sub
 
-        Public Function e() As Single
+        Public Function Current() As Single
             Return _current
         End Function
 
-        Public Function f() As Single
+        Public Function Lowest() As Single
             Return _lowest
         End Function
 
-        Public Function g() As Single
+        Public Function Highest() As Single
             Return _highest
         End Function
 

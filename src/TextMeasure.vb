@@ -2,7 +2,7 @@
 Public NotInheritable Class TextMeasure
 
     ''' <summary>The width in pixels of text drawn in font.</summary>
-    Public Shared Function a(font As Font, text As String) As Int32
+    Public Shared Function TextWidth(font As Font, text As String) As Int32
         Return TextRenderer.MeasureText(text, font).Width
     End Function
 
