@@ -331,7 +331,7 @@ Partial Public Class ClusterRunView
             ))
             Exit Sub
         End If
-        Me._drivePos = Me.listWithDrives.Items.IndexOfKey(e.Cluster.Item)
+        Me._drivePos = Me.listWithDrives.Items.IndexOfKey(e.Task.Item)
     End Sub
 
     Private Sub WvkInfo_PartitionEnd(
@@ -345,7 +345,7 @@ Partial Public Class ClusterRunView
             Exit Sub
         End If
         Me.CurrentProgress = 100
-        Me.lblPrevAct.Text = e.Cluster.Item & " " & GetTaskName(e.Cluster.Task)
+        Me.lblPrevAct.Text = e.Task.Item & " " & GetTaskName(e.Task.Task)
     End Sub
 
     Private Sub WvkInfo_ClusterEnd(
@@ -386,8 +386,8 @@ Partial Public Class ClusterRunView
 
         If Me._showRepBtn.Checked AndAlso Not Me._defragmentator.IsAnalyze Then
 
-            If Me._defragmentator.Errors.Any(Function(r) Not (r.Task = StatusKind.Idle)) Then
-                Using wha As New ResultsDialog(Me._defragmentator.Errors)
+            If Me._defragmentator.FinishedTasks.Any(Function(r) Not (r.Task = StatusKind.Idle)) Then
+                Using wha As New ResultsDialog(Me._defragmentator.FinishedTasks)
                     wha.ShowDialog()
                 End Using
             End If

@@ -4,8 +4,8 @@
 Public Class ClusterEventArgs
     Inherits ItemEventArgs
 
-    Public Sub New(cluster As RunResult)
-        MyBase.New(cluster)
+    Public Sub New(task As RunResult)
+        MyBase.New(task)
     End Sub
 
 End Class

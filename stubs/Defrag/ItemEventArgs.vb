@@ -4,10 +4,10 @@
 Public Class ItemEventArgs
     Inherits EventArgs
 
-    Public Sub New(cluster As RunResult)
-        Me.Cluster = cluster
+    Public Sub New(task As RunResult)
+        Me.Task = task
     End Sub
 
-    Public ReadOnly Property Cluster As RunResult
+    Public ReadOnly Property Task As RunResult
 
 End Class

@@ -42,11 +42,11 @@ Public Class RunSettings
     Public Property IsAnalyze As Boolean
 
     ''' <summary>The tasks finished in the last run.</summary>
-    Public ReadOnly Property Errors As New List(Of RunResult)
+    Public ReadOnly Property FinishedTasks As New List(Of RunResult)
 
     Public Sub Start(tasks As RunResult())
         _stop = False
-        Errors.Clear()
+        FinishedTasks.Clear()
         ProcessedClusters = 0
         TotalProgress = 0
         IsAnalyze = tasks.All(Function(t) t.Task = StatusKind.Idle)
@@ -84,7 +84,7 @@ Public Class RunSettings
                 RaiseEvent ClusterEnd(Me, New StatusEventArgs(CurrentCluster, total))
             End While
             If _stop Then Exit For
-            Errors.Add(task)
+            FinishedTasks.Add(task)
             If task.Task = StatusKind.Idle Then
                 RaiseEvent AnalyzeEnd(Me, New SummaryEventArgs(task))
             Else
