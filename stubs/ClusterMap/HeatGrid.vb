@@ -44,10 +44,10 @@ Public Class HeatGrid
 
     ''' <summary>Marks the cells of the sample's clusters: its used clusters spread evenly over them.</summary>
     Public Sub ApplySample(e As ProgressEventArgs, clustersCount As Long)
-        Dim n = Columns * Math.Max(1, Height \ CellSize)
-        If _cells Is Nothing OrElse _cells.Length <> n Then _cells = New Byte(n - 1) {}
-        Dim first = CInt(e.Cluster * n \ clustersCount)
-        Dim last = CInt(Math.Min(n, (e.Cluster + e.Count) * n \ clustersCount)) - 1
+        Dim cellCount = Columns * Math.Max(1, Height \ CellSize)
+        If _cells Is Nothing OrElse _cells.Length <> cellCount Then _cells = New Byte(cellCount - 1) {}
+        Dim first = CInt(e.Cluster * cellCount \ clustersCount)
+        Dim last = CInt(Math.Min(cellCount, (e.Cluster + e.Count) * cellCount \ clustersCount)) - 1
         Dim share = e.UsedCount / e.Count
         For k = first To last
             Dim used = Math.Floor((k - first + 1) * share) > Math.Floor((k - first) * share)
