@@ -30,7 +30,7 @@ Partial Class BarChartControl
         Me.Name = "SmartControl"
         Me.Size = New System.Drawing.Size(410, 248)
         AddHandler Me.Paint, New System.Windows.Forms.PaintEventHandler(AddressOf Me.SmartControl_Paint)
-        AddHandler Me.Click, New System.EventHandler(AddressOf Me.Form_Click)
+        AddHandler Me.Click, New System.EventHandler(AddressOf Me.SmartControl_Click)
         Me.ResumeLayout(False)
 
     End Sub

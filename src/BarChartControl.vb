@@ -6,7 +6,7 @@ Partial Public Class BarChartControl
     Inherits UserControl
 
     Private Const ONE_BAR_WIDTH As Integer = 120
-    Private Const MAX_CELS As Integer = 100
+    Private Const BAR_SPACING As Integer = 100
     Private Const BAR_LEFT_MARGIN As Integer = 10
 
     Private diskIndicator As Image
@@ -18,7 +18,7 @@ Partial Public Class BarChartControl
     ''' <summary>
     ''' Диск для которого рисуем график производительности
     ''' </summary>
-    Private driveRef As ReadingSet
+    Private diskReadings As ReadingSet
 
     ''' <summary>
     ''' Самое максимальное время диска за период (в милисекундах)
@@ -29,8 +29,8 @@ Partial Public Class BarChartControl
         InitializeComponent()
     End Sub
 
-    Public Sub SetData(ByVal drive As ReadingSet)
-        Me.driveRef = drive
+    Public Sub SetData(ByVal diskReadings As ReadingSet)
+        Me.diskReadings = diskReadings
         Me.Invalidate()
     End Sub
 
@@ -47,7 +47,7 @@ Partial Public Class BarChartControl
             barHeight = diskIndicator.Height
         End If
 
-        If (driveRef Is Nothing) Then
+        If (diskReadings Is Nothing) Then
             Return
         End If
 
@@ -55,14 +55,14 @@ Partial Public Class BarChartControl
 
         Dim g As Graphics = e.Graphics
 
-        Dim showInPercent As Boolean = SettingsStore.GetValue(Of Boolean)(StringDecoder.DecodeString("–_x™ž’whŠ!767805/", 8), False)
+        Dim showFahrenheit As Boolean = SettingsStore.GetValue(Of Boolean)(StringDecoder.DecodeString("–_x™ž’whŠ!767805/", 8), False)
 
-        For i As Integer = 0 To Me.driveRef.Readings().Length - 1
-            Dim pos As New Point(30 + BarChartControl.MAX_CELS * i, 40)
+        For i As Integer = 0 To Me.diskReadings.Readings().Length - 1
+            Dim pos As New Point(30 + BarChartControl.BAR_SPACING * i, 40)
 
-            Dim lastTime As Integer = Me.driveRef.MeanWriteTime()
+            Dim meanWriteTime As Integer = Me.diskReadings.MeanWriteTime()
 
-            Dim writeTime As Single = Me.driveRef.Readings()(i).WriteTime()
+            Dim writeTime As Single = Me.diskReadings.Readings()(i).WriteTime()
 
             If (maxTime < writeTime) Then
                 maxTime = writeTime - writeTime Mod 500 + 500
@@ -83,10 +83,10 @@ Partial Public Class BarChartControl
 
             Dim textTime As String = String.Concat(writeTime, StringDecoder.DecodeString("µ", 2))
 
-            If driveRef.Readings()(i).Temperature() IsNot Nothing Then
-                Dim avgTemp As String = If(showInPercent, String.Concat(BarChartControl.ConvertGradusCelsuisToFahrenheit(driveRef.Readings()(i).Temperature().Current()), StringDecoder.DecodeString("´", 3)), String.Concat(CInt(Fix(driveRef.Readings()(i).Temperature().Current())), StringDecoder.DecodeString("µ¤", 0)))
+            If diskReadings.Readings()(i).Temperature() IsNot Nothing Then
+                Dim temperatureText As String = If(showFahrenheit, String.Concat(BarChartControl.ConvertCelsiusToFahrenheit(diskReadings.Readings()(i).Temperature().Current()), StringDecoder.DecodeString("´", 3)), String.Concat(CInt(Fix(diskReadings.Readings()(i).Temperature().Current())), StringDecoder.DecodeString("µ¤", 0)))
 
-                textTime = String.Concat(textTime, StringDecoder.DecodeString("µ¤", 1), avgTemp)
+                textTime = String.Concat(textTime, StringDecoder.DecodeString("µ¤", 1), temperatureText)
             End If
 
             Dim labelWidth As Integer = TextMeasure.TextWidth(smallFont, textTime)
@@ -108,72 +108,72 @@ Partial Public Class BarChartControl
                 g.DrawString(measureText, smallFont, indexBrush, pos.X - measureLabelWidth, Me.barHeight + pos.Y - measureStep * k - 5)
             Next
 
-            Dim lastTimeY As Single
+            Dim lineY As Single
 
-            If lastTime <= maxTime Then
-                lastTimeY = pos.Y + Me.barHeight - lastTime * Me.barHeight / maxTime
-                g.DrawLine(Pens.Black, pos.X + 7, lastTimeY, pos.X + Me.barWidth \ 2, lastTimeY)
+            If meanWriteTime <= maxTime Then
+                lineY = pos.Y + Me.barHeight - meanWriteTime * Me.barHeight / maxTime
+                g.DrawLine(Pens.Black, pos.X + 7, lineY, pos.X + Me.barWidth \ 2, lineY)
             End If
 
             measureStep = Me.barHeight \ 6
 
             For k As Integer = 0 To 6
                 Dim measureValue As Integer = (k * 120 \ 6)
-                Dim measureText As String = If(showInPercent, ConvertGradusCelsuisToFahrenheit(measureValue).ToString(), measureValue.ToString())
+                Dim measureText As String = If(showFahrenheit, ConvertCelsiusToFahrenheit(measureValue).ToString(), measureValue.ToString())
 
 
                 If (k = 0) Then
-                    measureText += If(showInPercent, StringDecoder.DecodeString("¤±¤", 5), StringDecoder.DecodeString("•±¤", 1))
+                    measureText += If(showFahrenheit, StringDecoder.DecodeString("¤±¤", 5), StringDecoder.DecodeString("•±¤", 1))
                 End If
 
                 g.DrawString(measureText, smallFont, measureBrush, pos.X + Me.barWidth + 7, Me.barHeight + pos.Y - measureStep * k - 5)
             Next
 
-            lastTimeY = CInt(Fix(pos.Y + Me.barHeight - writeTime * Me.barHeight / maxTime))
-            Dim lastTimeX As Integer = pos.X + barWidth \ 2 + 2
+            lineY = CInt(Fix(pos.Y + Me.barHeight - writeTime * Me.barHeight / maxTime))
+            Dim lineX As Integer = pos.X + barWidth \ 2 + 2
             Using barPen As New Pen(Color.Black, 6)
-                g.DrawLine(barPen, lastTimeX, pos.Y + Me.barHeight, lastTimeX, lastTimeY)
+                g.DrawLine(barPen, lineX, pos.Y + Me.barHeight, lineX, lineY)
             End Using
 
-            If driveRef.Readings()(i).Temperature() IsNot Nothing Then
-                Dim measureValue As Single = driveRef.Readings()(i).Temperature().Current()
+            If diskReadings.Readings()(i).Temperature() IsNot Nothing Then
+                Dim currentTemp As Single = diskReadings.Readings()(i).Temperature().Current()
 
-                lastTimeY = pos.Y + Me.barHeight - driveRef.Readings()(i).Temperature().Highest() * Me.barHeight / 120.0F
+                lineY = pos.Y + Me.barHeight - diskReadings.Readings()(i).Temperature().Highest() * Me.barHeight / 120.0F
 
-                g.DrawLine(Pens.Red, pos.X + Me.barWidth \ 2 + 5, lastTimeY, pos.X + barWidth - 4, lastTimeY)
+                g.DrawLine(Pens.Red, pos.X + Me.barWidth \ 2 + 5, lineY, pos.X + barWidth - 4, lineY)
 
-                Dim labelText As Single = If(showInPercent, ConvertGradusCelsuisToFahrenheit(driveRef.Readings()(i).Temperature().Highest()), driveRef.Readings()(i).Temperature().Highest())
+                Dim shownTemp As Single = If(showFahrenheit, ConvertCelsiusToFahrenheit(diskReadings.Readings()(i).Temperature().Highest()), diskReadings.Readings()(i).Temperature().Highest())
 
-                g.DrawString(labelText.ToString(), smallFont, Brushes.Red, pos.X + barWidth - 4, lastTimeY - 12)
+                g.DrawString(shownTemp.ToString(), smallFont, Brushes.Red, pos.X + barWidth - 4, lineY - 12)
 
-                lastTimeY = pos.Y + Me.barHeight - driveRef.Readings()(i).Temperature().Lowest() * Me.barHeight / 120.0F
+                lineY = pos.Y + Me.barHeight - diskReadings.Readings()(i).Temperature().Lowest() * Me.barHeight / 120.0F
 
-                g.DrawLine(Pens.Green, pos.X + Me.barWidth \ 2 + 5, lastTimeY, pos.X + barWidth - 4, lastTimeY)
+                g.DrawLine(Pens.Green, pos.X + Me.barWidth \ 2 + 5, lineY, pos.X + barWidth - 4, lineY)
 
-                labelText = If(showInPercent, ConvertGradusCelsuisToFahrenheit(driveRef.Readings()(i).Temperature().Lowest()), driveRef.Readings()(i).Temperature().Lowest())
+                shownTemp = If(showFahrenheit, ConvertCelsiusToFahrenheit(diskReadings.Readings()(i).Temperature().Lowest()), diskReadings.Readings()(i).Temperature().Lowest())
 
-                g.DrawString(labelText.ToString(), smallFont, Brushes.Green, pos.X + barWidth - 4, lastTimeY)
+                g.DrawString(shownTemp.ToString(), smallFont, Brushes.Green, pos.X + barWidth - 4, lineY)
 
                 ' temp
-                Dim tempMeassure As Single = If(measureValue <= 120, measureValue, 120)
+                Dim cappedTemp As Single = If(currentTemp <= 120, currentTemp, 120)
 
-                lastTimeY = CInt(Fix(pos.Y + Me.barHeight - tempMeassure * Me.barHeight / 120.0F))
+                lineY = CInt(Fix(pos.Y + Me.barHeight - cappedTemp * Me.barHeight / 120.0F))
 
-                lastTimeX = pos.X + barWidth \ 2 + 4
+                lineX = pos.X + barWidth \ 2 + 4
 
                 Using tempPen As New Pen(Color.Red, 2)
-                    g.DrawLine(tempPen, lastTimeX, pos.Y + Me.barHeight, lastTimeX, lastTimeY)
+                    g.DrawLine(tempPen, lineX, pos.Y + Me.barHeight, lineX, lineY)
                 End Using
             End If
         Next
         smallFont.Dispose()
     End Sub
 
-    Private Shared Function ConvertGradusCelsuisToFahrenheit(ByVal value As Single) As Integer
+    Private Shared Function ConvertCelsiusToFahrenheit(ByVal value As Single) As Integer
         Return CInt(Fix(value * 9.0 / 5.0 + 32.0))
     End Function
 
-    Private Sub Form_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub SmartControl_Click(ByVal sender As Object, ByVal e As EventArgs)
         Using infoForm As New InfoDialog()
             infoForm.ShowDialog()
         End Using

@@ -76,7 +76,7 @@ Public Class DiskTests
 
     <Fact>
     Public Sub ChartConvertsCelsiusToWholeFahrenheit()
-        Dim convert = GetType(BarChartControl).GetMethod("ConvertGradusCelsuisToFahrenheit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
+        Dim convert = GetType(BarChartControl).GetMethod("ConvertCelsiusToFahrenheit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
         Assert.Equal({212, 97, -40}, {100.0F, 36.6F, -40.0F}.Select(Function(c) CInt(convert.Invoke(Nothing, {c}))))
     End Sub
 
