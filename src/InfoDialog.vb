@@ -2,10 +2,10 @@ Public Partial Class InfoDialog
     Public Sub New()
         Me.InitializeComponent()
 
-        Me.pictureBox1.Image = CType(ImageLoader.GetImageFromResources(StringDecoder.DecodeString("¡¤w„ƒŠ", 3)), Image)
+        Me.pictureBox1.Image = ImageLoader.GetImageFromResources(StringDecoder.DecodeString("¡¤w„ƒŠ", 3))
 
         If (AppFlags.s) Then
-            Me.pictureBox1.Image = CType(ImageLoader.GetImageFromResources(StringDecoder.DecodeString("¡¤w„…•", 1)), Image)
+            Me.pictureBox1.Image = ImageLoader.GetImageFromResources(StringDecoder.DecodeString("¡¤w„…•", 1))
         End If
 
         Me.toggle.Tweaker = New BooleanTweaker(StringDecoder.DecodeString("‹ˆ}sv{‚c4356;<", 5), False)
