@@ -131,7 +131,7 @@ Partial Public Class SmartDetailsPanel : Inherits BaseForm2
 	''' <summary>
 	''' Объект чтения S.M.A.R.T.
 	''' </summary>
-	Private ReadOnly _hddId As SmartReader
+	Private ReadOnly _reader As SmartReader
 
 	''' <summary>
 	''' HDD ID
@@ -146,13 +146,13 @@ Partial Public Class SmartDetailsPanel : Inherits BaseForm2
 	''' <param name="readersX">Объект чтения S.M.A.R.T.</param>
 	''' <param name="diskId">HDD ID</param>
 	Public Sub New(ByVal readersX As SmartReader, ByVal diskId As Int32)
-		_hddId = readersX
+		_reader = readersX
 		_hddDiskId = diskId
 		InitializeComponent()
 		ApplyLocalization()
 		If AppFlags.GraphicsReady Then lbGraphsError.Visible = False
 		FillForm(False)
-		CreateAppearanceTable()
+		CreateActions()
 	End Sub
 
 	''' <summary>
@@ -161,7 +161,7 @@ Partial Public Class SmartDetailsPanel : Inherits BaseForm2
 	Private Sub FillForm(ByVal refresh As Boolean)
 
 		If refresh Then
-			_hddId.Refresh(_hddDiskId)
+			_reader.Refresh(_hddDiskId)
 		End If
 
 		'Fill the attributes table
@@ -173,7 +173,7 @@ Partial Public Class SmartDetailsPanel : Inherits BaseForm2
 		data.Columns.Add("Worst value", GetType(Integer))
 		data.Columns.Add("Threshold", GetType(Integer))
 		data.Columns.Add("Description", GetType(String))
-		Dim fillData = _hddId.GetAttributes(_hddDiskId)
+		Dim fillData = _reader.GetAttributes(_hddDiskId)
 
 		For Each smartInfo As DetailedSmartInfo In fillData
 			data.Rows.Add(smartInfo.ID, smartInfo.Name, smartInfo.Value, _
@@ -186,47 +186,47 @@ Partial Public Class SmartDetailsPanel : Inherits BaseForm2
 		UpdateSelectedAttr()
 
 		'Fill the HDD main info text fields
-		lblHDDName.Text = _hddId.HddName
+		lblHDDName.Text = _reader.HddName
 		Try
-			txtHDDVolumeName.Text = _hddId.HddName.Substring(0, _hddId.HddName.IndexOf(" "c))
+			txtHDDVolumeName.Text = _reader.HddName.Substring(0, _reader.HddName.IndexOf(" "c))
 		Catch ex As Exception
 			ErrorLogger.Log(ex)
 		End Try
-		txtHDDModel.Text = _hddId.Model
-		txtHDDCapacity.Text = _hddId.Capacity
-		txtHDDFirmware.Text = _hddId.Firmware
-		txtHDDSerial.Text = _hddId.SerialNumber
-		txtHDDTransferMode.Text = _hddId.TransferMode
-		txtHDDLetters.Text = _hddId.DriveLettersStr
-		txtHDDAtaVersion.Text = _hddId.AtaAtapiVersion
+		txtHDDModel.Text = _reader.Model
+		txtHDDCapacity.Text = _reader.Capacity
+		txtHDDFirmware.Text = _reader.Firmware
+		txtHDDSerial.Text = _reader.SerialNumber
+		txtHDDTransferMode.Text = _reader.TransferMode
+		txtHDDLetters.Text = _reader.DriveLettersStr
+		txtHDDAtaVersion.Text = _reader.AtaAtapiVersion
 		txtSmartTime.Text = DateTime.Now.ToString(Globalization.CultureInfo.InvariantCulture)
-		If _hddId.IsBufferSizeSupported Then
-			txtHDDBuffer.Text = _hddId.BufferSize
+		If _reader.IsBufferSizeSupported Then
+			txtHDDBuffer.Text = _reader.BufferSize
 		End If
-		txtHDDWorkTime.Text = _hddId.WorkTimeReadable
-		txtHDDOptions.Text = _hddId.Features
+		txtHDDWorkTime.Text = _reader.WorkTimeReadable
+		txtHDDOptions.Text = _reader.Features
 
-		_hddId.ReadHealthStatus(_hddDiskId)
+		_reader.ReadHealthStatus(_hddDiskId)
 
 		'Fill the HDD status indicators
-		arcScaleComponent1.Value = _hddId.Performance
+		arcScaleComponent1.Value = _reader.Performance
 		lCurrentPerformance.Text = _
-			CInt(Fix(_hddId.Performance)).ToString() & "%"
-		linearScaleComponent1.Value = _hddId.Reliability
-		lCurrentReliability.Text = CInt(Fix(_hddId.Reliability)). _
+			CInt(Fix(_reader.Performance)).ToString() & "%"
+		linearScaleComponent1.Value = _reader.Reliability
+		lCurrentReliability.Text = CInt(Fix(_reader.Reliability)). _
 			ToString() & "%"
-		linearScaleComponent3.Value = CSng(_hddId.Temperature)
+		linearScaleComponent3.Value = _reader.Temperature
 		lblSmartTemp.Text = String.Format("{0}°C / {1:0.0}°F", _
-		                                  _hddId.Temperature, _
-		                                  _hddId.Temperature * 9 / 5 + 32)
+		                                  _reader.Temperature, _
+		                                  _reader.Temperature * 9 / 5 + 32)
 	End Sub
 
 	''' <summary>
 	''' Добавляет необходимые действия в контекстное меню элемента
 	''' </summary>
-	Private Sub CreateAppearanceTable()
+	Private Sub CreateActions()
 		Dim refreshAction As New ActionItem("", "Refresh", AddressOf RefreshInfo, Function() False)
-		refreshAction.Image = CType(ImageLoader.GetImageFromResources("image5"), Image)
+		refreshAction.Image = ImageLoader.GetImageFromResources("image5")
 		Dim actions(2) As ActionItem
 		actions(0) = refreshAction
 		_actions = actions
@@ -288,9 +288,9 @@ Partial Public Class SmartDetailsPanel : Inherits BaseForm2
 	Private Sub UpdateSelectedAttr()
 		If grdSmartView.GetSelectedRows.Length = 0 Then Return
 		lblAtributeDescription.Text = Localizator.SG.Tr("Attribute description", 1321, New Object() {}) & _
-		                     grdSmartView.GetRowCellDisplayText(DirectCast(grdSmartView.GetSelectedRows.GetValue(0), Integer), grdSmartView.Columns("Attribute name"))
+		                     grdSmartView.GetRowCellDisplayText(grdSmartView.GetSelectedRows()(0), grdSmartView.Columns("Attribute name"))
 		lblAtributeDescription.Text &= ": """
-		Dim aDescription As String = Convert.ToString(grdSmartView.GetRowCellValue(DirectCast(grdSmartView.GetSelectedRows.GetValue(0), Integer), _
+		Dim aDescription As String = Convert.ToString(grdSmartView.GetRowCellValue(grdSmartView.GetSelectedRows()(0), _
 		                                                                "Description"))
 		lblAtributeDescription.Text &= aDescription
 	End Sub
