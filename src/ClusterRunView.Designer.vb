@@ -193,7 +193,7 @@ Partial Class ClusterRunView
         Me.simpleButton1.Size = New System.Drawing.Size(157, 31)
         Me.simpleButton1.TabIndex = 31
         Me.simpleButton1.Text = "Stop"
-        AddHandler Me.simpleButton1.Click, AddressOf Me.ExecuteSmart
+        AddHandler Me.simpleButton1.Click, AddressOf Me.AnalysisClick
         '
         '_analyzeBtn
         '
@@ -205,7 +205,7 @@ Partial Class ClusterRunView
         Me._analyzeBtn.Size = New System.Drawing.Size(157, 31)
         Me._analyzeBtn.TabIndex = 32
         Me._analyzeBtn.Text = "Analyze"
-        AddHandler Me._analyzeBtn.Click, AddressOf Me.labelAnalyze_Click
+        AddHandler Me._analyzeBtn.Click, AddressOf Me.analyzeButton_Click
         '
         'ShowRepBtn
         '

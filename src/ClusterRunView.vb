@@ -22,7 +22,7 @@ Partial Public Class ClusterRunView
 
         Me._partitions = EntryProvider.GetDrives()
         PopulateList()
-        AddHandler Me.btnPause.Click, AddressOf ExecuteClick
+        AddHandler Me.btnPause.Click, AddressOf DefragmentClick
 
         Dim defragmentator = New RunSettings
         defragmentator.ShowDebugMessages = True
@@ -36,13 +36,13 @@ Partial Public Class ClusterRunView
 
         _aspectGlControl = CSng(Me._glControl.Width) / CSng(Me._glControl.Height)
 
-        Me.OnSkinChanged()
+        Me.ApplyLocalization()
 
     End Sub
 
 #Region " Translate "
 
-    Private Sub OnSkinChanged()
+    Private Sub ApplyLocalization()
 
         Me.CaptionLabel.Text = Localizator.SG.Tr(StringDecoder.DecodeString("", 2), 1288)
         Me._treeInfoLabel.Text = Localizator.SG.Tr(StringDecoder.DecodeString("", 6), 1278)
@@ -101,8 +101,8 @@ Partial Public Class ClusterRunView
 #Region " Methods "
 
     Private Sub SetupButtons()
-        _coolDefButt = New ActionItem("", StringDecoder.DecodeString("", 4), Sub() ExecuteClick(Me, EventArgs.Empty), Function() DefragInProgress AndAlso Me._coolDefButt.IsActive) With {.IconImage = ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 1))}
-        _smartDefButt = New ActionItem("", StringDecoder.DecodeString("", 1), Sub() ExecuteSmart(Me, EventArgs.Empty), Function() DefragInProgress AndAlso _smartDefButt.IsActive) With {.IconImage = ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 3))}
+        _coolDefButt = New ActionItem("", StringDecoder.DecodeString("", 4), Sub() DefragmentClick(Me, EventArgs.Empty), Function() DefragInProgress AndAlso Me._coolDefButt.IsActive) With {.IconImage = ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 1))}
+        _smartDefButt = New ActionItem("", StringDecoder.DecodeString("", 1), Sub() AnalysisClick(Me, EventArgs.Empty), Function() DefragInProgress AndAlso _smartDefButt.IsActive) With {.IconImage = ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 3))}
 
         Me.Buttons = New ActionItem() {Me._coolDefButt, _smartDefButt, Nothing}
 
@@ -202,22 +202,22 @@ Partial Public Class ClusterRunView
         End If
     End Sub
 
-    Private Sub ExecuteClick(
+    Private Sub DefragmentClick(
         ByVal sender As Object,
         ByVal e As EventArgs)
         If Not DefragInProgress Then
             StartDefragmentation(StatusKind.Done)
         Else
-            SetLastProgress()
+            StopRun()
         End If
     End Sub
 
-    Private Sub ExecuteSmart(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub AnalysisClick(ByVal sender As Object, ByVal e As EventArgs)
 
         If Not DefragInProgress Then
             StartDefragmentation(StatusKind.Idle)
         Else
-            SetLastProgress()
+            StopRun()
         End If
     End Sub
 
@@ -296,7 +296,7 @@ Partial Public Class ClusterRunView
 
 #End Region
 
-    Private Sub SetLastProgress()
+    Private Sub StopRun()
         Me.lblPrevAct.Text = StringDecoder.DecodeString("", 5)
         Me.btnPause.Text = Localizator.SG.Tr(StringDecoder.DecodeString("", 0), 1274)
         Me.simpleButton1.Text = Me.btnPause.Text
@@ -314,33 +314,33 @@ Partial Public Class ClusterRunView
         AddHandler Me._defragmentator.ReportCreated, AddressOf Defragmentations_ReportCreated
         AddHandler Me._defragmentator.ClusterEnd, AddressOf Defragmentations_ClusterEnd
         AddHandler Me._defragmentator.ClusterBegin, AddressOf Defragmentations_ClusterBegin
-        AddHandler Me._defragmentator.TaskEnd, AddressOf WvkInfo_ReportCreated
-        AddHandler Me._defragmentator.Progress, AddressOf WvkInfo_ClusterEnd
-        AddHandler Me._defragmentator.PartitionBegin, AddressOf WvkInfo_ClusterBegin
-        AddHandler Me._defragmentator.PartitionEnd, AddressOf WvkInfo_PartitionEnd
+        AddHandler Me._defragmentator.TaskEnd, AddressOf Defragmentations_TaskEnd
+        AddHandler Me._defragmentator.Progress, AddressOf Defragmentations_Progress
+        AddHandler Me._defragmentator.PartitionBegin, AddressOf Defragmentations_PartitionBegin
+        AddHandler Me._defragmentator.PartitionEnd, AddressOf Defragmentations_PartitionEnd
     End Sub
 
-    Private Sub WvkInfo_ClusterBegin(
+    Private Sub Defragmentations_PartitionBegin(
        ByVal sender As Object,
        ByVal e As ItemEventArgs)
 
         If Me.InvokeRequired Then
             Me.Invoke(New MethodInvoker(
                 Sub() _
-                    WvkInfo_ClusterBegin(sender, e)
+                    Defragmentations_PartitionBegin(sender, e)
             ))
             Exit Sub
         End If
         Me._drivePos = Me.listWithDrives.Items.IndexOfKey(e.Task.Item)
     End Sub
 
-    Private Sub WvkInfo_PartitionEnd(
+    Private Sub Defragmentations_PartitionEnd(
         ByVal sender As Object,
         ByVal e As ItemEventArgs)
         If Me.InvokeRequired Then
             Me.Invoke(New MethodInvoker(
                 Sub() _
-                    WvkInfo_PartitionEnd(sender, e)
+                    Defragmentations_PartitionEnd(sender, e)
             ))
             Exit Sub
         End If
@@ -348,26 +348,26 @@ Partial Public Class ClusterRunView
         Me.lblPrevAct.Text = e.Task.Item & " " & GetTaskName(e.Task.Task)
     End Sub
 
-    Private Sub WvkInfo_ClusterEnd(
+    Private Sub Defragmentations_Progress(
         ByVal sender As Object,
         ByVal e As ProgressEventArgs)
         If Me.InvokeRequired Then
             Me.Invoke(New MethodInvoker(
                 Sub() _
-                    WvkInfo_ClusterEnd(sender, e)
+                    Defragmentations_Progress(sender, e)
             ))
             Exit Sub
         End If
         Me._glControl.ApplySample(e, Me._defragmentator.ClustersCount)
     End Sub
 
-    Private Sub WvkInfo_ReportCreated(
+    Private Sub Defragmentations_TaskEnd(
         ByVal sender As Object,
         ByVal e As EventArgs)
 
         If Me.InvokeRequired Then
             Me.Invoke(New MethodInvoker(
-                Sub() WvkInfo_ReportCreated(sender, e)
+                Sub() Defragmentations_TaskEnd(sender, e)
             ))
             Exit Sub
         End If
@@ -387,8 +387,8 @@ Partial Public Class ClusterRunView
         If Me._showRepBtn.Checked AndAlso Not Me._defragmentator.IsAnalyze Then
 
             If Me._defragmentator.FinishedTasks.Any(Function(r) Not (r.Task = StatusKind.Idle)) Then
-                Using wha As New ResultsDialog(Me._defragmentator.FinishedTasks)
-                    wha.ShowDialog()
+                Using dialog As New ResultsDialog(Me._defragmentator.FinishedTasks)
+                    dialog.ShowDialog()
                 End Using
             End If
         End If
@@ -523,7 +523,7 @@ Partial Public Class ClusterRunView
 
 #Region " Analysis "
 
-    Private Sub labelAnalyze_Click(
+    Private Sub analyzeButton_Click(
         ByVal sender As Object,
         ByVal e As EventArgs)
         Using frm As New LegendDialog
