@@ -146,7 +146,7 @@ Partial Public Class ClusterRunView
     Private WriteOnly Property ControlsEnabled() As Boolean
         Set(ByVal value As Boolean)
             For Each t In Me._drives
-                DirectCast(t, Control).Enabled = value
+                t.Enabled = value
             Next
         End Set
     End Property
@@ -450,8 +450,7 @@ Partial Public Class ClusterRunView
     End Sub
 
     Private Shared Function GetTaskName(i As Integer) As String
-        Dim val = i
-        Select Case val
+        Select Case i
             Case 1
                 Return Localizator.SG.Tr(StringDecoder.DecodeString("", 1), 1281)
 
