@@ -73,9 +73,9 @@ Partial Public Class ClusterRunView
 
     Private _aspectGlControl As Single
 
-    Private _coolDefButt As ActionItem
+    Private _defragmentAction As ActionItem
 
-    Private _smartDefButt As ActionItem
+    Private _analysisAction As ActionItem
 
     Private _defragmentator As RunSettings
 
@@ -101,10 +101,10 @@ Partial Public Class ClusterRunView
 #Region " Methods "
 
     Private Sub SetupButtons()
-        _coolDefButt = New ActionItem("", StringDecoder.DecodeString("", 4), Sub() DefragmentClick(Me, EventArgs.Empty), Function() DefragInProgress AndAlso Me._coolDefButt.IsActive) With {.IconImage = ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 1))}
-        _smartDefButt = New ActionItem("", StringDecoder.DecodeString("", 1), Sub() AnalysisClick(Me, EventArgs.Empty), Function() DefragInProgress AndAlso _smartDefButt.IsActive) With {.IconImage = ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 3))}
+        _defragmentAction = New ActionItem("", StringDecoder.DecodeString("", 4), Sub() DefragmentClick(Me, EventArgs.Empty), Function() DefragInProgress AndAlso Me._defragmentAction.IsActive) With {.IconImage = ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 1))}
+        _analysisAction = New ActionItem("", StringDecoder.DecodeString("", 1), Sub() AnalysisClick(Me, EventArgs.Empty), Function() DefragInProgress AndAlso _analysisAction.IsActive) With {.IconImage = ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 3))}
 
-        Me.Buttons = New ActionItem() {Me._coolDefButt, _smartDefButt, Nothing}
+        Me.Buttons = New ActionItem() {Me._defragmentAction, _analysisAction, Nothing}
 
     End Sub
 
@@ -277,19 +277,19 @@ Partial Public Class ClusterRunView
         If kind = StatusKind.Idle Then
             Me.btnPause.Enabled = False
 
-            _smartDefButt.IconImage = ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 5))
-            Me._coolDefButt.IsActive = False
+            _analysisAction.IconImage = ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 5))
+            Me._defragmentAction.IsActive = False
 
         Else
             Me.simpleButton1.Enabled = False
 
-            Me._coolDefButt.IconImage = ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 2))
-            _smartDefButt.IsActive = False
+            Me._defragmentAction.IconImage = ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 2))
+            _analysisAction.IsActive = False
 
         End If
 
-        Me._coolDefButt.Refresh()
-        Me._smartDefButt.Refresh()
+        Me._defragmentAction.Refresh()
+        Me._analysisAction.Refresh()
 
         RaiseEvent DefragmentationStarted(Me, EventArgs.Empty)
     End Sub
@@ -406,12 +406,12 @@ Partial Public Class ClusterRunView
         Me._fixedLabel.Text = Localizator.SG.Tr(StringDecoder.DecodeString("", 2), 1277)
         Me._treeInfoLabel.Text = Localizator.SG.Tr(StringDecoder.DecodeString("", 2), 1278)
         Me._glControl.ResetCells()
-        Me._coolDefButt.IsActive = True
-        Me._coolDefButt.IconImage = ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 0))
-        Me._coolDefButt.Refresh()
-        Me._smartDefButt.IsActive = True
-        Me._smartDefButt.IconImage = ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 1))
-        Me._smartDefButt.Refresh()
+        Me._defragmentAction.IsActive = True
+        Me._defragmentAction.IconImage = ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 0))
+        Me._defragmentAction.Refresh()
+        Me._analysisAction.IsActive = True
+        Me._analysisAction.IconImage = ImageLoader.GetImageFromResources(StringDecoder.DecodeString("", 1))
+        Me._analysisAction.Refresh()
     End Sub
 
     Private Shared Sub Defragmentations_ClusterBegin(
