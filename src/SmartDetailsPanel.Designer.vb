@@ -41,8 +41,8 @@ Partial Class SmartDetailsPanel
 		Dim indicatorState20 As New DevExpress.XtraGauges.Core.Model.ScaleIndicatorState()
 		Me.tempGauge = New DevExpress.XtraGauges.Win.GaugeControl()
 		Me.lCurrentPerformance = New System.Windows.Forms.Label()
-		Me.lsReliabilityText = New System.Windows.Forms.Label()
-		Me.lsTempText = New System.Windows.Forms.Label()
+		Me.temperatureCaption = New System.Windows.Forms.Label()
+		Me.reliabilityCaption = New System.Windows.Forms.Label()
 		Me.lblTemperature = New System.Windows.Forms.Label()
 		Me.circularGauge1 = New DevExpress.XtraGauges.Win.Gauges.Circular.CircularGauge()
 		Me.arcScaleBackgroundLayerComponent1 = New DevExpress.XtraGauges.Win.Gauges.Circular.ArcScaleBackgroundLayerComponent()
@@ -147,8 +147,8 @@ Partial Class SmartDetailsPanel
 		Me.tempGauge.BackColor = System.Drawing.Color.Transparent
 		Me.tempGauge.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
 		Me.tempGauge.Controls.Add(Me.lCurrentPerformance)
-		Me.tempGauge.Controls.Add(Me.lsReliabilityText)
-		Me.tempGauge.Controls.Add(Me.lsTempText)
+		Me.tempGauge.Controls.Add(Me.temperatureCaption)
+		Me.tempGauge.Controls.Add(Me.reliabilityCaption)
 		Me.tempGauge.Controls.Add(Me.lblTemperature)
 		Me.tempGauge.Gauges.AddRange(New DevExpress.XtraGauges.Base.IGauge() {Me.circularGauge1})
 		Me.tempGauge.Location = New System.Drawing.Point(1, 9)
@@ -165,25 +165,25 @@ Partial Class SmartDetailsPanel
 		Me.lCurrentPerformance.Text = "30°C / 86°F"
 		Me.lCurrentPerformance.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
 		'
-		'lsReliabilityText
+		'temperatureCaption
 		'
-		Me.lsReliabilityText.ForeColor = System.Drawing.SystemColors.ControlText
-		Me.lsReliabilityText.Location = New System.Drawing.Point(161, 199)
-		Me.lsReliabilityText.Name = "lsReliabilityText"
-		Me.lsReliabilityText.Size = New System.Drawing.Size(91, 13)
-		Me.lsReliabilityText.TabIndex = 10
-		Me.lsReliabilityText.Text = "Reliability"
-		Me.lsReliabilityText.TextAlign = System.Drawing.ContentAlignment.TopCenter
+		Me.temperatureCaption.ForeColor = System.Drawing.SystemColors.ControlText
+		Me.temperatureCaption.Location = New System.Drawing.Point(161, 199)
+		Me.temperatureCaption.Name = "lsReliabilityText"
+		Me.temperatureCaption.Size = New System.Drawing.Size(91, 13)
+		Me.temperatureCaption.TabIndex = 10
+		Me.temperatureCaption.Text = "Reliability"
+		Me.temperatureCaption.TextAlign = System.Drawing.ContentAlignment.TopCenter
 		'
-		'lsTempText
+		'reliabilityCaption
 		'
-		Me.lsTempText.ForeColor = System.Drawing.SystemColors.ControlText
-		Me.lsTempText.Location = New System.Drawing.Point(20, 199)
-		Me.lsTempText.Name = "lsTempText"
-		Me.lsTempText.Size = New System.Drawing.Size(74, 13)
-		Me.lsTempText.TabIndex = 9
-		Me.lsTempText.Text = "Temperature"
-		Me.lsTempText.TextAlign = System.Drawing.ContentAlignment.TopCenter
+		Me.reliabilityCaption.ForeColor = System.Drawing.SystemColors.ControlText
+		Me.reliabilityCaption.Location = New System.Drawing.Point(20, 199)
+		Me.reliabilityCaption.Name = "lsTempText"
+		Me.reliabilityCaption.Size = New System.Drawing.Size(74, 13)
+		Me.reliabilityCaption.TabIndex = 9
+		Me.reliabilityCaption.Text = "Temperature"
+		Me.reliabilityCaption.TextAlign = System.Drawing.ContentAlignment.TopCenter
 		'
 		'lblTemperature
 		'
@@ -1238,8 +1238,8 @@ Partial Class SmartDetailsPanel
 	Private linearScaleComponent2 As LinearScaleComponent
 	Private linearScaleLevelComponent1 As LinearScaleLevelComponent
 	Private linearScaleComponent3 As LinearScaleComponent
-	Private lsReliabilityText As System.Windows.Forms.Label
-	Private lsTempText As System.Windows.Forms.Label
+	Private temperatureCaption As System.Windows.Forms.Label
+	Private reliabilityCaption As System.Windows.Forms.Label
 	Private txtHDDVolumeName As System.Windows.Forms.TextBox
 	Private lblHDDModel As System.Windows.Forms.Label
 	Private lblHDDCapacity As System.Windows.Forms.Label

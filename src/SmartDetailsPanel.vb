@@ -236,8 +236,8 @@ Partial Public Class SmartDetailsPanel : Inherits BaseForm2
 	''' Расставляет всем элементам формы локализованный текст
 	''' </summary>
 	Private Sub ApplyLocalization()
-		lsReliabilityText.Text = Localizator.SG.Tr("Temperature", 1322, New Object() {})
-		lsTempText.Text = Localizator.SG.Tr("Reliability", 1323, New Object() {})
+		temperatureCaption.Text = Localizator.SG.Tr("Temperature", 1322, New Object() {})
+		reliabilityCaption.Text = Localizator.SG.Tr("Reliability", 1323, New Object() {})
 		lblTemperature.Text = Localizator.SG.Tr("Temperature", 1101, New Object() {})
 		lblHDDName.Text = Localizator.SG.Tr("Volume name", 1324, New Object() {})
 		lblHDDModel.Text = Localizator.SG.Tr("Model", 1326, New Object() {})
