@@ -39,7 +39,7 @@ Partial Class SmartDetailsPanel
 		Dim indicatorState18 As New DevExpress.XtraGauges.Core.Model.ScaleIndicatorState()
 		Dim indicatorState19 As New DevExpress.XtraGauges.Core.Model.ScaleIndicatorState()
 		Dim indicatorState20 As New DevExpress.XtraGauges.Core.Model.ScaleIndicatorState()
-		Me.tempGauge = New DevExpress.XtraGauges.Win.GaugeControl()
+		Me.performanceGauge = New DevExpress.XtraGauges.Win.GaugeControl()
 		Me.lCurrentPerformance = New System.Windows.Forms.Label()
 		Me.temperatureCaption = New System.Windows.Forms.Label()
 		Me.reliabilityCaption = New System.Windows.Forms.Label()
@@ -108,7 +108,7 @@ Partial Class SmartDetailsPanel
 		Me.lblAtributeDescription = New System.Windows.Forms.Label()
 		Me.lblSmartTemp = New System.Windows.Forms.Label()
 		Me.lCurrentReliability = New System.Windows.Forms.Label()
-		Me.tempGauge.SuspendLayout()
+		Me.performanceGauge.SuspendLayout()
 		CType(Me.circularGauge1, System.ComponentModel.ISupportInitialize).BeginInit()
 		CType(Me.arcScaleBackgroundLayerComponent1, System.ComponentModel.ISupportInitialize).BeginInit()
 		CType(Me.arcScaleComponent1, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -142,19 +142,19 @@ Partial Class SmartDetailsPanel
 		Me.controlHeader.Location = New System.Drawing.Point(0, 0)
 		Me.controlHeader.Size = New System.Drawing.Size(856, 18)
 		'
-		'tempGauge
+		'performanceGauge
 		'
-		Me.tempGauge.BackColor = System.Drawing.Color.Transparent
-		Me.tempGauge.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
-		Me.tempGauge.Controls.Add(Me.lCurrentPerformance)
-		Me.tempGauge.Controls.Add(Me.temperatureCaption)
-		Me.tempGauge.Controls.Add(Me.reliabilityCaption)
-		Me.tempGauge.Controls.Add(Me.lblTemperature)
-		Me.tempGauge.Gauges.AddRange(New DevExpress.XtraGauges.Base.IGauge() {Me.circularGauge1})
-		Me.tempGauge.Location = New System.Drawing.Point(1, 9)
-		Me.tempGauge.Name = "tempGauge"
-		Me.tempGauge.Size = New System.Drawing.Size(260, 260)
-		Me.tempGauge.TabIndex = 6
+		Me.performanceGauge.BackColor = System.Drawing.Color.Transparent
+		Me.performanceGauge.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
+		Me.performanceGauge.Controls.Add(Me.lCurrentPerformance)
+		Me.performanceGauge.Controls.Add(Me.temperatureCaption)
+		Me.performanceGauge.Controls.Add(Me.reliabilityCaption)
+		Me.performanceGauge.Controls.Add(Me.lblTemperature)
+		Me.performanceGauge.Gauges.AddRange(New DevExpress.XtraGauges.Base.IGauge() {Me.circularGauge1})
+		Me.performanceGauge.Location = New System.Drawing.Point(1, 9)
+		Me.performanceGauge.Name = "tempGauge"
+		Me.performanceGauge.Size = New System.Drawing.Size(260, 260)
+		Me.performanceGauge.TabIndex = 6
 		'
 		'lCurrentPerformance
 		'
@@ -1134,14 +1134,14 @@ Partial Class SmartDetailsPanel
 		Me.Controls.Add(Me.txtHDDVolumeName)
 		Me.Controls.Add(Me.tempreratureGauge)
 		Me.Controls.Add(Me.reliabilityGauge)
-		Me.Controls.Add(Me.tempGauge)
+		Me.Controls.Add(Me.performanceGauge)
 		Me.Controls.Add(Me.lCurrentReliability)
 		Me.Controls.Add(Me.lblSmartTemp)
 		Me.Name = "SmartDetailsPanel"
 		Me.Size = New System.Drawing.Size(856, 528)
 		Me.Controls.SetChildIndex(Me.lblSmartTemp, 0)
 		Me.Controls.SetChildIndex(Me.lCurrentReliability, 0)
-		Me.Controls.SetChildIndex(Me.tempGauge, 0)
+		Me.Controls.SetChildIndex(Me.performanceGauge, 0)
 		Me.Controls.SetChildIndex(Me.reliabilityGauge, 0)
 		Me.Controls.SetChildIndex(Me.tempreratureGauge, 0)
 		Me.Controls.SetChildIndex(Me.txtHDDVolumeName, 0)
@@ -1173,8 +1173,8 @@ Partial Class SmartDetailsPanel
 		Me.Controls.SetChildIndex(Me.grdSmart, 0)
 		Me.Controls.SetChildIndex(Me.lbGraphsError, 0)
 		Me.Controls.SetChildIndex(Me.lblAtributeDescription, 0)
-		Me.tempGauge.ResumeLayout(False)
-		Me.tempGauge.PerformLayout()
+		Me.performanceGauge.ResumeLayout(False)
+		Me.performanceGauge.PerformLayout()
 		CType(Me.circularGauge1, System.ComponentModel.ISupportInitialize).EndInit()
 		CType(Me.arcScaleBackgroundLayerComponent1, System.ComponentModel.ISupportInitialize).EndInit()
 		CType(Me.arcScaleComponent1, System.ComponentModel.ISupportInitialize).EndInit()
@@ -1209,7 +1209,7 @@ Partial Class SmartDetailsPanel
 #Region "Designer fields"
 
 	Private components As System.ComponentModel.IContainer
-	Private tempGauge As GaugeControl
+	Private performanceGauge As GaugeControl
 	Private circularGauge1 As CircularGauge
 	Private arcScaleBackgroundLayerComponent1 As ArcScaleBackgroundLayerComponent
 	Private arcScaleComponent1 As ArcScaleComponent
