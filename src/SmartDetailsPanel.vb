@@ -143,10 +143,10 @@ Partial Public Class SmartDetailsPanel : Inherits BaseForm2
 	''' <summary>
 	''' Конструктор
 	''' </summary>
-	''' <param name="readersX">Объект чтения S.M.A.R.T.</param>
+	''' <param name="reader">Объект чтения S.M.A.R.T.</param>
 	''' <param name="diskId">HDD ID</param>
-	Public Sub New(ByVal readersX As SmartReader, ByVal diskId As Int32)
-		_reader = readersX
+	Public Sub New(ByVal reader As SmartReader, ByVal diskId As Int32)
+		_reader = reader
 		_hddDiskId = diskId
 		InitializeComponent()
 		ApplyLocalization()
