@@ -11,14 +11,14 @@ Module ProcessHelper
 #Region " Generate Processes Info "
 
     Private lastMatch As String
-    Private Function FindDuplicate(ByVal RCM As TreeListNodes, ByVal strParentProcessPath As String, ByVal r As String(), ByVal intIconIndex As Int16) As String
+    Private Function AppendUnderParent(ByVal RCM As TreeListNodes, ByVal strParentProcessPath As String, ByVal r As String(), ByVal intIconIndex As Int16) As String
         For Each RC As TreeListNode In RCM
             If RC.GetValue(1) = strParentProcessPath Then
                 RC.TreeList.AppendNode(r, RC.Id, intIconIndex, intIconIndex, intIconIndex)
                 lastMatch = r(1)
                 Exit For
             End If
-            FindDuplicate(RC.Nodes, strParentProcessPath, r, intIconIndex)
+            AppendUnderParent(RC.Nodes, strParentProcessPath, r, intIconIndex)
         Next
         Return lastMatch
     End Function
@@ -196,7 +196,7 @@ Module ProcessHelper
                 t.AppendNode(r, -1, II, II, II)
             Else
                 lastMatch = Nothing
-                If FindDuplicate(t.Nodes, r(10), r, II) <> r(1) Then t.AppendNode(r, -1, II, II, II)
+                If AppendUnderParent(t.Nodes, r(10), r, II) <> r(1) Then t.AppendNode(r, -1, II, II, II)
             End If
         Next
         t.ExpandAll()

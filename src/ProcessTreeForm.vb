@@ -187,7 +187,7 @@ Partial Public Class ProcessTreeForm
         If e.Node IsNot Nothing Then
             path_process = CStr(e.Node.GetValue("t4"))
             Me.label_ProcessInfo.Text = Localizator.SG.Tr("886", 1723) & _
-                ValueFormatter.a(path_process)
+                ValueFormatter.ToText(path_process)
         End If
     End Sub
 

@@ -2,7 +2,7 @@
 Public NotInheritable Class ValueFormatter
 
     ''' <summary>The value as text; an empty text for a missing value.</summary>
-    Public Shared Function a(value As Object) As String
+    Public Shared Function ToText(value As Object) As String
         If value Is Nothing OrElse IsDBNull(value) Then Return String.Empty
         Return value.ToString()
     End Function
