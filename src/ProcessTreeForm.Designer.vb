@@ -167,7 +167,7 @@ Partial Public Class ProcessTreeForm
         Me.ProcessTree.Size = New System.Drawing.Size(903, 362)
         Me.ProcessTree.TabIndex = 6
         Me.ProcessTree.TreeLineStyle = DevExpress.XtraTreeList.LineStyle.Solid
-        AddHandler Me.ProcessTree.NodeCellStyle, AddressOf Me.TreeProcess_ColorNodeChanged
+        AddHandler Me.ProcessTree.NodeCellStyle, AddressOf Me.TreeProcess_NodeCellStyle
         AddHandler Me.ProcessTree.NodeChanged, AddressOf Me.TreeProcess_NodeChanged
         AddHandler Me.ProcessTree.FocusedNodeChanged, AddressOf Me.TreeProcess_FocusedNodeChanged
         AddHandler Me.ProcessTree.DoubleClick, AddressOf Me.Proc_Info_Click
@@ -315,7 +315,7 @@ Partial Public Class ProcessTreeForm
         Me.toolButton_stop.Caption = "Остановить"
         Me.toolButton_stop.Id = 1
         Me.toolButton_stop.Name = ""
-        AddHandler Me.toolButton_stop.ItemClick, AddressOf Me.barButtonItem_OpenInDefrag_ItemClick
+        AddHandler Me.toolButton_stop.ItemClick, AddressOf Me.barButtonItem_OpenFolder_ItemClick
         '
         'toolButton_start
         '
@@ -336,42 +336,42 @@ Partial Public Class ProcessTreeForm
         Me.barButtonItem_restart.Caption = "Перезапустить"
         Me.barButtonItem_restart.Id = 9
         Me.barButtonItem_restart.Name = "barButtonItem_restart"
-        AddHandler Me.barButtonItem_restart.ItemClick, AddressOf Me.barButtonItem_PauseProcess_ItemClick
+        AddHandler Me.barButtonItem_restart.ItemClick, AddressOf Me.barButtonItem_SetPriorityRealTime_ItemClick
         '
         'barButtonItem_SetPriorityNormal
         '
         Me.barButtonItem_SetPriorityNormal.Caption = "Высокий"
         Me.barButtonItem_SetPriorityNormal.Id = 10
         Me.barButtonItem_SetPriorityNormal.Name = "barButtonItem_SetPriorityNormal"
-        AddHandler Me.barButtonItem_SetPriorityNormal.ItemClick, AddressOf Me.barButtonItem_StartProcess_ItemClick
+        AddHandler Me.barButtonItem_SetPriorityNormal.ItemClick, AddressOf Me.barButtonItem_SetPriorityHigh_ItemClick
         '
         'barButtonItem_SetPriorityHigh
         '
         Me.barButtonItem_SetPriorityHigh.Caption = "Нормальный"
         Me.barButtonItem_SetPriorityHigh.Id = 6
         Me.barButtonItem_SetPriorityHigh.Name = "barButtonItem_SetPriorityHigh"
-        AddHandler Me.barButtonItem_SetPriorityHigh.ItemClick, AddressOf Me.barButtonItem_SetPriorityBelowNormal_ItemClick
+        AddHandler Me.barButtonItem_SetPriorityHigh.ItemClick, AddressOf Me.barButtonItem_SetPriorityAboveNormal_ItemClick
         '
         'barButtonItem_SetPriorityRealTime
         '
         Me.barButtonItem_SetPriorityRealTime.Caption = "Реального времени"
         Me.barButtonItem_SetPriorityRealTime.Id = 8
         Me.barButtonItem_SetPriorityRealTime.Name = "barButtonItem_SetPriorityRealTime"
-        AddHandler Me.barButtonItem_SetPriorityRealTime.ItemClick, AddressOf Me.barButtonItem_SetPriorityHigh_ItemClick
+        AddHandler Me.barButtonItem_SetPriorityRealTime.ItemClick, AddressOf Me.barButtonItem_SetPriorityNormal_ItemClick
         '
         'barButtonItem_SetPriorityLow
         '
         Me.barButtonItem_SetPriorityLow.Caption = "Ниже обычного"
         Me.barButtonItem_SetPriorityLow.Id = 7
         Me.barButtonItem_SetPriorityLow.Name = "barButtonItem_SetPriorityLow"
-        AddHandler Me.barButtonItem_SetPriorityLow.ItemClick, AddressOf Me.barButtonItem_SetPriorityNormal_ItemClick
+        AddHandler Me.barButtonItem_SetPriorityLow.ItemClick, AddressOf Me.barButtonItem_SetPriorityBelowNormal_ItemClick
         '
         'barButtonItem_SetPriorityBelowNormal
         '
         Me.barButtonItem_SetPriorityBelowNormal.Caption = "Низкий"
         Me.barButtonItem_SetPriorityBelowNormal.Id = 11
         Me.barButtonItem_SetPriorityBelowNormal.Name = "barButtonItem_SetPriorityBelowNormal"
-        AddHandler Me.barButtonItem_SetPriorityBelowNormal.ItemClick, AddressOf Me.barButtonItem_KillProcess_ItemClick
+        AddHandler Me.barButtonItem_SetPriorityBelowNormal.ItemClick, AddressOf Me.barButtonItem_SetPriorityLow_ItemClick
         '
         'barSubItem_About
         '
@@ -385,14 +385,14 @@ Partial Public Class ProcessTreeForm
         Me.barButtonItem_autorun.Caption = "О"
         Me.barButtonItem_autorun.Id = 12
         Me.barButtonItem_autorun.Name = "barButtonItem_autorun"
-        AddHandler Me.barButtonItem_autorun.ItemClick, AddressOf Me.barButtonItem_RefreshProcess_ItemClick
+        AddHandler Me.barButtonItem_autorun.ItemClick, AddressOf Me.barButtonItem_Restart_ItemClick
         '
         'barButtonItem_memoryWS
         '
         Me.barButtonItem_memoryWS.Caption = "Автозапуск"
         Me.barButtonItem_memoryWS.Id = 13
         Me.barButtonItem_memoryWS.Name = "barButtonItem_memoryWS"
-        AddHandler Me.barButtonItem_memoryWS.ItemClick, AddressOf Me.barButtonItem_StarleProces_ItemClick
+        AddHandler Me.barButtonItem_memoryWS.ItemClick, AddressOf Me.barButtonItem_RestartWithChildren_ItemClick
         '
         'barSubItem_files_folder
         '
@@ -406,28 +406,28 @@ Partial Public Class ProcessTreeForm
         Me.toolBtn_About.Caption = "О программе"
         Me.toolBtn_About.Id = 22
         Me.toolBtn_About.Name = "toolBtn_About"
-        AddHandler Me.toolBtn_About.ItemClick, AddressOf Me.barbuttonItem_infoProcess_ItemClick
+        AddHandler Me.toolBtn_About.ItemClick, AddressOf Me.toolBtn_ShowKillList_ItemClick
         '
         'toolBtn_Rights
         '
         Me.toolBtn_Rights.Caption = "Правообладатели"
         Me.toolBtn_Rights.Id = 23
         Me.toolBtn_Rights.Name = "toolBtn_Rights"
-        AddHandler Me.toolBtn_Rights.ItemClick, AddressOf Me.barSubItem3_ItemClick
+        AddHandler Me.toolBtn_Rights.ItemClick, AddressOf Me.toolBtn_AddToKillList_ItemClick
         '
         'toolBtn_files_folder
         '
         Me.toolBtn_files_folder.Caption = "Скаченные файлы"
         Me.toolBtn_files_folder.Id = 24
         Me.toolBtn_files_folder.Name = "toolBtn_files_folder"
-        AddHandler Me.toolBtn_files_folder.ItemClick, AddressOf Me.barButton_ClearAutorunDelete_ItemClick
+        AddHandler Me.toolBtn_files_folder.ItemClick, AddressOf Me.toolBtn_KillListed_ItemClick
         '
         'barButtonItem_StopAll
         '
         Me.barButtonItem_StopAll.Caption = ""
         Me.barButtonItem_StopAll.Id = 25
         Me.barButtonItem_StopAll.Name = ""
-        AddHandler Me.barButtonItem_StopAll.ItemClick, AddressOf Me.barButtonItem_StopAll_ItemClick
+        AddHandler Me.barButtonItem_StopAll.ItemClick, AddressOf Me.barButtonItem_CheckAll_ItemClick
         '
         'MainMenu
         '
@@ -533,7 +533,7 @@ Partial Public Class ProcessTreeForm
         Me.Controls.Add(Me.barDock_Top)
         Me.Name = ""
         Me.Size = New System.Drawing.Size(909, 519)
-        AddHandler Me.Paint, AddressOf Me.imageList_Import_PaintValue
+        AddHandler Me.Paint, AddressOf Me.ProcessTreeForm_Paint
         Me.Controls.SetChildIndex(Me.barDock_Top, 0)
         Me.Controls.SetChildIndex(Me.barDock_Bottom, 0)
         Me.Controls.SetChildIndex(Me.barDock_Right, 0)

@@ -7,7 +7,7 @@ Partial Public Class ProcessTreeForm
 #Region "Vars"
     Private contextMenuStrip1 As ContextMenuStrip
     Private path_process As String
-    Private _DefindeD As Boolean
+    Private _isLoading As Boolean
 #End Region
 
     Public Sub New()
@@ -23,7 +23,7 @@ Partial Public Class ProcessTreeForm
         Me.contextMenuStrip1.Items.Add(Localizator.SG.Tr("662", 1694), CType(ImageLoader.GetImageFromResources("57"), Image), New EventHandler(AddressOf Me.Proc_OpenRootFolder_Click))
         Me.contextMenuStrip1.Items.Add(Localizator.SG.Tr("410", 1236), CType(ImageLoader.GetImageFromResources("56"), Image), New EventHandler(AddressOf Me.Proc_Info_Click))
         Me.contextMenuStrip1.Items.Add(Localizator.SG.Tr("1205", 1721), CType(ImageLoader.GetImageFromResources("52"), Image), New EventHandler(AddressOf Me.Proc_Restart_Click))
-        Me.contextMenuStrip1.Items.Add(Localizator.SG.Tr("1202", 1696), CType(ImageLoader.GetImageFromResources("55"), Image), New EventHandler(AddressOf Me.Proc_StopAll_Click))
+        Me.contextMenuStrip1.Items.Add(Localizator.SG.Tr("1202", 1696), CType(ImageLoader.GetImageFromResources("55"), Image), New EventHandler(AddressOf Me.Proc_CheckAll_Click))
         Me.ProcessTree.ContextMenuStrip = Me.contextMenuStrip1
 
         Me.barAndDockingController1.LookAndFeel.SkinName = "Caramel"
@@ -106,12 +106,12 @@ Partial Public Class ProcessTreeForm
         End Try
     End Sub
 
-    Public Property IsDirty() As Boolean Implements IContentPage.IsLoading
+    Public Property IsLoading() As Boolean Implements IContentPage.IsLoading
         Get
-            Return _DefindeD
+            Return _isLoading
         End Get
         Set(ByVal value As Boolean)
-            _DefindeD = value
+            _isLoading = value
         End Set
     End Property
 
@@ -119,12 +119,12 @@ Partial Public Class ProcessTreeForm
 
 #Region "Global ToolBar handlers"
 
-    Private Sub Proc_StopAll_Click(sender As Object, e As EventArgs)
-        barButtonItem_StopAll_ItemClick(sender, TryCast(e, DevExpress.XtraBars.ItemClickEventArgs))
+    Private Sub Proc_CheckAll_Click(sender As Object, e As EventArgs)
+        barButtonItem_CheckAll_ItemClick(sender, TryCast(e, DevExpress.XtraBars.ItemClickEventArgs))
     End Sub
 
     Private Sub Proc_OpenRootFolder_Click(sender As Object, e As EventArgs)
-        barButtonItem_OpenInDefrag_ItemClick(sender, TryCast(e, DevExpress.XtraBars.ItemClickEventArgs))
+        barButtonItem_OpenFolder_ItemClick(sender, TryCast(e, DevExpress.XtraBars.ItemClickEventArgs))
     End Sub
 
     Private Sub Proc_Restart_Click(sender As Object, e As EventArgs)
@@ -191,7 +191,7 @@ Partial Public Class ProcessTreeForm
         End If
     End Sub
 
-    Private Sub TreeProcess_ColorNodeChanged(ByVal sender As Object, ByVal e As DevExpress.XtraTreeList.GetCustomNodeCellStyleEventArgs)
+    Private Sub TreeProcess_NodeCellStyle(ByVal sender As Object, ByVal e As DevExpress.XtraTreeList.GetCustomNodeCellStyleEventArgs)
         Try
             If e.Node IsNot Me.ProcessTree.FocusedNode AndAlso e.Node("t3").ToString() IsNot Nothing Then
                 'Окрашиваем строки в зависимости от их состояния
@@ -348,7 +348,7 @@ Partial Public Class ProcessTreeForm
         Next
 
     End Sub
-    Private Sub StopProcess(ByVal Nodes As DevExpress.XtraTreeList.Nodes.TreeListNode)
+    Private Sub CheckProcess(ByVal Nodes As DevExpress.XtraTreeList.Nodes.TreeListNode)
         Try
             Nodes.SetValue("t2", Localizator.SG.Tr("98", 1663))
             Application.DoEvents()
@@ -377,7 +377,7 @@ Partial Public Class ProcessTreeForm
         Try
             If Nodes.Nodes.Count > 0 Then
                 For i As Short = 0 To CShort(Nodes.Nodes.Count - 1)
-                    StopProcess(Nodes.Nodes(i))
+                    CheckProcess(Nodes.Nodes(i))
                 Next
             End If
         Catch ex As Exception
@@ -418,11 +418,11 @@ Partial Public Class ProcessTreeForm
         Return ""
     End Function
 
-    Private Sub StopAllProcesses()
+    Private Sub CheckAllProcesses()
         Try
             Me.ProcessTree.Enabled = False
             For i As Short = 0 To CShort(Me.ProcessTree.Nodes.Count - 1)
-                StopProcess(Me.ProcessTree.Nodes(i))
+                CheckProcess(Me.ProcessTree.Nodes(i))
             Next
         Finally
             Me.ProcessTree.Enabled = True
@@ -466,7 +466,7 @@ Partial Public Class ProcessTreeForm
         RefreshTree()
     End Sub
 
-    Private Sub barButtonItem_OpenInDefrag_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
+    Private Sub barButtonItem_OpenFolder_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
         Try
             Process.Start("Explorer.exe", CStr("/select,""" & Me.ProcessTree.FocusedNode.GetValue("t7") & """"))
         Catch ex As Exception
@@ -484,14 +484,14 @@ Partial Public Class ProcessTreeForm
         End If
     End Sub
 
-    Private Sub barButtonItem_KillProcess_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
+    Private Sub barButtonItem_SetPriorityLow_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
         Me.ProcessTree.FocusedNode.SetValue("t5", Localizator.SG.Tr(Localizator.SG.Tr("93", 1715), 1715))
 
         Dim id As Integer = CInt(Me.ProcessTree.FocusedNode.GetValue("t1"))
         ProcessHelper.SetProcessPriority(id, Localizator.SG.Tr(Localizator.SG.Tr("93", 1715), 1715))
     End Sub
 
-    Private Sub barButtonItem_StartProcess_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
+    Private Sub barButtonItem_SetPriorityHigh_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
         Me.ProcessTree.FocusedNode.SetValue("t5", Localizator.SG.Tr(Localizator.SG.Tr("142", 1719), 1719))
 
 
@@ -501,21 +501,21 @@ Partial Public Class ProcessTreeForm
     End Sub
 
 
-    Private Sub barButtonItem_PauseProcess_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
+    Private Sub barButtonItem_SetPriorityRealTime_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
         Me.ProcessTree.FocusedNode.SetValue("t5", Localizator.SG.Tr(Localizator.SG.Tr("106", 1720), 1720))
 
         Dim id As Integer = CInt(Me.ProcessTree.FocusedNode.GetValue("t1"))
 
         ProcessHelper.SetProcessPriority(id, Localizator.SG.Tr(Localizator.SG.Tr("92", 1720), 1720))
     End Sub
-    Private Sub barButtonItem_SetPriorityHigh_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
+    Private Sub barButtonItem_SetPriorityNormal_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
         Me.ProcessTree.FocusedNode.SetValue("t5", Localizator.SG.Tr(Localizator.SG.Tr("346", 1717), 1717))
 
         Dim id As Integer = CInt(Me.ProcessTree.FocusedNode.GetValue("t1"))
 
         ProcessHelper.SetProcessPriority(id, Localizator.SG.Tr(Localizator.SG.Tr("83", 1717), 1717))
     End Sub
-    Private Sub barButtonItem_SetPriorityNormal_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
+    Private Sub barButtonItem_SetPriorityBelowNormal_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
         Me.ProcessTree.FocusedNode.SetValue("t5", Localizator.SG.Tr(Localizator.SG.Tr("347", 1716), 1716))
 
         Dim id As Integer = CInt(Me.ProcessTree.FocusedNode.GetValue("t1"))
@@ -523,7 +523,7 @@ Partial Public Class ProcessTreeForm
         ProcessHelper.SetProcessPriority(id, Localizator.SG.Tr(Localizator.SG.Tr("349", 1716), 1716))
     End Sub
 
-    Private Sub barButtonItem_SetPriorityBelowNormal_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
+    Private Sub barButtonItem_SetPriorityAboveNormal_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
         Me.ProcessTree.FocusedNode.SetValue("t5", Localizator.SG.Tr(Localizator.SG.Tr("350", 1718), 1718))
 
         Dim id As Integer = CInt(Me.ProcessTree.FocusedNode.GetValue("t1"))
@@ -532,10 +532,10 @@ Partial Public Class ProcessTreeForm
     End Sub
 
 
-    Private Sub barButtonItem_RefreshProcess_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
+    Private Sub barButtonItem_Restart_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
         Me.RestartProcess(False)
     End Sub
-    Private Sub barButtonItem_StarleProces_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
+    Private Sub barButtonItem_RestartWithChildren_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
         Me.RestartProcess(True)
     End Sub
 
@@ -555,12 +555,12 @@ Partial Public Class ProcessTreeForm
         Me.Cursor = Cursors.[Default]
     End Sub
 
-    Private Sub barbuttonItem_infoProcess_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
+    Private Sub toolBtn_ShowKillList_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
         Call New ProcessListForm().ShowDialog()
     End Sub
 
 
-    Private Sub barSubItem3_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
+    Private Sub toolBtn_AddToKillList_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
 
         Try
             ProcessHelper.TreeNodes.Add(Me.ProcessTree.FocusedNode)
@@ -569,19 +569,19 @@ Partial Public Class ProcessTreeForm
 
     End Sub
 
-    Private Sub barButton_ClearAutorunDelete_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
+    Private Sub toolBtn_KillListed_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
         Me.Cursor = Cursors.WaitCursor
         TreeProcess_RefreshProcess()
         Me.Cursor = Cursors.[Default]
     End Sub
 
-    Private Sub barButtonItem_StopAll_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
+    Private Sub barButtonItem_CheckAll_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
         Me.Cursor = Cursors.WaitCursor
-        StopAllProcesses()
+        CheckAllProcesses()
         Me.Cursor = Cursors.[Default]
     End Sub
 
-    Private Sub imageList_Import_PaintValue(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub ProcessTreeForm_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
         Me.ProcessTree.Refresh()
     End Sub
 
