@@ -217,25 +217,25 @@ Partial Public Class ProcessTreeForm
     End Sub
     Private Sub TreeProcess_NodeChanged(ByVal sender As Object, ByVal e As DevExpress.XtraTreeList.NodeChangedEventArgs)
     End Sub
-    Private Sub TreeProcess_KillProcToSelected()
+    Private Sub TreeProcess_KillAll()
         If System.Windows.Forms.MessageBox.Show(Localizator.SG.Tr("479", 1724), Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr("574", 1725), 1725), 1725), 1725), 1725), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
             For i As Integer = 0 To Me.ProcessTree.Nodes.Count - 1
                 Try
-                    AddToAllProcNoseDelete(Me.ProcessTree.Nodes(i))
+                    AddNodesToKillList(Me.ProcessTree.Nodes(i))
                 Catch ex As Exception
                     ErrorLogger.Log(ex)
                 End Try
                 Application.DoEvents()
 
             Next
-            ProcsStarledRegualr()
+            KillListedProcesses()
         End If
     End Sub
-    Private Sub TreeProcess_StartProcToSelected()
+    Private Sub TreeProcess_KillRegular()
         If System.Windows.Forms.MessageBox.Show(Localizator.SG.Tr("479", 1726), Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr("1147", 1725), 1725), 1725), 1725), 1725), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
             For i As Integer = 0 To Me.ProcessTree.Nodes.Count - 1
                 Try
-                    AddToAllProcNoseRegular(Me.ProcessTree.Nodes(i))
+                    AddRegularNodesToKillList(Me.ProcessTree.Nodes(i))
                 Catch ex As Exception
                     ErrorLogger.Log(ex)
                 End Try
@@ -243,21 +243,21 @@ Partial Public Class ProcessTreeForm
 
             Next
 
-            ProcsStarledRegualr()
+            KillListedProcesses()
         End If
 
     End Sub
 
-    Private Sub TreeProcess_RefreshProcess()
+    Private Sub TreeProcess_KillListed()
         If MessageBox.Show(Localizator.SG.Tr("370", 1731), Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr("572", 1725), 1725), 1725), 1725), 1725), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
             Try
-                ProcsStarledRegualr()
+                KillListedProcesses()
             Catch ex As Exception
                 ErrorLogger.Log(ex)
             End Try
         End If
     End Sub
-    Private Sub ProcsStarledRegualr()
+    Private Sub KillListedProcesses()
         Dim All_Proc_Node As New ArrayList()
 
         For Each one As DevExpress.XtraTreeList.Nodes.TreeListNode In ProcessHelper.TreeNodes
@@ -315,33 +315,33 @@ Partial Public Class ProcessTreeForm
         ProcessHelper.TreeNodes.Clear()
     End Sub
 
-    Private Shared Sub AddToAllProcNoseRegular(ByVal Nodes As DevExpress.XtraTreeList.Nodes.TreeListNode)
+    Private Shared Sub AddRegularNodesToKillList(ByVal Nodes As DevExpress.XtraTreeList.Nodes.TreeListNode)
 
         If Nodes.GetValue(Localizator.SG.Tr("1250", 1107)) = Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr("155", 1732), 1732), 1732), 1732) OrElse Nodes.GetValue(Localizator.SG.Tr("1251", 1107)) = Localizator.SG.Tr(Localizator.SG.Tr("298", 1733), 1733) Then
 
             ProcessHelper.TreeNodes.Add(Nodes)
         End If
         For Each childNodes As DevExpress.XtraTreeList.Nodes.TreeListNode In Nodes.Nodes
-            AddToAllProcNoseRegular(childNodes)
+            AddRegularNodesToKillList(childNodes)
         Next
     End Sub
-    Private Shared Sub AddToAllProcNoseDelete(ByVal Nodes As DevExpress.XtraTreeList.Nodes.TreeListNode)
+    Private Shared Sub AddNodesToKillList(ByVal Nodes As DevExpress.XtraTreeList.Nodes.TreeListNode)
 
         If Nodes.GetValue("t2").ToString() <> "ProcInfoAutorunAdd" Then
             ProcessHelper.TreeNodes.Add(Nodes)
         End If
         For Each childNodes As DevExpress.XtraTreeList.Nodes.TreeListNode In Nodes.Nodes
-            AddToAllProcNoseDelete(childNodes)
+            AddNodesToKillList(childNodes)
         Next
     End Sub
-    Private Shared Sub KillProcAutoKill(ByVal Nodes As DevExpress.XtraTreeList.Nodes.TreeListNode)
+    Private Shared Sub KillChildProcesses(ByVal Nodes As DevExpress.XtraTreeList.Nodes.TreeListNode)
 
         For i As Short = 0 To CShort(Nodes.Nodes.Count - 1)
             Try
                 Dim prc = Process.GetProcessById(CInt(Nodes.Nodes(i).GetValue("t3")))
                 prc.Kill()
 
-                KillProcAutoKill(Nodes.Nodes(i))
+                KillChildProcesses(Nodes.Nodes(i))
             Catch ex As Exception
                 ErrorLogger.Log(ex)
             End Try
@@ -434,7 +434,7 @@ Partial Public Class ProcessTreeForm
             Dim node As DevExpress.XtraTreeList.Nodes.TreeListNode = Me.ProcessTree.FocusedNode
             Dim proc As Process = Process.GetProcessById(CInt(node.GetValue("t1")))
             Dim fileName As String = CStr(node.GetValue("t7"))
-            If withChildren Then KillProcAutoKill(node)
+            If withChildren Then KillChildProcesses(node)
             proc.Kill()
             proc.WaitForExit()
             Process.Start(fileName)
@@ -543,15 +543,15 @@ Partial Public Class ProcessTreeForm
 
 #Region "Global ToolBar handlers"
 
-    Private Sub barbuttonItem_StopAllProcess_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
+    Private Sub barbuttonItem_KillRegular_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
         Me.Cursor = Cursors.WaitCursor
-        TreeProcess_StartProcToSelected()
+        TreeProcess_KillRegular()
         Me.Cursor = Cursors.[Default]
     End Sub
 
-    Private Sub barbuttonItem_KillProccessAll_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
+    Private Sub barbuttonItem_KillAll_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
         Me.Cursor = Cursors.WaitCursor
-        TreeProcess_KillProcToSelected()
+        TreeProcess_KillAll()
         Me.Cursor = Cursors.[Default]
     End Sub
 
@@ -571,7 +571,7 @@ Partial Public Class ProcessTreeForm
 
     Private Sub toolBtn_KillListed_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
         Me.Cursor = Cursors.WaitCursor
-        TreeProcess_RefreshProcess()
+        TreeProcess_KillListed()
         Me.Cursor = Cursors.[Default]
     End Sub
 
