@@ -9,8 +9,8 @@ Partial Class ProcessListForm
 
     Private Sub InitializeComponent()
         Me.livKillProcessList = New System.Windows.Forms.ListView()
-        Me.CHProcessName = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
-        Me.CHPID = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
+        Me.CHProcessName = New System.Windows.Forms.ColumnHeader()
+        Me.CHPID = New System.Windows.Forms.ColumnHeader()
         Me.btnDelete = New System.Windows.Forms.Button()
         Me.btnClose = New System.Windows.Forms.Button()
         Me.SuspendLayout()

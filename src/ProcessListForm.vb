@@ -25,8 +25,7 @@ Public Class ProcessListForm
             For Each node As DevExpress.XtraTreeList.Nodes.TreeListNode In ProcessHelper.TreeNodes
                 arrRow(0) = CStr(node.GetValue(StringDecoder.DecodeString("", 0)))
                 arrRow(1) = CStr(node.GetValue(StringDecoder.DecodeString("", 4)))
-                Dim lvi As New ListViewItem(arrRow)
-                livKillProcessList.Items.Add(lvi)
+                livKillProcessList.Items.Add(New ListViewItem(arrRow))
             Next
         Catch
         End Try

@@ -19,11 +19,11 @@ Partial Public Class ProcessTreeForm
         'Create menu to win_proc
         Me.contextMenuStrip1 = New ContextMenuStrip()
         Me.contextMenuStrip1.ImageScalingSize = New System.Drawing.Size(24, 24)
-        Me.contextMenuStrip1.Items.Add(Localizator.SG.Tr("56", 1243), CType(ImageLoader.GetImageFromResources("54"), Image), New EventHandler(AddressOf Me.Proc_Refresh_Click))
-        Me.contextMenuStrip1.Items.Add(Localizator.SG.Tr("662", 1694), CType(ImageLoader.GetImageFromResources("57"), Image), New EventHandler(AddressOf Me.Proc_OpenRootFolder_Click))
-        Me.contextMenuStrip1.Items.Add(Localizator.SG.Tr("410", 1236), CType(ImageLoader.GetImageFromResources("56"), Image), New EventHandler(AddressOf Me.Proc_Info_Click))
-        Me.contextMenuStrip1.Items.Add(Localizator.SG.Tr("1205", 1721), CType(ImageLoader.GetImageFromResources("52"), Image), New EventHandler(AddressOf Me.Proc_Restart_Click))
-        Me.contextMenuStrip1.Items.Add(Localizator.SG.Tr("1202", 1696), CType(ImageLoader.GetImageFromResources("55"), Image), New EventHandler(AddressOf Me.Proc_CheckAll_Click))
+        Me.contextMenuStrip1.Items.Add(Localizator.SG.Tr("56", 1243), ImageLoader.GetImageFromResources("54"), New EventHandler(AddressOf Me.Proc_Refresh_Click))
+        Me.contextMenuStrip1.Items.Add(Localizator.SG.Tr("662", 1694), ImageLoader.GetImageFromResources("57"), New EventHandler(AddressOf Me.Proc_OpenRootFolder_Click))
+        Me.contextMenuStrip1.Items.Add(Localizator.SG.Tr("410", 1236), ImageLoader.GetImageFromResources("56"), New EventHandler(AddressOf Me.Proc_Info_Click))
+        Me.contextMenuStrip1.Items.Add(Localizator.SG.Tr("1205", 1721), ImageLoader.GetImageFromResources("52"), New EventHandler(AddressOf Me.Proc_Restart_Click))
+        Me.contextMenuStrip1.Items.Add(Localizator.SG.Tr("1202", 1696), ImageLoader.GetImageFromResources("55"), New EventHandler(AddressOf Me.Proc_CheckAll_Click))
         Me.ProcessTree.ContextMenuStrip = Me.contextMenuStrip1
 
         Me.barAndDockingController1.LookAndFeel.SkinName = "Caramel"
@@ -33,12 +33,12 @@ Partial Public Class ProcessTreeForm
         Me.barManager.ShowFullMenus = False
 
         'Toolbar icons
-        Me.toolButton_refresh.Glyph = CType(ImageLoader.GetImageFromResources("53"), Image)
-        Me.toolButton_stop.Glyph = CType(ImageLoader.GetImageFromResources("57"), Image)
-        Me.toolButton_start.Glyph = CType(ImageLoader.GetImageFromResources("56"), Image)
-        Me.barSubItem_Process.Glyph = CType(ImageLoader.GetImageFromResources("57"), Image)
-        Me.barSubItem_About.Glyph = CType(ImageLoader.GetImageFromResources("54"), Image)
-        Me.barButtonItem_StopAll.Glyph = CType(ImageLoader.GetImageFromResources("55"), Image)
+        Me.toolButton_refresh.Glyph = ImageLoader.GetImageFromResources("53")
+        Me.toolButton_stop.Glyph = ImageLoader.GetImageFromResources("57")
+        Me.toolButton_start.Glyph = ImageLoader.GetImageFromResources("56")
+        Me.barSubItem_Process.Glyph = ImageLoader.GetImageFromResources("57")
+        Me.barSubItem_About.Glyph = ImageLoader.GetImageFromResources("54")
+        Me.barButtonItem_StopAll.Glyph = ImageLoader.GetImageFromResources("55")
 
         InitLocalization()
     End Sub
@@ -338,8 +338,7 @@ Partial Public Class ProcessTreeForm
 
         For i As Short = 0 To CShort(Nodes.Nodes.Count - 1)
             Try
-                Dim prc = Process.GetProcessById(CInt(Nodes.Nodes(i).GetValue("t3")))
-                prc.Kill()
+                Process.GetProcessById(CInt(Nodes.Nodes(i).GetValue("t3"))).Kill()
 
                 KillChildProcesses(Nodes.Nodes(i))
             Catch ex As Exception
