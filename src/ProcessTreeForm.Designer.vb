@@ -26,11 +26,11 @@ Partial Public Class ProcessTreeForm
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ProcessTreeForm))
         Me.ProcessTree = New DevExpress.XtraTreeList.TreeList
         Me.treeListColumn_Obj = New DevExpress.XtraTreeList.Columns.TreeListColumn
+        Me.treeListColumn_Id = New DevExpress.XtraTreeList.Columns.TreeListColumn
         Me.treeListColumn_Priority = New DevExpress.XtraTreeList.Columns.TreeListColumn
-        Me.treeListColumn_File = New DevExpress.XtraTreeList.Columns.TreeListColumn
         Me.treeListColumn_State = New DevExpress.XtraTreeList.Columns.TreeListColumn
         Me.treeListColumn_User = New DevExpress.XtraTreeList.Columns.TreeListColumn
-        Me.treeListColumn_OS = New DevExpress.XtraTreeList.Columns.TreeListColumn
+        Me.treeListColumn_File = New DevExpress.XtraTreeList.Columns.TreeListColumn
         Me.treeListColumn_Priority2 = New DevExpress.XtraTreeList.Columns.TreeListColumn
         Me.treeListColumn_Name = New DevExpress.XtraTreeList.Columns.TreeListColumn
         Me.treeListColumn_Path = New DevExpress.XtraTreeList.Columns.TreeListColumn
@@ -154,7 +154,7 @@ Partial Public Class ProcessTreeForm
         Me.ProcessTree.Appearance.VertLine.BackColor = System.Drawing.Color.FromArgb(CType(CType(175, Byte), Integer), CType(CType(175, Byte), Integer), CType(CType(175, Byte), Integer))
         Me.ProcessTree.Appearance.VertLine.Options.UseBackColor = True
         Me.ProcessTree.BestFitVisibleOnly = True
-        Me.ProcessTree.Columns.AddRange(New DevExpress.XtraTreeList.Columns.TreeListColumn() {Me.treeListColumn_Obj, Me.treeListColumn_Priority, Me.treeListColumn_File, Me.treeListColumn_State, Me.treeListColumn_User, Me.treeListColumn_OS, Me.treeListColumn_Priority2, Me.treeListColumn_Name, Me.treeListColumn_Path, Me.TreeListColumnWhitelist})
+        Me.ProcessTree.Columns.AddRange(New DevExpress.XtraTreeList.Columns.TreeListColumn() {Me.treeListColumn_Obj, Me.treeListColumn_Id, Me.treeListColumn_Priority, Me.treeListColumn_State, Me.treeListColumn_User, Me.treeListColumn_File, Me.treeListColumn_Priority2, Me.treeListColumn_Name, Me.treeListColumn_Path, Me.TreeListColumnWhitelist})
         Me.ProcessTree.ColumnsImageList = Me.imageList_ico
         Me.ProcessTree.Location = New System.Drawing.Point(3, 69)
         Me.ProcessTree.LookAndFeel.UseDefaultLookAndFeel = False
@@ -185,25 +185,25 @@ Partial Public Class ProcessTreeForm
         Me.treeListColumn_Obj.VisibleIndex = 0
         Me.treeListColumn_Obj.Width = 206
         '
+        'treeListColumn_Id
+        '
+        Me.treeListColumn_Id.AppearanceHeader.Options.UseForeColor = True
+        Me.treeListColumn_Id.Caption = "ID"
+        Me.treeListColumn_Id.FieldName = "t1"
+        Me.treeListColumn_Id.Name = ""
+        Me.treeListColumn_Id.Visible = True
+        Me.treeListColumn_Id.VisibleIndex = 1
+        Me.treeListColumn_Id.Width = 32
+        '
         'treeListColumn_Priority
         '
         Me.treeListColumn_Priority.AppearanceHeader.Options.UseForeColor = True
-        Me.treeListColumn_Priority.Caption = "ID"
-        Me.treeListColumn_Priority.FieldName = "t1"
-        Me.treeListColumn_Priority.Name = ""
+        Me.treeListColumn_Priority.Caption = "Прио"
+        Me.treeListColumn_Priority.FieldName = "t5"
+        Me.treeListColumn_Priority.Name = "t5"
         Me.treeListColumn_Priority.Visible = True
-        Me.treeListColumn_Priority.VisibleIndex = 1
-        Me.treeListColumn_Priority.Width = 32
-        '
-        'treeListColumn_File
-        '
-        Me.treeListColumn_File.AppearanceHeader.Options.UseForeColor = True
-        Me.treeListColumn_File.Caption = "Прио"
-        Me.treeListColumn_File.FieldName = "t5"
-        Me.treeListColumn_File.Name = "t5"
-        Me.treeListColumn_File.Visible = True
-        Me.treeListColumn_File.VisibleIndex = 2
-        Me.treeListColumn_File.Width = 57
+        Me.treeListColumn_Priority.VisibleIndex = 2
+        Me.treeListColumn_Priority.Width = 57
         '
         'treeListColumn_State
         '
@@ -224,14 +224,14 @@ Partial Public Class ProcessTreeForm
         Me.treeListColumn_User.VisibleIndex = 4
         Me.treeListColumn_User.Width = 53
         '
-        'treeListColumn_OS
+        'treeListColumn_File
         '
-        Me.treeListColumn_OS.Caption = "Файл"
-        Me.treeListColumn_OS.FieldName = "t7"
-        Me.treeListColumn_OS.Name = "t7"
-        Me.treeListColumn_OS.Visible = True
-        Me.treeListColumn_OS.VisibleIndex = 5
-        Me.treeListColumn_OS.Width = 206
+        Me.treeListColumn_File.Caption = "Файл"
+        Me.treeListColumn_File.FieldName = "t7"
+        Me.treeListColumn_File.Name = "t7"
+        Me.treeListColumn_File.Visible = True
+        Me.treeListColumn_File.VisibleIndex = 5
+        Me.treeListColumn_File.Width = 206
         '
         'treeListColumn_Priority2
         '
@@ -552,12 +552,12 @@ Partial Public Class ProcessTreeForm
 	#End Region
     Private treeListColumn_Obj As DevExpress.XtraTreeList.Columns.TreeListColumn
     Private treeListColumn_Priority2 As DevExpress.XtraTreeList.Columns.TreeListColumn
+    Private treeListColumn_Id As DevExpress.XtraTreeList.Columns.TreeListColumn
     Private treeListColumn_Priority As DevExpress.XtraTreeList.Columns.TreeListColumn
-    Private treeListColumn_File As DevExpress.XtraTreeList.Columns.TreeListColumn
     Private treeListColumn_State As DevExpress.XtraTreeList.Columns.TreeListColumn
     Private treeListColumn_Path As DevExpress.XtraTreeList.Columns.TreeListColumn
     Private treeListColumn_User As DevExpress.XtraTreeList.Columns.TreeListColumn
-    Private treeListColumn_OS As DevExpress.XtraTreeList.Columns.TreeListColumn
+    Private treeListColumn_File As DevExpress.XtraTreeList.Columns.TreeListColumn
     Private TreeListColumnWhitelist As DevExpress.XtraTreeList.Columns.TreeListColumn
     Private treeListColumn_Name As DevExpress.XtraTreeList.Columns.TreeListColumn
     Private imageList_ico As ImageList

@@ -45,11 +45,11 @@ Partial Public Class ProcessTreeForm
 #Region "Localization"
     Private Sub InitLocalization() Implements IContentPage.ApplyLocalization
         treeListColumn_Obj.Caption = Localizator.SG.Tr("310", 1714)
-        treeListColumn_Priority.Caption = Localizator.SG.Tr("307", 1734)
-        treeListColumn_File.Caption = Localizator.SG.Tr("309", 1735)
+        treeListColumn_Id.Caption = Localizator.SG.Tr("307", 1734)
+        treeListColumn_Priority.Caption = Localizator.SG.Tr("309", 1735)
         treeListColumn_State.Caption = Localizator.SG.Tr("308", 1736)
         treeListColumn_User.Caption = Localizator.SG.Tr("314", 1737)
-        treeListColumn_OS.Caption = Localizator.SG.Tr("313", 1738)
+        treeListColumn_File.Caption = Localizator.SG.Tr("313", 1738)
         treeListColumn_Priority2.Caption = Localizator.SG.Tr("310", 1739)
         treeListColumn_Name.Caption = Localizator.SG.Tr("310", 1740)
         treeListColumn_Path.Caption = Localizator.SG.Tr("315", 1707)
