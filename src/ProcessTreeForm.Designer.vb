@@ -40,8 +40,8 @@ Partial Public Class ProcessTreeForm
         Me.barManager = New DevExpress.XtraBars.BarManager(Me.components)
         Me.bar_menu = New DevExpress.XtraBars.Bar
         Me.toolButton_refresh = New DevExpress.XtraBars.BarButtonItem
-        Me.toolButton_stop = New DevExpress.XtraBars.BarButtonItem
-        Me.toolButton_start = New DevExpress.XtraBars.BarButtonItem
+        Me.toolButton_openFolder = New DevExpress.XtraBars.BarButtonItem
+        Me.toolButton_properties = New DevExpress.XtraBars.BarButtonItem
         Me.barSubItem_Process = New DevExpress.XtraBars.BarSubItem
         Me.barButtonItem_restart = New DevExpress.XtraBars.BarButtonItem
         Me.barButtonItem_SetPriorityNormal = New DevExpress.XtraBars.BarButtonItem
@@ -49,14 +49,14 @@ Partial Public Class ProcessTreeForm
         Me.barButtonItem_SetPriorityRealTime = New DevExpress.XtraBars.BarButtonItem
         Me.barButtonItem_SetPriorityLow = New DevExpress.XtraBars.BarButtonItem
         Me.barButtonItem_SetPriorityBelowNormal = New DevExpress.XtraBars.BarButtonItem
-        Me.barSubItem_About = New DevExpress.XtraBars.BarSubItem
+        Me.barSubItem_Restart = New DevExpress.XtraBars.BarSubItem
         Me.barButtonItem_autorun = New DevExpress.XtraBars.BarButtonItem
         Me.barButtonItem_memoryWS = New DevExpress.XtraBars.BarButtonItem
         Me.barSubItem_files_folder = New DevExpress.XtraBars.BarSubItem
         Me.toolBtn_About = New DevExpress.XtraBars.BarButtonItem
         Me.toolBtn_Rights = New DevExpress.XtraBars.BarButtonItem
         Me.toolBtn_files_folder = New DevExpress.XtraBars.BarButtonItem
-        Me.barButtonItem_StopAll = New DevExpress.XtraBars.BarButtonItem
+        Me.barButtonItem_CheckAll = New DevExpress.XtraBars.BarButtonItem
         Me.MainMenu = New DevExpress.XtraBars.Bar
         Me.barAndDockingController1 = New DevExpress.XtraBars.BarAndDockingController(Me.components)
         Me.barDock_Top = New DevExpress.XtraBars.BarDockControl
@@ -290,7 +290,7 @@ Partial Public Class ProcessTreeForm
         Me.barManager.DockControls.Add(Me.barDock_Left)
         Me.barManager.DockControls.Add(Me.barDock_Right)
         Me.barManager.Form = Me
-        Me.barManager.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.toolButton_refresh, Me.toolButton_stop, Me.toolButton_start, Me.barSubItem_Process, Me.barSubItem_About, Me.barButtonItem_SetPriorityHigh, Me.barButtonItem_SetPriorityLow, Me.barButtonItem_SetPriorityRealTime, Me.barButtonItem_restart, Me.barButtonItem_SetPriorityNormal, Me.barButtonItem_SetPriorityBelowNormal, Me.barButtonItem_autorun, Me.barButtonItem_memoryWS, Me.barSubItem2, Me.barButtonItem4, Me.barButtonItem5, Me.barButtonItem6, Me.barSubItem_files_folder, Me.toolBtn_About, Me.toolBtn_Rights, Me.toolBtn_files_folder, Me.barButtonItem_StopAll})
+        Me.barManager.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.toolButton_refresh, Me.toolButton_openFolder, Me.toolButton_properties, Me.barSubItem_Process, Me.barSubItem_Restart, Me.barButtonItem_SetPriorityHigh, Me.barButtonItem_SetPriorityLow, Me.barButtonItem_SetPriorityRealTime, Me.barButtonItem_restart, Me.barButtonItem_SetPriorityNormal, Me.barButtonItem_SetPriorityBelowNormal, Me.barButtonItem_autorun, Me.barButtonItem_memoryWS, Me.barSubItem2, Me.barButtonItem4, Me.barButtonItem5, Me.barButtonItem6, Me.barSubItem_files_folder, Me.toolBtn_About, Me.toolBtn_Rights, Me.toolBtn_files_folder, Me.barButtonItem_CheckAll})
         Me.barManager.MainMenu = Me.MainMenu
         Me.barManager.MaxItemId = 27
         '
@@ -300,7 +300,7 @@ Partial Public Class ProcessTreeForm
         Me.bar_menu.DockCol = 0
         Me.bar_menu.DockRow = 1
         Me.bar_menu.DockStyle = DevExpress.XtraBars.BarDockStyle.Top
-        Me.bar_menu.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.toolButton_refresh, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph), New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.toolButton_stop, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph), New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.toolButton_start, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph), New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.barSubItem_Process, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph), New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.barSubItem_About, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph), New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.barButtonItem_StopAll, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph)})
+        Me.bar_menu.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.toolButton_refresh, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph), New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.toolButton_openFolder, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph), New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.toolButton_properties, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph), New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.barSubItem_Process, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph), New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.barSubItem_Restart, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph), New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.barButtonItem_CheckAll, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph)})
         Me.bar_menu.Text = "Tools"
         '
         'toolButton_refresh
@@ -310,19 +310,19 @@ Partial Public Class ProcessTreeForm
         Me.toolButton_refresh.Name = "toolButton_refresh"
         AddHandler Me.toolButton_refresh.ItemClick, AddressOf Me.barButtonItem_RefreshDataProcess_ItemClick
         '
-        'toolButton_stop
+        'toolButton_openFolder
         '
-        Me.toolButton_stop.Caption = "Остановить"
-        Me.toolButton_stop.Id = 1
-        Me.toolButton_stop.Name = ""
-        AddHandler Me.toolButton_stop.ItemClick, AddressOf Me.barButtonItem_OpenFolder_ItemClick
+        Me.toolButton_openFolder.Caption = "Остановить"
+        Me.toolButton_openFolder.Id = 1
+        Me.toolButton_openFolder.Name = ""
+        AddHandler Me.toolButton_openFolder.ItemClick, AddressOf Me.barButtonItem_OpenFolder_ItemClick
         '
-        'toolButton_start
+        'toolButton_properties
         '
-        Me.toolButton_start.Caption = "Запустить"
-        Me.toolButton_start.Id = 2
-        Me.toolButton_start.Name = "toolButton_start"
-        AddHandler Me.toolButton_start.ItemClick, AddressOf Me.barButtonItem_properties_ItemClick
+        Me.toolButton_properties.Caption = "Запустить"
+        Me.toolButton_properties.Id = 2
+        Me.toolButton_properties.Name = "toolButton_properties"
+        AddHandler Me.toolButton_properties.ItemClick, AddressOf Me.barButtonItem_properties_ItemClick
         '
         'barSubItem_Process
         '
@@ -373,12 +373,12 @@ Partial Public Class ProcessTreeForm
         Me.barButtonItem_SetPriorityBelowNormal.Name = "barButtonItem_SetPriorityBelowNormal"
         AddHandler Me.barButtonItem_SetPriorityBelowNormal.ItemClick, AddressOf Me.barButtonItem_SetPriorityLow_ItemClick
         '
-        'barSubItem_About
+        'barSubItem_Restart
         '
-        Me.barSubItem_About.Caption = "О программе"
-        Me.barSubItem_About.Id = 5
-        Me.barSubItem_About.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(Me.barButtonItem_autorun), New DevExpress.XtraBars.LinkPersistInfo(Me.barButtonItem_memoryWS), New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.None, False, Me.barSubItem_files_folder, False)})
-        Me.barSubItem_About.Name = "barSubItem_About"
+        Me.barSubItem_Restart.Caption = "О программе"
+        Me.barSubItem_Restart.Id = 5
+        Me.barSubItem_Restart.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(Me.barButtonItem_autorun), New DevExpress.XtraBars.LinkPersistInfo(Me.barButtonItem_memoryWS), New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.None, False, Me.barSubItem_files_folder, False)})
+        Me.barSubItem_Restart.Name = "barSubItem_Restart"
         '
         'barButtonItem_autorun
         '
@@ -422,12 +422,12 @@ Partial Public Class ProcessTreeForm
         Me.toolBtn_files_folder.Name = "toolBtn_files_folder"
         AddHandler Me.toolBtn_files_folder.ItemClick, AddressOf Me.toolBtn_KillListed_ItemClick
         '
-        'barButtonItem_StopAll
+        'barButtonItem_CheckAll
         '
-        Me.barButtonItem_StopAll.Caption = ""
-        Me.barButtonItem_StopAll.Id = 25
-        Me.barButtonItem_StopAll.Name = ""
-        AddHandler Me.barButtonItem_StopAll.ItemClick, AddressOf Me.barButtonItem_CheckAll_ItemClick
+        Me.barButtonItem_CheckAll.Caption = ""
+        Me.barButtonItem_CheckAll.Id = 25
+        Me.barButtonItem_CheckAll.Name = ""
+        AddHandler Me.barButtonItem_CheckAll.ItemClick, AddressOf Me.barButtonItem_CheckAll_ItemClick
         '
         'MainMenu
         '
@@ -571,10 +571,10 @@ Partial Public Class ProcessTreeForm
     Private barDock_Left As DevExpress.XtraBars.BarDockControl
     Private barDock_Right As DevExpress.XtraBars.BarDockControl
     Private toolButton_refresh As DevExpress.XtraBars.BarButtonItem
-    Private toolButton_stop As DevExpress.XtraBars.BarButtonItem
-    Private toolButton_start As DevExpress.XtraBars.BarButtonItem
+    Private toolButton_openFolder As DevExpress.XtraBars.BarButtonItem
+    Private toolButton_properties As DevExpress.XtraBars.BarButtonItem
     Private barSubItem_Process As DevExpress.XtraBars.BarSubItem
-    Private barSubItem_About As DevExpress.XtraBars.BarSubItem
+    Private barSubItem_Restart As DevExpress.XtraBars.BarSubItem
     Private barButtonItem_SetPriorityHigh As DevExpress.XtraBars.BarButtonItem
     Private barButtonItem_SetPriorityLow As DevExpress.XtraBars.BarButtonItem
     Private barButtonItem_SetPriorityRealTime As DevExpress.XtraBars.BarButtonItem
@@ -593,6 +593,6 @@ Partial Public Class ProcessTreeForm
     Private toolBtn_Rights As DevExpress.XtraBars.BarButtonItem
     Private toolBtn_files_folder As DevExpress.XtraBars.BarButtonItem
     Private label_ProcessInfo As Label
-    Private barButtonItem_StopAll As DevExpress.XtraBars.BarButtonItem
+    Private barButtonItem_CheckAll As DevExpress.XtraBars.BarButtonItem
     Private labelAdmStatus As Label
 End Class

@@ -34,11 +34,11 @@ Partial Public Class ProcessTreeForm
 
         'Toolbar icons
         Me.toolButton_refresh.Glyph = ImageLoader.GetImageFromResources("53")
-        Me.toolButton_stop.Glyph = ImageLoader.GetImageFromResources("57")
-        Me.toolButton_start.Glyph = ImageLoader.GetImageFromResources("56")
+        Me.toolButton_openFolder.Glyph = ImageLoader.GetImageFromResources("57")
+        Me.toolButton_properties.Glyph = ImageLoader.GetImageFromResources("56")
         Me.barSubItem_Process.Glyph = ImageLoader.GetImageFromResources("57")
-        Me.barSubItem_About.Glyph = ImageLoader.GetImageFromResources("54")
-        Me.barButtonItem_StopAll.Glyph = ImageLoader.GetImageFromResources("55")
+        Me.barSubItem_Restart.Glyph = ImageLoader.GetImageFromResources("54")
+        Me.barButtonItem_CheckAll.Glyph = ImageLoader.GetImageFromResources("55")
 
         InitLocalization()
     End Sub
@@ -58,8 +58,8 @@ Partial Public Class ProcessTreeForm
         bar_menu.BarName = Localizator.SG.Tr("466", 1081)
         bar_menu.Text = Localizator.SG.Tr("311", 1081)
         Me.toolButton_refresh.Caption = Localizator.SG.Tr("125", 1243)
-        Me.toolButton_stop.Caption = Localizator.SG.Tr("662", 1694)
-        Me.toolButton_start.Caption = Localizator.SG.Tr("410", 1236)
+        Me.toolButton_openFolder.Caption = Localizator.SG.Tr("662", 1694)
+        Me.toolButton_properties.Caption = Localizator.SG.Tr("410", 1236)
 
         Me.barSubItem_Process.Caption = Localizator.SG.Tr("535", 1742)
         Me.barButtonItem_restart.Caption = Localizator.SG.Tr("1205", 1720)
@@ -69,7 +69,7 @@ Partial Public Class ProcessTreeForm
         Me.barButtonItem_SetPriorityLow.Caption = Localizator.SG.Tr("57", 1716)
         Me.barButtonItem_SetPriorityBelowNormal.Caption = Localizator.SG.Tr("56", 1715)
 
-        Me.barSubItem_About.Caption = Localizator.SG.Tr(Localizator.SG.Tr("549", 1721), 1721)
+        Me.barSubItem_Restart.Caption = Localizator.SG.Tr(Localizator.SG.Tr("549", 1721), 1721)
         Me.barButtonItem_autorun.Caption = Localizator.SG.Tr(Localizator.SG.Tr("410", 1721), 1721)
         Me.barButtonItem_memoryWS.Caption = Localizator.SG.Tr("1202", 1743)
 
@@ -79,7 +79,7 @@ Partial Public Class ProcessTreeForm
         Me.toolBtn_Rights.Caption = Localizator.SG.Tr(Localizator.SG.Tr("109", 1746), 1746)
         Me.toolBtn_files_folder.Caption = Localizator.SG.Tr("831", 1747)
 
-        Me.barButtonItem_StopAll.Caption = Localizator.SG.Tr("1204", 1696)
+        Me.barButtonItem_CheckAll.Caption = Localizator.SG.Tr("1204", 1696)
         MainMenu.BarName = Localizator.SG.Tr("", 1252)
         MainMenu.Text = Localizator.SG.Tr("", 1252)
 
