@@ -11,14 +11,14 @@ Module ProcessHelper
 #Region " Generate Processes Info "
 
     Private lastMatch As String
-    Private Function AppendUnderParent(ByVal RCM As TreeListNodes, ByVal strParentProcessPath As String, ByVal r As String(), ByVal intIconIndex As Int16) As String
-        For Each RC As TreeListNode In RCM
-            If RC.GetValue(1) = strParentProcessPath Then
-                RC.TreeList.AppendNode(r, RC.Id, intIconIndex, intIconIndex, intIconIndex)
-                lastMatch = r(1)
+    Private Function AppendUnderParent(ByVal nodes As TreeListNodes, ByVal parentId As String, ByVal row As String(), ByVal iconIndex As Int16) As String
+        For Each node As TreeListNode In nodes
+            If node.GetValue(1) = parentId Then
+                node.TreeList.AppendNode(row, node.Id, iconIndex, iconIndex, iconIndex)
+                lastMatch = row(1)
                 Exit For
             End If
-            AppendUnderParent(RC.Nodes, strParentProcessPath, r, intIconIndex)
+            AppendUnderParent(node.Nodes, parentId, row, iconIndex)
         Next
         Return lastMatch
     End Function
