@@ -17,7 +17,7 @@ Public Class ProcessListForm
         End Try
 
     End Sub
-    Private Sub KillProcessList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ProcessListForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim arrRow(1) As String
 
