@@ -477,8 +477,8 @@ Public Class IconListForm
         Dim ifDetailInfo1 As String() = New String(1) {}
         ifDetailInfo = New String(9) {}
         ' Собираем в массив информацию о текущем установленном или обнаруженном приложении
-        If ifPath <> "" AndAlso FileAssociations.SearchFileName(ifPath) <> "" Then
-            ifDetailInfo(0) = FileAssociations.SearchFileName(ifPath)
+        If ifPath <> "" AndAlso FileAssociations.ReadName(ifPath) <> "" Then
+            ifDetailInfo(0) = FileAssociations.ReadName(ifPath)
             If ifDetailInfo(0) Is Nothing Then
                 ifDetailInfo(0) = ifItemName
             End If
@@ -498,9 +498,9 @@ Public Class IconListForm
         ifDetailInfo(8) = "Exist"
         ifDetailInfo(9) = ifItemName
         If ifSignature <> "" Then
-            ifDetailInfo1 = FileAssociations.GetFileVersionInfo(ifSignature)
+            ifDetailInfo1 = FileAssociations.ReadSignatureIcon(ifSignature)
         ElseIf ifPath <> "" Then
-            ifDetailInfo1 = FileAssociations.GetFileVersionInfoFromName(ifOptimizeProperty, ifPath)
+            ifDetailInfo1 = FileAssociations.ReadStateIcon(ifOptimizeProperty, ifPath)
         End If
         If ifDetailInfo1 Is Nothing Then
             ifDetailInfo(3) = ""
@@ -580,10 +580,10 @@ Public Class IconListForm
                 ' Условный оператор ... Если есть пути до файла и описание ...
                 If SUItem.SubItems(7).Text <> "" Then SUName = SUItem.Text.Split("("c)(0) Else SUName = SUItem.Text
                 ' Оператор ... Если есть путь до файла ...
-                If SUItem.SubItems(3).Text <> "" Then FileAssociations.BatchAdd(SUName, SUItem.SubItems(1).Text, SUItem.SubItems(2).Text, SUItem.SubItems(7).Text, SUItem.SubItems(3).Text, SUItem.SubItems(4).Text)
-                If SUName <> SUItem.SubItems(9).Text Then FileAssociations.BatchRecovery(SUItem.SubItems(1).Text, SUName)
-                If SUItem.SubItems(3).Text = "" Then FileAssociations.BatchAdd(SUItem.SubItems(1).Text, SUItem.SubItems(2).Text, SUItem.SubItems(7).Text)
-                If SUName = SUItem.SubItems(9).Text Then FileAssociations.BatchRecovery(SUItem.SubItems(1).Text)
+                If SUItem.SubItems(3).Text <> "" Then FileAssociations.SetIcon(SUName, SUItem.SubItems(1).Text, SUItem.SubItems(2).Text, SUItem.SubItems(7).Text, SUItem.SubItems(3).Text, SUItem.SubItems(4).Text)
+                If SUName <> SUItem.SubItems(9).Text Then FileAssociations.SetName(SUItem.SubItems(1).Text, SUName)
+                If SUItem.SubItems(3).Text = "" Then FileAssociations.ResetIcon(SUItem.SubItems(1).Text, SUItem.SubItems(2).Text, SUItem.SubItems(7).Text)
+                If SUName = SUItem.SubItems(9).Text Then FileAssociations.ResetName(SUItem.SubItems(1).Text)
                 SUItem.SubItems(8).Text = "Optimized"
             End If
         Next
