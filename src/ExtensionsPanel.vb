@@ -80,10 +80,10 @@ Public Class ExtensionsPanel
 
         Try
             Dim desc As String = AssocListView.SelectedItems(0).SubItems(2).Text
-            Dim path As String = IconExtractor.GetResourceDll(desc)(0)
-            Dim iconIndx As Integer = IconExtractor.GetResourceDll(desc)(1)
+            Dim path As String = IconExtractor.SplitIconLocation(desc)(0)
+            Dim iconIndx As Integer = IconExtractor.SplitIconLocation(desc)(1)
             Dim Pathtoapp As New System.Text.StringBuilder(path, 500)
-            Dim CurrIcon As Integer = IconExtractor.ExtractAssociatedIcon(Me.Handle, Pathtoapp, Pathtoapp.Capacity, iconIndx)
+            Dim CurrIcon As Integer = IconExtractor.PickIcon(Me.Handle, Pathtoapp, Pathtoapp.Capacity, iconIndx)
             path = Pathtoapp.ToString
             If CurrIcon <> 0 Then
                 Dim customAssoc As System.Drawing.Icon = IconExtractor.GetIconFromDll(path, iconIndx)
@@ -150,8 +150,8 @@ Public Class ExtensionsPanel
                 AssocListView.SelectedItems(0).SubItems(4).Text = ""
 
                 Dim desc As String = AssocListView.SelectedItems(0).SubItems(2).Text
-                Dim path As String = IconExtractor.GetResourceDll(desc)(0)
-                Dim iconIndx As Integer = IconExtractor.GetResourceDll(desc)(1)
+                Dim path As String = IconExtractor.SplitIconLocation(desc)(0)
+                Dim iconIndx As Integer = IconExtractor.SplitIconLocation(desc)(1)
 
                 Dim customAssoc As System.Drawing.Icon = IconExtractor.GetIconFromDll(path, iconIndx)
                 FileListImageList.Images.Add(customAssoc)

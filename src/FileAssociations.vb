@@ -62,7 +62,7 @@ Public NotInheritable Class FileAssociations
             If key Is Nothing Then Return Nothing
             Dim location As String = CStr(key.GetValue(valueName, ""))
             If location = "" Then Return Nothing
-            Return IconExtractor.GetResourceDll(location)
+            Return IconExtractor.SplitIconLocation(location)
         End Using
     End Function
 

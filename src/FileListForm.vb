@@ -162,7 +162,7 @@ Partial Public Class FileListForm
 
                 Dim icon As Image = Nothing
                 Try
-                    icon = IconExtractor.a(Path, IconExtractor.IconSize.Large, "").ToBitmap
+                    icon = IconExtractor.GetIcon(Path, IconExtractor.IconSize.Large, "").ToBitmap
                 Catch e1 As Exception
                     ErrorLogger.Log(e1)
                 End Try

@@ -30,10 +30,6 @@ Public NotInheritable Class IconExtractor
         Return GetIcon(path, size, fallback)
     End Function
 
-    Public Shared Function a(path As String, size As IconSize, fallback As String) As Icon
-        Return GetIcon(path, size, fallback)
-    End Function
-
     ''' <summary>
     ''' The icon at index in the file. System.Drawing reads one icon per file: the .ico file's, or the one associated with a program or library.
     ''' </summary>
@@ -54,10 +50,6 @@ Public NotInheritable Class IconExtractor
         Return GetIcon(path, index)
     End Function
 
-    Public Shared Function b(path As String, index As Int32) As Icon
-        Return GetIcon(path, index)
-    End Function
-
     Public Shared Function GetIconBitmap(path As String, index As Int16, large As Boolean) As Bitmap
         Dim icon As Icon = GetIcon(path, index)
         If icon Is Nothing Then Return Nothing
@@ -66,7 +58,7 @@ Public NotInheritable Class IconExtractor
     End Function
 
     ''' <summary>Splits an icon location "path,index" into {path, index}; the index is "0" when absent.</summary>
-    Public Shared Function GetResourceDll(location As String) As String()
+    Public Shared Function SplitIconLocation(location As String) As String()
         Dim comma As Int32 = location.LastIndexOf(","c)
         If comma < 0 Then Return New String() {location.Trim(""""c), "0"}
         Return New String() {location.Substring(0, comma).Trim(""""c), location.Substring(comma + 1).Trim()}
@@ -76,7 +68,7 @@ Public NotInheritable Class IconExtractor
     ''' Lets the user choose a file to take an icon from, starting at path. On OK path holds the chosen file,
     ''' index is 0 and the result is 1; otherwise 0.
     ''' </summary>
-    Public Shared Function ExtractIconEx(owner As IntPtr, path As StringBuilder, capacity As Int32, ByRef index As Int32) As Int32
+    Public Shared Function PickIcon(owner As IntPtr, path As StringBuilder, capacity As Int32, ByRef index As Int32) As Int32
         Using dialog As New OpenFileDialog()
             dialog.Filter = "Icons (*.ico;*.exe;*.dll)|*.ico;*.exe;*.dll|*.*|*.*"
             dialog.FileName = path.ToString()
@@ -86,10 +78,6 @@ Public NotInheritable Class IconExtractor
             index = 0
             Return 1
         End Using
-    End Function
-
-    Public Shared Function ExtractAssociatedIcon(owner As IntPtr, path As StringBuilder, capacity As Int32, ByRef index As Int32) As Int32
-        Return ExtractIconEx(owner, path, capacity, index)
     End Function
 
 End Class

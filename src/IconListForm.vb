@@ -540,7 +540,7 @@ Public Class IconListForm
             If ifIndexInfo = "" Then ifIndexInfo = ifCurrentInfo.SelectedItems(0).SubItems(6).Text
             Dim ifIndex As Integer = Convert.ToInt32(ifIndexInfo)
             Dim sbAssociatedPath As New System.Text.StringBuilder(ifAssociatedFileName, 500)
-            Dim sbIcoResult As Integer = IconExtractor.ExtractIconEx(Me.Handle, sbAssociatedPath, sbAssociatedPath.Capacity, ifIndex)
+            Dim sbIcoResult As Integer = IconExtractor.PickIcon(Me.Handle, sbAssociatedPath, sbAssociatedPath.Capacity, ifIndex)
             Dim ifOutExePath As String = sbAssociatedPath.ToString()
             ifAssociatedFileName = sbAssociatedPath.ToString()
             With ifCurrentInfo ' lvOverView

@@ -52,7 +52,7 @@ Friend NotInheritable Class ShellExtensionRegistry
                                 HandlersReg.Close()
 
                                 If HandlerDesc <> "" Then
-                                    Dim customAssoc As System.Drawing.Icon = (IconExtractor.GetIconFromDll(IconExtractor.GetResourceDll(HandlerDesc)(0), IconExtractor.GetResourceDll(HandlerDesc)(1)))
+                                    Dim customAssoc As System.Drawing.Icon = (IconExtractor.GetIconFromDll(IconExtractor.SplitIconLocation(HandlerDesc)(0), IconExtractor.SplitIconLocation(HandlerDesc)(1)))
 
                                     If customAssoc Is Nothing = False Then
 

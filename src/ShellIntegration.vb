@@ -204,7 +204,7 @@ Friend NotInheritable Class ShellIntegration
                         Dim Fileinfo As New IO.FileInfo(item)
                         If InStr(Fileinfo.Attributes.ToString, StringDecoder.DecodeString("", 0), CompareMethod.Text) = 0 Then
 
-                            images.Images.Add(CType(IconExtractor.a(item, IconExtractor.IconSize.Small, ""), Icon))
+                            images.Images.Add(CType(IconExtractor.GetIcon(item, IconExtractor.IconSize.Small, ""), Icon))
                             images.ImageSize = New Size(16, 16)
                             nodoShellNew.TreeList.AppendNode(New Object() {System.IO.Path.GetFileNameWithoutExtension(item), item, "", ""}, nodoShellNew.Id, images.Images.Count - 1, images.Images.Count - 1, images.Images.Count - 1)
 
@@ -224,7 +224,7 @@ Friend NotInheritable Class ShellIntegration
                 stringu = iconKey.GetValue("", "")
             End Using
             If stringu = "" = False Then
-                Dim icon As System.Drawing.Icon = IconExtractor.b(IconExtractor.GetResourceDll(stringu)(0), CInt(IconExtractor.GetResourceDll(stringu)(1)))
+                Dim icon As System.Drawing.Icon = IconExtractor.GetIcon(IconExtractor.SplitIconLocation(stringu)(0), CInt(IconExtractor.SplitIconLocation(stringu)(1)))
                 If Not icon Is Nothing Then
                     Return icon
                 End If
@@ -237,7 +237,7 @@ Friend NotInheritable Class ShellIntegration
                 Dim p As String = key.GetValue(StringDecoder.DecodeString("", 2), "")
                 If p = "" = False Then
                     p = p.Remove(0, 1)
-                    p = NativeResources.LoadResourceString(IconExtractor.GetResourceDll(p)(0), Math.Abs(CInt(IconExtractor.GetResourceDll(p)(1))))
+                    p = NativeResources.LoadResourceString(IconExtractor.SplitIconLocation(p)(0), Math.Abs(CInt(IconExtractor.SplitIconLocation(p)(1))))
                     If p = "" = False Then Return p
                 End If
                 p = key.GetValue("", "")
