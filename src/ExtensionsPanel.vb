@@ -52,7 +52,7 @@ Public Class ExtensionsPanel
 
     End Sub
 
-    Public Sub LoadItemsAsync() Implements IContentPage.LoadContent
+    Public Sub LoadWithProgress() Implements IContentPage.LoadContent
         ProgressDialog.ShowTitled(Localizator.SG.Tr("Управление ассоциациями", 1564),
                          New MethodInvoker(AddressOf ShowAssociation))
     End Sub
