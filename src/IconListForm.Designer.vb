@@ -3,15 +3,15 @@ Partial Class IconListForm
 
     Private components As System.ComponentModel.IContainer
     Private colName As System.Windows.Forms.ColumnHeader
-    Private colDescription As System.Windows.Forms.ColumnHeader
-    Private colStartupTime As System.Windows.Forms.ColumnHeader
-    Private colBootOptimizeFunction As System.Windows.Forms.ColumnHeader
-    Private colRegistry As System.Windows.Forms.ColumnHeader
-    Private colFile As System.Windows.Forms.ColumnHeader
-    Private colFrom As System.Windows.Forms.ColumnHeader
-    Private colFromStrings As System.Windows.Forms.ColumnHeader
-    Private colFileDescription As System.Windows.Forms.ColumnHeader
-    Private colUIAccess As System.Windows.Forms.ColumnHeader
+    Private colKeyPath As System.Windows.Forms.ColumnHeader
+    Private colSignature As System.Windows.Forms.ColumnHeader
+    Private colIconFile As System.Windows.Forms.ColumnHeader
+    Private colIconIndex As System.Windows.Forms.ColumnHeader
+    Private colDefaultIconFile As System.Windows.Forms.ColumnHeader
+    Private colDefaultIconIndex As System.Windows.Forms.ColumnHeader
+    Private colState As System.Windows.Forms.ColumnHeader
+    Private colStatus As System.Windows.Forms.ColumnHeader
+    Private colOriginalName As System.Windows.Forms.ColumnHeader
     Private barManager As DevExpress.XtraBars.BarManager
     Private aiBarLinks As DevExpress.XtraBars.Bar
     Private btnImportUpdateInfo As DevExpress.XtraBars.BarButtonItem
@@ -56,15 +56,15 @@ Partial Class IconListForm
         Me.btnImportUpdateInfo1 = New DevExpress.XtraBars.BarButtonItem()
         Me.lvOverView = New System.Windows.Forms.ListView()
         Me.colName = New System.Windows.Forms.ColumnHeader()
-        Me.colDescription = New System.Windows.Forms.ColumnHeader()
-        Me.colStartupTime = New System.Windows.Forms.ColumnHeader()
-        Me.colBootOptimizeFunction = New System.Windows.Forms.ColumnHeader()
-        Me.colRegistry = New System.Windows.Forms.ColumnHeader()
-        Me.colFile = New System.Windows.Forms.ColumnHeader()
-        Me.colFrom = New System.Windows.Forms.ColumnHeader()
-        Me.colFromStrings = New System.Windows.Forms.ColumnHeader()
-        Me.colFileDescription = New System.Windows.Forms.ColumnHeader()
-        Me.colUIAccess = New System.Windows.Forms.ColumnHeader()
+        Me.colKeyPath = New System.Windows.Forms.ColumnHeader()
+        Me.colSignature = New System.Windows.Forms.ColumnHeader()
+        Me.colIconFile = New System.Windows.Forms.ColumnHeader()
+        Me.colIconIndex = New System.Windows.Forms.ColumnHeader()
+        Me.colDefaultIconFile = New System.Windows.Forms.ColumnHeader()
+        Me.colDefaultIconIndex = New System.Windows.Forms.ColumnHeader()
+        Me.colState = New System.Windows.Forms.ColumnHeader()
+        Me.colStatus = New System.Windows.Forms.ColumnHeader()
+        Me.colOriginalName = New System.Windows.Forms.ColumnHeader()
         Me.ilOverView = New System.Windows.Forms.ImageList(Me.components)
         Me.timerOverView = New System.Windows.Forms.Timer(Me.components)
         CType(Me.barManager, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -162,7 +162,7 @@ Partial Class IconListForm
         '
         'lvOverView
         '
-        Me.lvOverView.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.colName, Me.colDescription, Me.colStartupTime, Me.colBootOptimizeFunction, Me.colRegistry, Me.colFile, Me.colFrom, Me.colFromStrings, Me.colFileDescription, Me.colUIAccess})
+        Me.lvOverView.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.colName, Me.colKeyPath, Me.colSignature, Me.colIconFile, Me.colIconIndex, Me.colDefaultIconFile, Me.colDefaultIconIndex, Me.colState, Me.colStatus, Me.colOriginalName})
         Me.lvOverView.Dock = System.Windows.Forms.DockStyle.Fill
         Me.lvOverView.HideSelection = False
         Me.lvOverView.LargeImageList = Me.ilOverView
