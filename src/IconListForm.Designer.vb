@@ -14,9 +14,9 @@ Partial Class IconListForm
     Private colOriginalName As System.Windows.Forms.ColumnHeader
     Private barManager As DevExpress.XtraBars.BarManager
     Private aiBarLinks As DevExpress.XtraBars.Bar
-    Private btnImportUpdateInfo As DevExpress.XtraBars.BarButtonItem
+    Private btnChangeIcon As DevExpress.XtraBars.BarButtonItem
     Private barInfo As DevExpress.XtraBars.Bar
-    Private btnImportUpdateInfo1 As DevExpress.XtraBars.BarButtonItem
+    Private btnUpdate As DevExpress.XtraBars.BarButtonItem
     Private barAndDockingController As DevExpress.XtraBars.BarAndDockingController
     Private barDockControl1 As DevExpress.XtraBars.BarDockControl
     Private barDockControl2 As DevExpress.XtraBars.BarDockControl
@@ -24,10 +24,10 @@ Partial Class IconListForm
     Private barDockControl4 As DevExpress.XtraBars.BarDockControl
     Private lvOverView As System.Windows.Forms.ListView
     Private ilOverView As System.Windows.Forms.ImageList
-    Private btnOptimizeStartUp As DevExpress.XtraBars.BarButtonItem
-    Private btnAddTaskItem As DevExpress.XtraBars.BarButtonItem
-    Private btnSelectAll As DevExpress.XtraBars.BarButtonItem
-    Private btnDeselectAll As DevExpress.XtraBars.BarButtonItem
+    Private btnRename As DevExpress.XtraBars.BarButtonItem
+    Private btnRestore As DevExpress.XtraBars.BarButtonItem
+    Private btnRestoreAll As DevExpress.XtraBars.BarButtonItem
+    Private btnApply As DevExpress.XtraBars.BarButtonItem
     Private timerOverView As System.Windows.Forms.Timer
 
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
@@ -42,18 +42,18 @@ Partial Class IconListForm
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(IconListForm))
         Me.barManager = New DevExpress.XtraBars.BarManager(Me.components)
         Me.aiBarLinks = New DevExpress.XtraBars.Bar()
-        Me.btnImportUpdateInfo = New DevExpress.XtraBars.BarButtonItem()
-        Me.btnOptimizeStartUp = New DevExpress.XtraBars.BarButtonItem()
-        Me.btnAddTaskItem = New DevExpress.XtraBars.BarButtonItem()
-        Me.btnSelectAll = New DevExpress.XtraBars.BarButtonItem()
-        Me.btnDeselectAll = New DevExpress.XtraBars.BarButtonItem()
+        Me.btnChangeIcon = New DevExpress.XtraBars.BarButtonItem()
+        Me.btnRename = New DevExpress.XtraBars.BarButtonItem()
+        Me.btnRestore = New DevExpress.XtraBars.BarButtonItem()
+        Me.btnRestoreAll = New DevExpress.XtraBars.BarButtonItem()
+        Me.btnApply = New DevExpress.XtraBars.BarButtonItem()
         Me.barInfo = New DevExpress.XtraBars.Bar()
         Me.barAndDockingController = New DevExpress.XtraBars.BarAndDockingController(Me.components)
         Me.barDockControl1 = New DevExpress.XtraBars.BarDockControl()
         Me.barDockControl2 = New DevExpress.XtraBars.BarDockControl()
         Me.barDockControl3 = New DevExpress.XtraBars.BarDockControl()
         Me.barDockControl4 = New DevExpress.XtraBars.BarDockControl()
-        Me.btnImportUpdateInfo1 = New DevExpress.XtraBars.BarButtonItem()
+        Me.btnUpdate = New DevExpress.XtraBars.BarButtonItem()
         Me.lvOverView = New System.Windows.Forms.ListView()
         Me.colName = New System.Windows.Forms.ColumnHeader()
         Me.colKeyPath = New System.Windows.Forms.ColumnHeader()
@@ -85,7 +85,7 @@ Partial Class IconListForm
         Me.barManager.DockControls.Add(Me.barDockControl3)
         Me.barManager.DockControls.Add(Me.barDockControl4)
         Me.barManager.Form = Me
-        Me.barManager.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.btnImportUpdateInfo1, Me.btnImportUpdateInfo, Me.btnOptimizeStartUp, Me.btnAddTaskItem, Me.btnSelectAll, Me.btnDeselectAll})
+        Me.barManager.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.btnUpdate, Me.btnChangeIcon, Me.btnRename, Me.btnRestore, Me.btnRestoreAll, Me.btnApply})
         Me.barManager.MainMenu = Me.barInfo
         Me.barManager.MaxItemId = 8
         '
@@ -95,48 +95,48 @@ Partial Class IconListForm
         Me.aiBarLinks.DockCol = 0
         Me.aiBarLinks.DockRow = 1
         Me.aiBarLinks.DockStyle = DevExpress.XtraBars.BarDockStyle.Top
-        Me.aiBarLinks.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.btnImportUpdateInfo, "", True, True, True, 0, Nothing, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph), New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.btnOptimizeStartUp, "", True, True, True, 0, Nothing, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph), New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.btnAddTaskItem, "", True, True, True, 0, Nothing, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph), New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.btnSelectAll, "", True, True, True, 0, Nothing, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph), New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.btnDeselectAll, "", True, True, True, 0, Nothing, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph)})
+        Me.aiBarLinks.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.btnChangeIcon, "", True, True, True, 0, Nothing, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph), New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.btnRename, "", True, True, True, 0, Nothing, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph), New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.btnRestore, "", True, True, True, 0, Nothing, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph), New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.btnRestoreAll, "", True, True, True, 0, Nothing, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph), New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.btnApply, "", True, True, True, 0, Nothing, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph)})
         Me.aiBarLinks.Text = "Custom 2"
         '
-        'btnImportUpdateInfo
+        'btnChangeIcon
         '
-        Me.btnImportUpdateInfo.Caption = "Change icon"
-        Me.btnImportUpdateInfo.Glyph = CType(resources.GetObject("btnImportUpdateInfo.Glyph"), System.Drawing.Image)
-        Me.btnImportUpdateInfo.Id = 1
-        Me.btnImportUpdateInfo.Name = "btnImportUpdateInfo"
-        AddHandler Me.btnImportUpdateInfo.ItemClick, New DevExpress.XtraBars.ItemClickEventHandler(AddressOf Me.ImportUpdateInfo)
+        Me.btnChangeIcon.Caption = "Change icon"
+        Me.btnChangeIcon.Glyph = CType(resources.GetObject("btnChangeIcon.Glyph"), System.Drawing.Image)
+        Me.btnChangeIcon.Id = 1
+        Me.btnChangeIcon.Name = "btnChangeIcon"
+        AddHandler Me.btnChangeIcon.ItemClick, New DevExpress.XtraBars.ItemClickEventHandler(AddressOf Me.ImportUpdateInfo)
         '
-        'btnOptimizeStartUp
+        'btnRename
         '
-        Me.btnOptimizeStartUp.Caption = StringDecoder.DecodeString("", 2)
-        Me.btnOptimizeStartUp.Glyph = CType(resources.GetObject(StringDecoder.DecodeString("", 1)), System.Drawing.Image)
-        Me.btnOptimizeStartUp.Id = 2
-        Me.btnOptimizeStartUp.Name = StringDecoder.DecodeString("", 7)
-        AddHandler Me.btnOptimizeStartUp.ItemClick, New DevExpress.XtraBars.ItemClickEventHandler(AddressOf Me.btnAddTaskItem_ItemClick)
+        Me.btnRename.Caption = StringDecoder.DecodeString("", 2)
+        Me.btnRename.Glyph = CType(resources.GetObject(StringDecoder.DecodeString("", 1)), System.Drawing.Image)
+        Me.btnRename.Id = 2
+        Me.btnRename.Name = StringDecoder.DecodeString("", 7)
+        AddHandler Me.btnRename.ItemClick, New DevExpress.XtraBars.ItemClickEventHandler(AddressOf Me.btnAddTaskItem_ItemClick)
         '
-        'btnAddTaskItem
+        'btnRestore
         '
-        Me.btnAddTaskItem.Caption = "Restore"
-        Me.btnAddTaskItem.Glyph = CType(resources.GetObject("btnAddTaskItem.Glyph"), System.Drawing.Image)
-        Me.btnAddTaskItem.Id = 3
-        Me.btnAddTaskItem.Name = "btnAddTaskItem"
-        AddHandler Me.btnAddTaskItem.ItemClick, New DevExpress.XtraBars.ItemClickEventHandler(AddressOf Me.btnDeselectAll_ItemClick)
+        Me.btnRestore.Caption = "Restore"
+        Me.btnRestore.Glyph = CType(resources.GetObject("btnRestore.Glyph"), System.Drawing.Image)
+        Me.btnRestore.Id = 3
+        Me.btnRestore.Name = "btnRestore"
+        AddHandler Me.btnRestore.ItemClick, New DevExpress.XtraBars.ItemClickEventHandler(AddressOf Me.btnDeselectAll_ItemClick)
         '
-        'btnSelectAll
+        'btnRestoreAll
         '
-        Me.btnSelectAll.Caption = "Restore all"
-        Me.btnSelectAll.Glyph = CType(resources.GetObject("btnSelectAll.Glyph"), System.Drawing.Image)
-        Me.btnSelectAll.Id = 4
-        Me.btnSelectAll.Name = "btnSelectAll"
-        AddHandler Me.btnSelectAll.ItemClick, New DevExpress.XtraBars.ItemClickEventHandler(AddressOf Me.DeselectAll)
+        Me.btnRestoreAll.Caption = "Restore all"
+        Me.btnRestoreAll.Glyph = CType(resources.GetObject("btnRestoreAll.Glyph"), System.Drawing.Image)
+        Me.btnRestoreAll.Id = 4
+        Me.btnRestoreAll.Name = "btnRestoreAll"
+        AddHandler Me.btnRestoreAll.ItemClick, New DevExpress.XtraBars.ItemClickEventHandler(AddressOf Me.DeselectAll)
         '
-        'btnDeselectAll
+        'btnApply
         '
-        Me.btnDeselectAll.Caption = "Apply"
-        Me.btnDeselectAll.Glyph = CType(resources.GetObject("btnDeselectAll.Glyph"), System.Drawing.Image)
-        Me.btnDeselectAll.Id = 5
-        Me.btnDeselectAll.Name = "btnDeselectAll"
-        AddHandler Me.btnDeselectAll.ItemClick, New DevExpress.XtraBars.ItemClickEventHandler(AddressOf Me.AnotherOptimization)
+        Me.btnApply.Caption = "Apply"
+        Me.btnApply.Glyph = CType(resources.GetObject("btnApply.Glyph"), System.Drawing.Image)
+        Me.btnApply.Id = 5
+        Me.btnApply.Name = "btnApply"
+        AddHandler Me.btnApply.ItemClick, New DevExpress.XtraBars.ItemClickEventHandler(AddressOf Me.AnotherOptimization)
         '
         'barInfo
         '
@@ -154,11 +154,11 @@ Partial Class IconListForm
         Me.barAndDockingController.LookAndFeel.UseDefaultLookAndFeel = False
         Me.barAndDockingController.PropertiesBar.AllowLinkLighting = False
         '
-        'btnImportUpdateInfo1
+        'btnUpdate
         '
-        Me.btnImportUpdateInfo1.Caption = "Update"
-        Me.btnImportUpdateInfo1.Id = 0
-        Me.btnImportUpdateInfo1.Name = "btnImportUpdateInfo1"
+        Me.btnUpdate.Caption = "Update"
+        Me.btnUpdate.Id = 0
+        Me.btnUpdate.Name = "btnUpdate"
         '
         'lvOverView
         '

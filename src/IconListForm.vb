@@ -19,11 +19,11 @@ Public Class IconListForm
         ' Переводим в упрощённый режим закладки
         barManager.ShowFullMenus = False
         ' Задаём иконки пунктам меню
-        btnImportUpdateInfo.Glyph = ImageLoader.GetImageFromResources("111")
-        btnOptimizeStartUp.Glyph = ImageLoader.GetImageFromResources("095")
-        btnAddTaskItem.Glyph = ImageLoader.GetImageFromResources("12")
-        btnSelectAll.Glyph = ImageLoader.GetImageFromResources("09")
-        btnDeselectAll.Glyph = ImageLoader.GetImageFromResources("48")
+        btnChangeIcon.Glyph = ImageLoader.GetImageFromResources("111")
+        btnRename.Glyph = ImageLoader.GetImageFromResources("095")
+        btnRestore.Glyph = ImageLoader.GetImageFromResources("12")
+        btnRestoreAll.Glyph = ImageLoader.GetImageFromResources("09")
+        btnApply.Glyph = ImageLoader.GetImageFromResources("48")
         ' Переводим компонент
         ApplyLocalization()
     End Sub
@@ -35,14 +35,14 @@ Public Class IconListForm
         ' Собираем текст для перевода
         aiBarLinks.BarName = Localizator.SG.Tr(StringDecoder.DecodeString("", 2), 1081)
         aiBarLinks.Text = Localizator.SG.Tr(StringDecoder.DecodeString("", 7), 1081)
-        btnImportUpdateInfo.Caption = Localizator.SG.Tr(StringDecoder.DecodeString("", 2), 1565)
-        btnOptimizeStartUp.Caption = Localizator.SG.Tr(StringDecoder.DecodeString("", 7), 1563)
-        btnAddTaskItem.Caption = Localizator.SG.Tr(StringDecoder.DecodeString("", 1), 1566)
-        btnSelectAll.Caption = Localizator.SG.Tr(StringDecoder.DecodeString("", 5), 1567)
-        btnDeselectAll.Caption = Localizator.SG.Tr(StringDecoder.DecodeString("", 5), 1568)
+        btnChangeIcon.Caption = Localizator.SG.Tr(StringDecoder.DecodeString("", 2), 1565)
+        btnRename.Caption = Localizator.SG.Tr(StringDecoder.DecodeString("", 7), 1563)
+        btnRestore.Caption = Localizator.SG.Tr(StringDecoder.DecodeString("", 1), 1566)
+        btnRestoreAll.Caption = Localizator.SG.Tr(StringDecoder.DecodeString("", 5), 1567)
+        btnApply.Caption = Localizator.SG.Tr(StringDecoder.DecodeString("", 5), 1568)
         barInfo.BarName = Localizator.SG.Tr(StringDecoder.DecodeString("", 1), 1252)
         barInfo.Text = Localizator.SG.Tr(StringDecoder.DecodeString("", 2), 1252)
-        btnImportUpdateInfo1.Caption = Localizator.SG.Tr(StringDecoder.DecodeString("", 2), 1607)
+        btnUpdate.Caption = Localizator.SG.Tr(StringDecoder.DecodeString("", 2), 1607)
     End Sub
 
     Public Sub RunWithProgress() Implements IContentPage.LoadContent
