@@ -104,7 +104,7 @@ Partial Class IconListForm
         Me.btnChangeIcon.Glyph = CType(resources.GetObject("btnChangeIcon.Glyph"), System.Drawing.Image)
         Me.btnChangeIcon.Id = 1
         Me.btnChangeIcon.Name = "btnChangeIcon"
-        AddHandler Me.btnChangeIcon.ItemClick, New DevExpress.XtraBars.ItemClickEventHandler(AddressOf Me.ImportUpdateInfo)
+        AddHandler Me.btnChangeIcon.ItemClick, New DevExpress.XtraBars.ItemClickEventHandler(AddressOf Me.ChangeIcon)
         '
         'btnRename
         '
@@ -112,7 +112,7 @@ Partial Class IconListForm
         Me.btnRename.Glyph = CType(resources.GetObject(StringDecoder.DecodeString("", 1)), System.Drawing.Image)
         Me.btnRename.Id = 2
         Me.btnRename.Name = StringDecoder.DecodeString("", 7)
-        AddHandler Me.btnRename.ItemClick, New DevExpress.XtraBars.ItemClickEventHandler(AddressOf Me.btnAddTaskItem_ItemClick)
+        AddHandler Me.btnRename.ItemClick, New DevExpress.XtraBars.ItemClickEventHandler(AddressOf Me.btnRename_ItemClick)
         '
         'btnRestore
         '
@@ -120,7 +120,7 @@ Partial Class IconListForm
         Me.btnRestore.Glyph = CType(resources.GetObject("btnRestore.Glyph"), System.Drawing.Image)
         Me.btnRestore.Id = 3
         Me.btnRestore.Name = "btnRestore"
-        AddHandler Me.btnRestore.ItemClick, New DevExpress.XtraBars.ItemClickEventHandler(AddressOf Me.btnDeselectAll_ItemClick)
+        AddHandler Me.btnRestore.ItemClick, New DevExpress.XtraBars.ItemClickEventHandler(AddressOf Me.btnRestore_ItemClick)
         '
         'btnRestoreAll
         '
@@ -128,7 +128,7 @@ Partial Class IconListForm
         Me.btnRestoreAll.Glyph = CType(resources.GetObject("btnRestoreAll.Glyph"), System.Drawing.Image)
         Me.btnRestoreAll.Id = 4
         Me.btnRestoreAll.Name = "btnRestoreAll"
-        AddHandler Me.btnRestoreAll.ItemClick, New DevExpress.XtraBars.ItemClickEventHandler(AddressOf Me.DeselectAll)
+        AddHandler Me.btnRestoreAll.ItemClick, New DevExpress.XtraBars.ItemClickEventHandler(AddressOf Me.RestoreAll)
         '
         'btnApply
         '
@@ -136,7 +136,7 @@ Partial Class IconListForm
         Me.btnApply.Glyph = CType(resources.GetObject("btnApply.Glyph"), System.Drawing.Image)
         Me.btnApply.Id = 5
         Me.btnApply.Name = "btnApply"
-        AddHandler Me.btnApply.ItemClick, New DevExpress.XtraBars.ItemClickEventHandler(AddressOf Me.AnotherOptimization)
+        AddHandler Me.btnApply.ItemClick, New DevExpress.XtraBars.ItemClickEventHandler(AddressOf Me.ApplyChanges)
         '
         'barInfo
         '

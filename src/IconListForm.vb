@@ -49,24 +49,24 @@ Public Class IconListForm
         ProgressDialog.ShowTitled(Localizator.SG.Tr(StringDecoder.DecodeString("", 6), 1564), AddressOf InitializeListViewComponent)
     End Sub
 
-    Private Sub ContextAnotherOptimization(ByVal sender As Object, ByVal e As EventArgs)
-        AnotherOptimization(sender, TryCast(e, DevExpress.XtraBars.ItemClickEventArgs))
+    Private Sub ContextApply(ByVal sender As Object, ByVal e As EventArgs)
+        ApplyChanges(sender, TryCast(e, DevExpress.XtraBars.ItemClickEventArgs))
     End Sub
 
-    Private Sub ContextDeselectAll(ByVal sender As Object, ByVal e As EventArgs)
-        DeselectAll(sender, TryCast(e, DevExpress.XtraBars.ItemClickEventArgs))
+    Private Sub ContextRestoreAll(ByVal sender As Object, ByVal e As EventArgs)
+        RestoreAll(sender, TryCast(e, DevExpress.XtraBars.ItemClickEventArgs))
     End Sub
 
     Private Sub ContextRecoveryItem(ByVal sender As Object, ByVal e As EventArgs)
-        btnDeselectAll_ItemClick(sender, TryCast(e, DevExpress.XtraBars.ItemClickEventArgs))
+        btnRestore_ItemClick(sender, TryCast(e, DevExpress.XtraBars.ItemClickEventArgs))
     End Sub
 
-    Private Sub ContextAddTaskItem(ByVal sender As Object, ByVal e As EventArgs)
-        btnAddTaskItem_ItemClick(sender, TryCast(e, DevExpress.XtraBars.ItemClickEventArgs))
+    Private Sub ContextRename(ByVal sender As Object, ByVal e As EventArgs)
+        btnRename_ItemClick(sender, TryCast(e, DevExpress.XtraBars.ItemClickEventArgs))
     End Sub
 
-    Private Sub ContextImportUpdateInfo(ByVal sender As Object, ByVal e As EventArgs)
-        ImportUpdateInfo(sender, TryCast(e, DevExpress.XtraBars.ItemClickEventArgs))
+    Private Sub ContextChangeIcon(ByVal sender As Object, ByVal e As EventArgs)
+        ChangeIcon(sender, TryCast(e, DevExpress.XtraBars.ItemClickEventArgs))
     End Sub
 
     Private Sub ShowSystemInfo()
@@ -527,7 +527,7 @@ Public Class IconListForm
     End Sub
 
 
-    Private Sub ImportUpdateInfo(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
+    Private Sub ChangeIcon(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
         Try
             Dim ifCurrentInfo As ListView = Me.CurrentInfo
             Dim ilCurrentInfo As ImageList = Me.ImageListField
@@ -571,7 +571,7 @@ Public Class IconListForm
         End Try
     End Sub
 
-    Private Shared Sub OptimizeStartUp(ByVal ifCurrentInfo As ListView)
+    Private Shared Sub WriteWaitingRows(ByVal ifCurrentInfo As ListView)
         ' Пробегаем по элементам листа
         For Each SUItem As ListViewItem In ifCurrentInfo.Items
             Dim SUName As String
@@ -612,7 +612,7 @@ Public Class IconListForm
         End Get
     End Property
 
-    Private Sub btnAddTaskItem_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
+    Private Sub btnRename_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
         Dim ifCurrentPath As String
         Dim ifCurrentInfo As ListView = Me.CurrentInfo
         Try
@@ -640,7 +640,7 @@ Public Class IconListForm
         End Try
     End Sub
 
-    Private Sub btnDeselectAll_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
+    Private Sub btnRestore_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
         If Me.lvOverView.SelectedItems.Count = 0 Then Return
         Me.RecoveryItem(Me.lvOverView.SelectedItems(0), Me.ImageListField)
     End Sub
@@ -666,7 +666,7 @@ Public Class IconListForm
         ifCurrentItem.SubItems(8).Text = "Waiting"
     End Sub
 
-    Private Sub DeselectAll(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
+    Private Sub RestoreAll(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
         Dim ifCurrentInfo As ListView = Me.CurrentInfo
         For Each SUItem As ListViewItem In ifCurrentInfo.Items
             ' Выключаем
@@ -674,8 +674,8 @@ Public Class IconListForm
         Next
     End Sub
 
-    Private Sub AnotherOptimization(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
-        OptimizeStartUp(Me.lvOverView)
+    Private Sub ApplyChanges(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
+        WriteWaitingRows(Me.lvOverView)
         If MessageBoxHelper.ShowMessageWithCheckbox(Localizator.SG.Tr("Clear function list?", 1606)) = DialogResult.Yes Then
             DeferredOperations.AddToDeferred(DeferredOperations.ShellAction.RebuildIconCache)
         End If
@@ -705,11 +705,11 @@ Public Class IconListForm
         ' Создаём контекстное меню
         tcmOverView = New ContextMenuStrip()
         tcmOverView.ImageScalingSize = New System.Drawing.Size(24, 24)
-        tcmOverView.Items.Add(Localizator.SG.Tr("Change icon", 1565), ImageLoader.GetImageFromResources("08"), AddressOf ContextImportUpdateInfo)
-        tcmOverView.Items.Add(Localizator.SG.Tr("Rename", 1563), Nothing, AddressOf ContextAddTaskItem)
+        tcmOverView.Items.Add(Localizator.SG.Tr("Change icon", 1565), ImageLoader.GetImageFromResources("08"), AddressOf ContextChangeIcon)
+        tcmOverView.Items.Add(Localizator.SG.Tr("Rename", 1563), Nothing, AddressOf ContextRename)
         tcmOverView.Items.Add(Localizator.SG.Tr("Restore", 1566), ImageLoader.GetImageFromResources("03"), AddressOf ContextRecoveryItem)
-        tcmOverView.Items.Add(Localizator.SG.Tr("Restore all", 1567), Nothing, AddressOf ContextDeselectAll)
-        tcmOverView.Items.Add(Localizator.SG.Tr("Apply", 1568), ImageLoader.GetImageFromResources("03"), AddressOf ContextAnotherOptimization)
+        tcmOverView.Items.Add(Localizator.SG.Tr("Restore all", 1567), Nothing, AddressOf ContextRestoreAll)
+        tcmOverView.Items.Add(Localizator.SG.Tr("Apply", 1568), ImageLoader.GetImageFromResources("03"), AddressOf ContextApply)
         ' Добавляем контекстное меню
         lvOverView.ContextMenuStrip = tcmOverView
     End Sub

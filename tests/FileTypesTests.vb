@@ -126,7 +126,7 @@ Public Class FileTypesTests
                            list.Items(5).Selected = True
                            AddHandler Application.Idle, answer
                            Try
-                               Click(page, "btnAddTaskItem_ItemClick")
+                               Click(page, "btnRename_ItemClick")
                            Finally
                                RemoveHandler Application.Idle, answer
                            End Try
@@ -138,7 +138,7 @@ Public Class FileTypesTests
     Public Sub RestoringAnOverviewRowWithoutIconAndUpdatingTheList()
         OnOverviewRows(Sub(page, list)
                            list.Items(6).SubItems(3).Text = "custom.ico"
-                           Click(page, "btnDeselectAll_ItemClick")
+                           Click(page, "btnRestore_ItemClick")
                            Assert.Equal({"", "Waiting"}, {list.Items(6).SubItems(3).Text, list.Items(6).SubItems(8).Text})
                            ' the hidden icon indexes are empty, so the list can build none of its rows here; the old ones must be gone
                            Record.Exception(Sub() Click(page, "UpdateItem"))
