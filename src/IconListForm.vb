@@ -3,7 +3,7 @@ Public Class IconListForm
 
 #Region "Private Properties"
     Private tcmOverView As ContextMenuStrip
-    Private tbCloseOverView As Boolean
+    Private _isLoading As Boolean
 #End Region
 
 #Region "Initialization"
@@ -591,12 +591,12 @@ Public Class IconListForm
 #End Region
 
 #Region "Public functions"
-    Public Property IsReloading As Boolean Implements IContentPage.IsLoading
+    Public Property IsLoading As Boolean Implements IContentPage.IsLoading
         Get
-            Return tbCloseOverView
+            Return _isLoading
         End Get
         Set(value As Boolean)
-            tbCloseOverView = value
+            _isLoading = value
         End Set
     End Property
 
