@@ -90,7 +90,7 @@ Friend NotInheritable Class ShellIntegration
 
         End Sub
 
-        Private Function _PathApp(ByVal name As String) As String
+        Private Function HandlerPath(ByVal name As String) As String
             Try
                 Dim stringu As Microsoft.Win32.RegistryKey
 
@@ -105,7 +105,7 @@ Friend NotInheritable Class ShellIntegration
             Return ""
         End Function
 
-        Private Function _NameExtension(ByVal name As String) As String
+        Private Function HandlerName(ByVal name As String) As String
             Try
                 Return Registry.ClassesRoot.OpenSubKey(StringDecoder.DecodeString("", 1) & name).GetValue("", "")
             Catch : End Try
@@ -141,7 +141,7 @@ Friend NotInheritable Class ShellIntegration
 
                             newSubKey1 = Registry.ClassesRoot.OpenSubKey(classKey & StringDecoder.DecodeString("", 2) & valuekey & StringDecoder.DecodeString("", 5))
                             If Not newSubKey1 Is Nothing Then
-                                If _existPath(excluded, newSubKey1.GetValue("")) = False Then
+                                If IsExcluded(excluded, newSubKey1.GetValue("")) = False Then
                                     path = newSubKey1.GetValue("", "")
                                 End If
                             End If
@@ -160,24 +160,24 @@ Friend NotInheritable Class ShellIntegration
                 If Not newSubKey2 Is Nothing Then
                     For Each value As String In newSubKey2.GetSubKeyNames
                         Try
-                            If _existPath(excluded, value) = False Then
+                            If IsExcluded(excluded, value) = False Then
 
                                 newSubKey3 = Registry.ClassesRoot.OpenSubKey(classKey & StringDecoder.DecodeString("", 7) & value)
 
-                                If Not _existPath(excluded, newSubKey3.GetValue("")) Then
+                                If Not IsExcluded(excluded, newSubKey3.GetValue("")) Then
 
                                     action = classKey & StringDecoder.DecodeString("", 4) & value
 
                                     If value.StartsWith(StringDecoder.DecodeString("", 0)) AndAlso value.EndsWith(StringDecoder.DecodeString("", 8)) Then
 
-                                        path = _PathApp(value)
-                                        name = _NameExtension(value)
+                                        path = HandlerPath(value)
+                                        name = HandlerName(value)
                                         If name = "" Then name = value
 
                                     Else
 
                                         name = value
-                                        path = _PathApp(newSubKey3.GetValue(""))
+                                        path = HandlerPath(newSubKey3.GetValue(""))
 
                                     End If
 
@@ -232,7 +232,7 @@ Friend NotInheritable Class ShellIntegration
             Return Nothing
         End Function
 
-        Private Function _PathExtension(ByVal classKey As String) As String
+        Private Function DisplayName(ByVal classKey As String) As String
             Using key As RegistryKey = Registry.ClassesRoot.OpenSubKey(classKey)
                 Dim p As String = key.GetValue(StringDecoder.DecodeString("", 2), "")
                 If p = "" = False Then
@@ -318,7 +318,7 @@ Friend NotInheritable Class ShellIntegration
                                 icon = _DefaultIcon(action)
                                 If Not icon Is Nothing Then
                                     images.Images.Add(icon)
-                                    nodeShell.TreeList.AppendNode(New Object() {_PathExtension(action), pathapp, group, sNameKey & StringDecoder.DecodeString("", 5)}, nodeShell.Id, images.Images.Count - 1, images.Images.Count - 1, images.Images.Count - 1)
+                                    nodeShell.TreeList.AppendNode(New Object() {DisplayName(action), pathapp, group, sNameKey & StringDecoder.DecodeString("", 5)}, nodeShell.Id, images.Images.Count - 1, images.Images.Count - 1, images.Images.Count - 1)
                                 End If
                             End If
 
@@ -542,7 +542,7 @@ Friend NotInheritable Class ShellIntegration
 
         End Sub
 
-        Private Function _existPath(ByVal paths() As String, ByVal value As String) As Boolean
+        Private Function IsExcluded(ByVal paths() As String, ByVal value As String) As Boolean
 
             Dim m As String
 
