@@ -198,13 +198,13 @@ Friend NotInheritable Class ShellIntegration
             Dim nodoShellNew As TreeListNode = tree.AppendNode(New Object() {caption, "", "", ""}, -1, imageIndex, imageIndex, imageIndex)
 
             Try
-                For Each item As String In Directory.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.SendTo).ToString)
+                For Each item As String In Directory.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.SendTo))
                     Try
 
                         Dim Fileinfo As New IO.FileInfo(item)
                         If InStr(Fileinfo.Attributes.ToString, StringDecoder.DecodeString("", 0), CompareMethod.Text) = 0 Then
 
-                            images.Images.Add(CType(IconExtractor.GetIcon(item, IconExtractor.IconSize.Small, ""), Icon))
+                            images.Images.Add(IconExtractor.GetIcon(item, IconExtractor.IconSize.Small, ""))
                             images.ImageSize = New Size(16, 16)
                             nodoShellNew.TreeList.AppendNode(New Object() {System.IO.Path.GetFileNameWithoutExtension(item), item, "", ""}, nodoShellNew.Id, images.Images.Count - 1, images.Images.Count - 1, images.Images.Count - 1)
 
