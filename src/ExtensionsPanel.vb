@@ -70,7 +70,7 @@ Public Class ExtensionsPanel
         If AssocListView.SelectedItems.Count = 0 Then Exit Sub
 
         If AssocListView.SelectedItems(0).SubItems(4).Text = "" Then
-            If Not ShellExtensionRegistry.SetIconValue(AssocListView.SelectedItems(0).SubItems(3).Text, AssocListView.SelectedItems(0).SubItems(2).Text) Then
+            If Not ShellExtensionRegistry.SaveIconBackup(AssocListView.SelectedItems(0).SubItems(3).Text, AssocListView.SelectedItems(0).SubItems(2).Text) Then
                 MessageBoxHelper.ShowInfo(Localizator.SG.Tr("Ошибка изменения расширения", 1609))
                 Exit Sub
             Else
@@ -96,7 +96,7 @@ Public Class ExtensionsPanel
             End If
 
 
-            ShellExtensionRegistry.SetDefaultValue(AssocListView.SelectedItems(0).SubItems(3).Text, AssocListView.SelectedItems(0).SubItems(2).Text)
+            ShellExtensionRegistry.SetIcon(AssocListView.SelectedItems(0).SubItems(3).Text, AssocListView.SelectedItems(0).SubItems(2).Text)
 
             AssocListView.SelectedItems(0).ForeColor = Color.Red
             AssocListView_SelectedIndexChanged(Nothing, Nothing)
@@ -142,9 +142,9 @@ Public Class ExtensionsPanel
 
             Try
                 'восстанавливаем значение в реестре
-                ShellExtensionRegistry.SetDefaultValue(AssocListView.SelectedItems(0).SubItems(3).Text, AssocListView.SelectedItems(0).SubItems(4).Text)
+                ShellExtensionRegistry.SetIcon(AssocListView.SelectedItems(0).SubItems(3).Text, AssocListView.SelectedItems(0).SubItems(4).Text)
 
-                ShellExtensionRegistry.DeleteIconValue(AssocListView.SelectedItems(0).SubItems(3).Text)
+                ShellExtensionRegistry.DeleteIconBackup(AssocListView.SelectedItems(0).SubItems(3).Text)
                 'меняем значение в таблице
                 AssocListView.SelectedItems(0).SubItems(2).Text = AssocListView.SelectedItems(0).SubItems(4).Text
                 AssocListView.SelectedItems(0).SubItems(4).Text = ""

@@ -1,6 +1,6 @@
 Friend NotInheritable Class ShellExtensionRegistry
 
-    Public Shared Function SetIconValue(ByVal ProgId As String, ByVal IconPath As String) As Boolean
+    Public Shared Function SaveIconBackup(ByVal ProgId As String, ByVal IconPath As String) As Boolean
         Try
             Using key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(ProgId & StringDecoder.DecodeString("", 1), True)
                 key.SetValue(StringDecoder.DecodeString("", 7), IconPath, Microsoft.Win32.RegistryValueKind.ExpandString)
@@ -13,13 +13,13 @@ Friend NotInheritable Class ShellExtensionRegistry
 
     End Function
 
-    Public Shared Sub SetDefaultValue(ByVal regExtKey As String, ByVal desc As String)
+    Public Shared Sub SetIcon(ByVal regExtKey As String, ByVal desc As String)
         Using key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(regExtKey + StringDecoder.DecodeString("", 5), True)
             key.SetValue("", desc, Microsoft.Win32.RegistryValueKind.ExpandString)
         End Using
     End Sub
 
-    Public Shared Sub DeleteIconValue(ByVal regExtKey As String)
+    Public Shared Sub DeleteIconBackup(ByVal regExtKey As String)
         Try
             Using key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(regExtKey + StringDecoder.DecodeString("", 4), True)
                 key.DeleteValue(StringDecoder.DecodeString("", 5))
@@ -57,7 +57,7 @@ Friend NotInheritable Class ShellExtensionRegistry
                                     If customAssoc Is Nothing = False Then
 
                                         columns(0) = AssKey
-                                        columns(1) = ShellExtensionRegistry.ReadIconPath(ProgIdKey)
+                                        columns(1) = ShellExtensionRegistry.ReadDisplayName(ProgIdKey)
                                         columns(2) = HandlerDesc
                                         columns(3) = ProgIdKey
                                         columns(4) = HandlerName
@@ -84,7 +84,7 @@ Friend NotInheritable Class ShellExtensionRegistry
     End Sub
 
 
-    Public Shared Function ReadIconPath(ByVal ProgIdKey As String) As String
+    Public Shared Function ReadDisplayName(ByVal ProgIdKey As String) As String
         Dim openWithReg As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(ProgIdKey)
         Dim rowDesc As String = openWithReg.GetValue(StringDecoder.DecodeString("", 1), "").ToString
         Dim defaultDesc As String = openWithReg.GetValue("", "").ToString

@@ -34,17 +34,17 @@ Public Class FileTypesTests
     End Sub
 
     <Fact>
-    Public Sub SetIconValueWritesAndDeleteIconValueRemovesTheIcon()
+    Public Sub SaveIconBackupWritesAndDeleteIconBackupRemovesIt()
         Try
             Registry.ClassesRoot.CreateSubKey(unique)
-            Assert.True(ShellExtensionRegistry.SetIconValue(unique, "%SystemRoot%\app.dll,2"))
+            Assert.True(ShellExtensionRegistry.SaveIconBackup(unique, "%SystemRoot%\app.dll,2"))
             Using key = Registry.ClassesRoot.OpenSubKey(unique)
                 Assert.Equal(RegistryValueKind.ExpandString, key.GetValueKind(""))
                 Assert.Equal("%SystemRoot%\app.dll,2", key.GetValue("", Nothing, RegistryValueOptions.DoNotExpandEnvironmentNames))
             End Using
-            ShellExtensionRegistry.DeleteIconValue(unique)
+            ShellExtensionRegistry.DeleteIconBackup(unique)
             Assert.Null(Registry.ClassesRoot.OpenSubKey(unique).GetValue(""))
-            Assert.False(ShellExtensionRegistry.SetIconValue(unique & "missing", "x.ico,0"))
+            Assert.False(ShellExtensionRegistry.SaveIconBackup(unique & "missing", "x.ico,0"))
         Finally
             Registry.ClassesRoot.DeleteSubKeyTree(unique, False)
         End Try
