@@ -541,22 +541,21 @@ Public Class IconListForm
             Dim ifIndex As Integer = Convert.ToInt32(ifIndexInfo)
             Dim sbAssociatedPath As New System.Text.StringBuilder(ifAssociatedFileName, 500)
             Dim sbIcoResult As Integer = IconExtractor.PickIcon(Me.Handle, sbAssociatedPath, sbAssociatedPath.Capacity, ifIndex)
-            Dim ifOutExePath As String = sbAssociatedPath.ToString()
             ifAssociatedFileName = sbAssociatedPath.ToString()
             With ifCurrentInfo ' lvOverView
                 If sbIcoResult <> 0 Then
                     Dim icIco As Icon = IconExtractor.GetIcon(ifAssociatedFileName, ifIndex)
                     If .SelectedItems(0).SubItems(3).Text = "" Then
-                        If .SelectedItems(0).SubItems(5).Text <> ifOutExePath Or .SelectedItems(0).SubItems(6).Text <> Convert.ToString(ifIndex) Then
+                        If .SelectedItems(0).SubItems(5).Text <> ifAssociatedFileName Or .SelectedItems(0).SubItems(6).Text <> Convert.ToString(ifIndex) Then
                             .SelectedItems(0).SubItems(8).Text = "Waiting"
                         End If
                     Else
-                        If .SelectedItems(0).SubItems(3).Text <> ifOutExePath Or .SelectedItems(0).SubItems(4).Text <> Convert.ToString(ifIndex) Then
+                        If .SelectedItems(0).SubItems(3).Text <> ifAssociatedFileName Or .SelectedItems(0).SubItems(4).Text <> Convert.ToString(ifIndex) Then
                             .SelectedItems(0).SubItems(8).Text = "Waiting"
                         End If
                     End If
                     If .SelectedItems(0).SubItems(8).Text = "Waiting" Then
-                        .SelectedItems(0).SubItems(3).Text = ifOutExePath
+                        .SelectedItems(0).SubItems(3).Text = ifAssociatedFileName
                         .SelectedItems(0).SubItems(4).Text = Convert.ToString(ifIndex)
                         ilCurrentInfo.Images.Add(icIco)
                         Windows.Forms.Application.DoEvents()

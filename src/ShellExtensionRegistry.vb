@@ -33,9 +33,8 @@ Friend NotInheritable Class ShellExtensionRegistry
         Dim columns(4) As String
 
         Application.DoEvents()
-        Dim assocEntries() As String = Microsoft.Win32.Registry.ClassesRoot.GetSubKeyNames
 
-        For Each AssKey As String In assocEntries
+        For Each AssKey As String In Microsoft.Win32.Registry.ClassesRoot.GetSubKeyNames
             If AssKey.StartsWith(StringDecoder.DecodeString("", 1)) Then
 
                 Dim openWithReg As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(AssKey)
