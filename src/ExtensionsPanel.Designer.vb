@@ -24,7 +24,7 @@ Partial Class ExtensionsPanel
         Me.FileListImageList = New System.Windows.Forms.ImageList(Me.components)
         Me.tmrResizeTrigger = New System.Windows.Forms.Timer(Me.components)
         Me.BarManager1 = New DevExpress.XtraBars.BarManager(Me.components)
-        Me.MainMenu = New DevExpress.XtraBars.Bar()
+        Me.ActionsBar = New DevExpress.XtraBars.Bar()
         Me.AssocItem = New DevExpress.XtraBars.BarButtonItem()
         Me.BarItem1 = New DevExpress.XtraBars.BarButtonItem()
         Me.bsTitle = New DevExpress.XtraBars.Bar()
@@ -61,7 +61,7 @@ Partial Class ExtensionsPanel
         '
         'BarManager1
         '
-        Me.BarManager1.Bars.AddRange(New DevExpress.XtraBars.Bar() {Me.MainMenu, Me.bsTitle})
+        Me.BarManager1.Bars.AddRange(New DevExpress.XtraBars.Bar() {Me.ActionsBar, Me.bsTitle})
         Me.BarManager1.Controller = Me.BarAndDockingController1
         Me.BarManager1.DockControls.Add(Me.BarDockControl1)
         Me.BarManager1.DockControls.Add(Me.BarDockControl2)
@@ -72,14 +72,14 @@ Partial Class ExtensionsPanel
         Me.BarManager1.MainMenu = Me.bsTitle
         Me.BarManager1.MaxItemId = 2
         '
-        'MainMenu
+        'ActionsBar
         '
-        Me.MainMenu.BarName = Localizator.SG.Tr(Localizator.SG.Tr("Действия", 1081), 1081)
-        Me.MainMenu.DockCol = 0
-        Me.MainMenu.DockRow = 1
-        Me.MainMenu.DockStyle = DevExpress.XtraBars.BarDockStyle.Top
-        Me.MainMenu.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.AssocItem, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph), New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.BarItem1, "", True, True, True, 0, Nothing, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph)})
-        Me.MainMenu.Text = Localizator.SG.Tr(Localizator.SG.Tr("Меню", 1081), 1081)
+        Me.ActionsBar.BarName = Localizator.SG.Tr(Localizator.SG.Tr("Действия", 1081), 1081)
+        Me.ActionsBar.DockCol = 0
+        Me.ActionsBar.DockRow = 1
+        Me.ActionsBar.DockStyle = DevExpress.XtraBars.BarDockStyle.Top
+        Me.ActionsBar.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.AssocItem, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph), New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.BarItem1, "", True, True, True, 0, Nothing, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph)})
+        Me.ActionsBar.Text = Localizator.SG.Tr(Localizator.SG.Tr("Меню", 1081), 1081)
         '
         'AssocItem
         '
@@ -174,7 +174,7 @@ Partial Class ExtensionsPanel
     Friend WithEvents FileListImageList As System.Windows.Forms.ImageList
     Friend WithEvents tmrResizeTrigger As System.Windows.Forms.Timer
     Friend WithEvents BarManager1 As DevExpress.XtraBars.BarManager
-    Friend WithEvents MainMenu As DevExpress.XtraBars.Bar
+    Friend WithEvents ActionsBar As DevExpress.XtraBars.Bar
     Friend WithEvents bsTitle As DevExpress.XtraBars.Bar
     Friend WithEvents BarDockControl1 As DevExpress.XtraBars.BarDockControl
     Friend WithEvents BarDockControl2 As DevExpress.XtraBars.BarDockControl

@@ -36,8 +36,8 @@ Public Class ExtensionsPanel
 #Region "Методы"
 
     Public Sub ApplyLocalizedCaptions() Implements IContentPage.ApplyLocalization
-        Me.MainMenu.BarName = Localizator.SG.Tr(Localizator.SG.Tr("Действия", 1081), 1081)
-        Me.MainMenu.Text = Localizator.SG.Tr(Localizator.SG.Tr("Меню", 1081), 1081)
+        Me.ActionsBar.BarName = Localizator.SG.Tr(Localizator.SG.Tr("Действия", 1081), 1081)
+        Me.ActionsBar.Text = Localizator.SG.Tr(Localizator.SG.Tr("Меню", 1081), 1081)
         Me.AssocItem.Caption = Localizator.SG.Tr("Связать по умолчанию", 1565)
         Me.BarItem1.Caption = Localizator.SG.Tr("Сбросить", 1608)
 
