@@ -26,7 +26,7 @@ Partial Class ExtensionsPanel
         Me.BarManager1 = New DevExpress.XtraBars.BarManager(Me.components)
         Me.ActionsBar = New DevExpress.XtraBars.Bar()
         Me.AssocItem = New DevExpress.XtraBars.BarButtonItem()
-        Me.BarItem1 = New DevExpress.XtraBars.BarButtonItem()
+        Me.ResetItem = New DevExpress.XtraBars.BarButtonItem()
         Me.bsTitle = New DevExpress.XtraBars.Bar()
         Me.BarDockControl1 = New DevExpress.XtraBars.BarDockControl()
         Me.BarDockControl2 = New DevExpress.XtraBars.BarDockControl()
@@ -68,7 +68,7 @@ Partial Class ExtensionsPanel
         Me.BarManager1.DockControls.Add(Me.BarDockControl3)
         Me.BarManager1.DockControls.Add(Me.BarDockControl4)
         Me.BarManager1.Form = Me
-        Me.BarManager1.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.AssocItem, Me.BarItem1})
+        Me.BarManager1.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.AssocItem, Me.ResetItem})
         Me.BarManager1.MainMenu = Me.bsTitle
         Me.BarManager1.MaxItemId = 2
         '
@@ -78,7 +78,7 @@ Partial Class ExtensionsPanel
         Me.ActionsBar.DockCol = 0
         Me.ActionsBar.DockRow = 1
         Me.ActionsBar.DockStyle = DevExpress.XtraBars.BarDockStyle.Top
-        Me.ActionsBar.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.AssocItem, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph), New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.BarItem1, "", True, True, True, 0, Nothing, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph)})
+        Me.ActionsBar.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.AssocItem, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph), New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.ResetItem, "", True, True, True, 0, Nothing, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph)})
         Me.ActionsBar.Text = Localizator.SG.Tr(Localizator.SG.Tr("Меню", 1081), 1081)
         '
         'AssocItem
@@ -88,12 +88,12 @@ Partial Class ExtensionsPanel
         Me.AssocItem.Id = 0
         Me.AssocItem.Name = StringDecoder.DecodeString("", 6)
         '
-        'BarItem1
+        'ResetItem
         '
-        Me.BarItem1.Caption = Localizator.SG.Tr("Сбросить", 1608)
-        Me.BarItem1.Glyph = CType(resources.GetObject(StringDecoder.DecodeString("", 5)), System.Drawing.Image)
-        Me.BarItem1.Id = 1
-        Me.BarItem1.Name = StringDecoder.DecodeString("", 7)
+        Me.ResetItem.Caption = Localizator.SG.Tr("Сбросить", 1608)
+        Me.ResetItem.Glyph = CType(resources.GetObject(StringDecoder.DecodeString("", 5)), System.Drawing.Image)
+        Me.ResetItem.Id = 1
+        Me.ResetItem.Name = StringDecoder.DecodeString("", 7)
         '
         'bsTitle
         '
@@ -187,5 +187,5 @@ Partial Class ExtensionsPanel
     Friend WithEvents DescCol As System.Windows.Forms.ColumnHeader
     Friend WithEvents BackupCol As System.Windows.Forms.ColumnHeader
     Friend WithEvents AssocItem As DevExpress.XtraBars.BarButtonItem
-    Friend WithEvents BarItem1 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents ResetItem As DevExpress.XtraBars.BarButtonItem
 End Class

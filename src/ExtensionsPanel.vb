@@ -39,7 +39,7 @@ Public Class ExtensionsPanel
         Me.ActionsBar.BarName = Localizator.SG.Tr(Localizator.SG.Tr("Действия", 1081), 1081)
         Me.ActionsBar.Text = Localizator.SG.Tr(Localizator.SG.Tr("Меню", 1081), 1081)
         Me.AssocItem.Caption = Localizator.SG.Tr("Связать по умолчанию", 1565)
-        Me.BarItem1.Caption = Localizator.SG.Tr("Сбросить", 1608)
+        Me.ResetItem.Caption = Localizator.SG.Tr("Сбросить", 1608)
 
         Me.bsTitle.BarName = Localizator.SG.Tr(Localizator.SG.Tr("Управление ассоциациями", 1252), 1252)
         Me.bsTitle.Text = Localizator.SG.Tr(Localizator.SG.Tr("Пространство имен", 1252), 1252)
@@ -57,11 +57,11 @@ Public Class ExtensionsPanel
                          New MethodInvoker(AddressOf ShowAssociation))
     End Sub
 
-    Private Sub BarItem1_ItemClick(sender As Object, e As EventArgs)
+    Private Sub ContextReset(sender As Object, e As EventArgs)
         Me.ResetItemItemClick(sender, TryCast(e, DevExpress.XtraBars.ItemClickEventArgs))
     End Sub
 
-    Private Sub AssocItem_ItemClick(sender As Object, e As EventArgs)
+    Private Sub ContextAssoc(sender As Object, e As EventArgs)
         Me.AssocItemItemClick(sender, TryCast(e, DevExpress.XtraBars.ItemClickEventArgs))
     End Sub
 
@@ -122,12 +122,12 @@ Public Class ExtensionsPanel
                 If assocName <> "" Then
 
                     If Environment.ExpandEnvironmentVariables(path).ToLower <> Environment.ExpandEnvironmentVariables(assocName).ToLower Then
-                        BarItem1.Enabled = True
+                        ResetItem.Enabled = True
                     Else
-                        BarItem1.Enabled = False
+                        ResetItem.Enabled = False
                     End If
                 Else
-                    BarItem1.Enabled = False
+                    ResetItem.Enabled = False
                 End If
             End If
         Catch ex As Exception
@@ -136,9 +136,9 @@ Public Class ExtensionsPanel
 
     End Sub
 
-    Private Sub ResetItemItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarItem1.ItemClick
+    Private Sub ResetItemItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles ResetItem.ItemClick
 
-        If BarItem1.Enabled = True Then
+        If ResetItem.Enabled = True Then
 
             Try
                 'восстанавливаем значение в реестре
@@ -174,8 +174,8 @@ Public Class ExtensionsPanel
         tmrResizeTrigger.Enabled = True
         ItemsMenu = New ContextMenuStrip()
         ItemsMenu.ImageScalingSize = New Size(24, 24)
-        ItemsMenu.Items.Add(Localizator.SG.Tr("Связать по умолчанию", 1565), Nothing, New EventHandler(AddressOf AssocItem_ItemClick))
-        ItemsMenu.Items.Add(Localizator.SG.Tr("Сбросить", 1608), Nothing, New EventHandler(AddressOf BarItem1_ItemClick))
+        ItemsMenu.Items.Add(Localizator.SG.Tr("Связать по умолчанию", 1565), Nothing, New EventHandler(AddressOf ContextAssoc))
+        ItemsMenu.Items.Add(Localizator.SG.Tr("Сбросить", 1608), Nothing, New EventHandler(AddressOf ContextReset))
         AssocListView.ContextMenuStrip = ItemsMenu
         ShellExtensionRegistry.LoadShellExtensions(AssocListView, FileListImageList)
     End Sub
