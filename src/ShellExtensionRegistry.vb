@@ -96,9 +96,9 @@ Friend NotInheritable Class ShellExtensionRegistry
             If rowDesc.StartsWith(StringDecoder.DecodeString("", 7)) Then rowDesc = rowDesc.Remove(0, 1)
 
             If InStr(rowDesc, StringDecoder.DecodeString("", 1)) > 0 Then
-                dllPath = (rowDesc.Split(CChar(","))(0))
+                dllPath = (rowDesc.Split(","c)(0))
 
-                iconIndx = rowDesc.Split(CChar(","))(1)
+                iconIndx = rowDesc.Split(","c)(1)
                 If iconIndx < 0 Then
                     iconIndx = -iconIndx
                 End If
