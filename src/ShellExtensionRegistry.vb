@@ -46,20 +46,20 @@ Friend NotInheritable Class ShellExtensionRegistry
                             Dim HandlersReg As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(ProgIdKey & StringDecoder.DecodeString("", 2))
 
                             If Not HandlersReg Is Nothing Then
-                                Dim HandlerDesc As String = Environment.ExpandEnvironmentVariables(HandlersReg.GetValue("", "").ToString)
-                                Dim HandlerName As String = Environment.ExpandEnvironmentVariables(HandlersReg.GetValue(StringDecoder.DecodeString("", 5), "").ToString)
+                                Dim iconLocation As String = Environment.ExpandEnvironmentVariables(HandlersReg.GetValue("", "").ToString)
+                                Dim iconBackup As String = Environment.ExpandEnvironmentVariables(HandlersReg.GetValue(StringDecoder.DecodeString("", 5), "").ToString)
                                 HandlersReg.Close()
 
-                                If HandlerDesc <> "" Then
-                                    Dim customAssoc As System.Drawing.Icon = (IconExtractor.GetIconFromDll(IconExtractor.SplitIconLocation(HandlerDesc)(0), IconExtractor.SplitIconLocation(HandlerDesc)(1)))
+                                If iconLocation <> "" Then
+                                    Dim customAssoc As System.Drawing.Icon = (IconExtractor.GetIconFromDll(IconExtractor.SplitIconLocation(iconLocation)(0), IconExtractor.SplitIconLocation(iconLocation)(1)))
 
                                     If customAssoc Is Nothing = False Then
 
                                         columns(0) = AssKey
                                         columns(1) = ShellExtensionRegistry.ReadDisplayName(ProgIdKey)
-                                        columns(2) = HandlerDesc
+                                        columns(2) = iconLocation
                                         columns(3) = ProgIdKey
-                                        columns(4) = HandlerName
+                                        columns(4) = iconBackup
                                         Dim lvitem As New ListViewItem(columns)
                                         icons.Images.Add(customAssoc)
                                         lvitem.ImageIndex = icons.Images.Count - 1
@@ -90,7 +90,7 @@ Friend NotInheritable Class ShellExtensionRegistry
         openWithReg.Close()
         If rowDesc <> "" Then
             Dim dllPath As String
-            Dim iconIndx As Integer
+            Dim stringId As Integer
             Dim descDll As String = ""
             'от сюда отрезаем кавычки
             If rowDesc.StartsWith(StringDecoder.DecodeString("", 7)) Then rowDesc = rowDesc.Remove(0, 1)
@@ -98,17 +98,17 @@ Friend NotInheritable Class ShellExtensionRegistry
             If InStr(rowDesc, StringDecoder.DecodeString("", 1)) > 0 Then
                 dllPath = (rowDesc.Split(","c)(0))
 
-                iconIndx = rowDesc.Split(","c)(1)
-                If iconIndx < 0 Then
-                    iconIndx = -iconIndx
+                stringId = rowDesc.Split(","c)(1)
+                If stringId < 0 Then
+                    stringId = -stringId
                 End If
             Else
                 dllPath = rowDesc
-                iconIndx = 0
+                stringId = 0
             End If
 
             If dllPath <> "" Then
-                descDll = NativeResources.LoadResourceString(dllPath, iconIndx)
+                descDll = NativeResources.LoadResourceString(dllPath, stringId)
                 If descDll <> "" Then Return descDll
             End If
         End If
